@@ -1,0 +1,71 @@
+Option Strict On
+
+Imports Microsoft.VisualBasic
+Imports System
+Imports CrystalDecisions.CrystalReports.Engine
+Imports CrystalDecisions.ReportSource
+Imports CrystalDecisions.Shared
+Imports System.ComponentModel
+
+''' <summary>
+''' This wrapper lets the Crystal viewer create and cache repNalogBlagajnidDaNaplati through
+''' ICachedReport.
+''' </summary>
+<ToolboxBitmapAttribute(GetType(CrystalDecisions.Shared.ExportOptions), "report.bmp")> _
+Public Class CachedrepNalogBlagajnidDaNaplati
+Inherits Component
+Implements ICachedReport
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    ''' <summary>
+    ''' Caching is always on for this report; values passed to the setter are ignored.
+    ''' </summary>
+    Public Overridable Property IsCacheable() As Boolean Implements CrystalDecisions.ReportSource.ICachedReport.IsCacheable
+        Get
+            Return True
+        End Get
+        Set(ByVal Value As Boolean)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The report never shares database logon information with other instances.
+    ''' </summary>
+    Public Overridable Property ShareDBLogonInfo() As Boolean Implements CrystalDecisions.ReportSource.ICachedReport.ShareDBLogonInfo
+        Get
+            Return False
+        End Get
+        Set(ByVal Value As Boolean)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The library default timeout always applies, because the setter does nothing.
+    ''' </summary>
+    Public Overridable Property CacheTimeOut() As TimeSpan Implements CrystalDecisions.ReportSource.ICachedReport.CacheTimeOut
+        Get
+            Return CachedReportConstants.DEFAULT_TIMEOUT
+        End Get
+        Set(ByVal Value As TimeSpan)
+        End Set
+    End Property
+
+    Public Overridable Function CreateReport() As ReportDocument Implements CrystalDecisions.ReportSource.ICachedReport.CreateReport
+        ' A fresh report is created per call, and the caching engine handles any reuse.
+        Dim rpt As repNalogBlagajnidDaNaplati = New repNalogBlagajnidDaNaplati()
+        rpt.Site = Me.Site
+        Return rpt
+    End Function
+
+    Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.[Shared].RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
+        Dim key As String = Nothing
+
+        'Implement the following method if you want to customize
+        'the Cache Key used for caching reports.  If you return
+        'null, then a Cache Key will be automatically generated.
+
+        Return key
+    End Function
+End Class

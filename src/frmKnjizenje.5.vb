@@ -1,0 +1,236 @@
+Imports VB = Microsoft.VisualBasic
+Imports DAO
+Imports CrystalDecisions.CrystalReports.Engine
+Imports CrystalDecisions.Shared
+Imports System.Drawing.Printing
+
+Partial Public Class frmKnjizenje
+    Inherits System.Windows.Forms.Form
+
+    Dim Poreski As String
+    Dim KnjizenjeZavrseno As Integer
+
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+
+    ''' <summary>
+    ''' Returns 1 when the journal balances or is empty, and 0 when the debit and credit sums
+    ''' differ. The caller can use this to tell whether posting may go on.
+    ''' </summary>
+    Public Function ZBIR() As Integer
+        If OPIS_NALOGA_WELNERIO <> "" Then TextBox6.Text = OPIS_NALOGA_WELNERIO & " " & MjesecWelnerio
+
+        GroupBox3.Text = "TRENUTNI ZBIR NALOGA"
+        Dim RAZLIKA As Integer = 1
+
+        Dim Wobj_DBE As DAO.DBEngine
+        Wobj_DBE = New DAO.DBEngine
+        Dim DBE5 As DAO.Database
+        ' There is one temporary journal file per firm and business year. For example, FIRMA_SIFRA
+        ' A and POSLOVNA_GODINA B open appPath\A_B_knjizenjaTMP.mdb.
+        DBE5 = Wobj_DBE.OpenDatabase(appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb")
+        Dim myRecordset5 As DAO.Recordset
+        myRecordset5 = DBE5.OpenRecordset("select sum(duguje) , sum(potrazuje)  from DNEVNIK")
+        If IsDBNull(myRecordset5.Fields(0).Value) And IsDBNull(myRecordset5.Fields(0).Value) Then
+            ' An empty DNEVNIK makes both SUMs null, so zeros are shown instead.
+            Label18.Text = Format(0, "0.00")
+            Label19.Text = Format(0, "0.00")
+            RAZLIKA = 1
+
+        Else
+
+            If myRecordset5.Fields(0).Value <> myRecordset5.Fields(1).Value Then
+                Label18.Text = Format(myRecordset5.Fields(0).Value, "0.00")
+                Label19.Text = Format(myRecordset5.Fields(1).Value, "0.00")
+                RAZLIKA = 0
+            Else
+                Label18.Text = Format(myRecordset5.Fields(0).Value, "0.00")
+                Label19.Text = Format(myRecordset5.Fields(1).Value, "0.00")
+                RAZLIKA = 1
+            End If
+        End If
+        If RAZLIKA = 0 Then
+            GroupBox3.BackColor = Color.FromArgb(226, 122, 46)
+            Label56.BackColor = Color.FromArgb(226, 122, 46)
+        Else
+            GroupBox3.BackColor = Color.FromArgb(192, 255, 192)
+            Label56.BackColor = Color.FromArgb(192, 255, 192)
+        End If
+
+        ' The difference is taken from the label text, so it is already rounded to two decimals.
+        ' For example, sums of 100.004 and 100.00 both show as 100.00 and give 0.00 here. The
+        ' group box still turns orange because the raw sums differed.
+        Label39.Text = Format(CDec(Label18.Text) - CDec(Label19.Text), "0.00")
+        Label56.Text = Format(CDec(Label18.Text) - CDec(Label19.Text), "0.00")
+
+
+        If CDec(Label39.Text) <> 0 Then
+            Label39.BackColor = Color.FromArgb(255, 128, 128)
+            Label39.ForeColor = Color.Black
+
+            Label56.BackColor = Color.FromArgb(255, 128, 128)
+            Label56.ForeColor = Color.Black
+        Else
+            Label39.BackColor = Color.FromArgb(126, 164, 123)
+            Label39.ForeColor = Color.White
+
+            Label56.BackColor = Color.FromArgb(126, 164, 123)
+            Label56.ForeColor = Color.White
+        End If
+
+
+        ZBIRFAKTURA()
+
+        DBE5.Close()
+
+        Return RAZLIKA
+
+    End Function
+
+    ''' <summary>
+    ''' Writes three levelling rows: Roba as debit on 1330, PDV as credit on 1335 and RazlikaUCijeni
+    ''' as credit on 1339. They only balance when Roba = PDV + RazlikaUCijeni. For example, 150 = 30
+    ''' + 120 gives field 21 values of 150, -30 and -120, which sum to 0.
+    ''' </summary>
+    Private Sub KnjizenjePrivremenoNiv(ByVal Roba As Decimal, ByVal RazlikaUCijeni As Decimal, ByVal PDV As Decimal)
+
+        Dim Wobj_DBE As DAO.DBEngine
+        Wobj_DBE = New DAO.DBEngine
+        Dim DBE5 As DAO.Database
+        DBE5 = Wobj_DBE.OpenDatabase(appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb")
+        Dim myRecordset5 As DAO.Recordset
+        myRecordset5 = DBE5.OpenRecordset("dnevnik")
+
+        Dim DBE2 As DAO.Database
+        Dim myRecordset2 As DAO.Recordset
+
+        Dim Wobj_DBE2 As DAO.DBEngine
+        Wobj_DBE2 = New DAO.DBEngine
+        DBE2 = Wobj_DBE2.OpenDatabase(PUTANJA_SEME_KNIZENJA)
+        ' Apostrophes are doubled so that a value containing one cannot end the SQL string literal
+        ' early.
+        myRecordset2 = DBE2.OpenRecordset("SELECT * from sema where dokument = '" & Replace(TIPDOK, "'", "''") & "' and VRSTAPJ = '" & Replace(PJ_TIP, "'", "''") & "' and entitet = '" & Replace(FIRMA_ENTITET, "'", "''") & "' and vrstak = '" & Replace(FIRMA_TIP, "'", "''") & "' order by id")
+        myRecordset5.AddNew()
+
+        Dim Wduguje As Decimal
+        Wduguje = Roba
+
+        Dim wPotrazuje As Decimal
+        wPotrazuje = 0
+
+        ' Every field from index 1 is set to 0 first, so none is left empty. The text and date
+        ' fields are overwritten below. Field 0 is never written here.
+        For i As Integer = 1 To myRecordset5.Fields.Count - 1
+            myRecordset5.Fields(i).Value = 0
+        Next
+        myRecordset5.Fields(1).Value = "U PRIPREMI"
+        myRecordset5.Fields(2).Value = FIRMA_SIFRA
+        myRecordset5.Fields(3).Value = PJ_SIFRA
+        myRecordset5.Fields(4).Value = POSLOVNA_GODINA
+        myRecordset5.Fields(5).Value = TIPDOK
+        myRecordset5.Fields(6).Value = BROJ_DOK
+        ' Field 25 is set again further down to "Nivelacija", and that later value is the one
+        ' kept.
+        myRecordset5.Fields(25).Value = ""
+        myRecordset5.Fields(27).Value = ""
+        myRecordset5.Fields(28).Value = ""
+        myRecordset5.Fields(15).Value = DATUM_PRIJEMA
+        myRecordset5.Fields(16).Value = DATUM_DOKUMENTA
+        myRecordset5.Fields(17).Value = DATUM_PRIJEMA
+        myRecordset5.Fields(18).Value = "1330"
+        myRecordset5.Fields(7).Value = ""
+        myRecordset5.Fields(8).Value = PARTNER_SIFRA
+        myRecordset5.Fields(19).Value = Wduguje
+        myRecordset5.Fields(20).Value = wPotrazuje
+        ' Field 21 holds debit minus credit for the row.
+        myRecordset5.Fields(21).Value = Wduguje - wPotrazuje
+        myRecordset5.Fields(22).Value = 0
+        myRecordset5.Fields(23).Value = 0
+        myRecordset5.Fields(24).Value = 0
+        myRecordset5.Fields(25).Value = "Nivelacija"
+        myRecordset5.Fields(11).Value = ""
+        myRecordset5.Fields("epdvporeski").Value = Poreski
+        ' Each row has to be committed with Update before the next AddNew. Otherwise the pending
+        ' row is discarded.
+        myRecordset5.Update()
+
+        myRecordset5.AddNew()
+
+        Wduguje = 0
+        wPotrazuje = PDV
+
+        For i As Integer = 1 To myRecordset5.Fields.Count - 1
+            myRecordset5.Fields(i).Value = 0
+        Next
+        myRecordset5.Fields(1).Value = "U PRIPREMI"
+        myRecordset5.Fields(2).Value = FIRMA_SIFRA
+        myRecordset5.Fields(3).Value = PJ_SIFRA
+        myRecordset5.Fields(4).Value = POSLOVNA_GODINA
+        myRecordset5.Fields(5).Value = TIPDOK
+        myRecordset5.Fields(6).Value = BROJ_DOK
+        myRecordset5.Fields(25).Value = ""
+        myRecordset5.Fields(27).Value = ""
+        myRecordset5.Fields(28).Value = ""
+        myRecordset5.Fields(15).Value = DATUM_PRIJEMA
+        myRecordset5.Fields(16).Value = DATUM_DOKUMENTA
+        myRecordset5.Fields(17).Value = DATUM_PRIJEMA
+        myRecordset5.Fields(18).Value = "1335"
+        myRecordset5.Fields(7).Value = ""
+        myRecordset5.Fields(8).Value = PARTNER_SIFRA
+        myRecordset5.Fields(19).Value = Wduguje
+        myRecordset5.Fields(20).Value = wPotrazuje
+        myRecordset5.Fields(21).Value = Wduguje - wPotrazuje
+        myRecordset5.Fields(22).Value = 0
+        myRecordset5.Fields(23).Value = 0
+        myRecordset5.Fields(24).Value = 0
+        myRecordset5.Fields(25).Value = "Nivelacija"
+        myRecordset5.Fields(11).Value = ""
+        myRecordset5.Fields("epdvporeski").Value = Poreski
+        myRecordset5.Update()
+
+        myRecordset5.AddNew()
+
+        Wduguje = 0
+        wPotrazuje = RazlikaUCijeni
+
+        For i As Integer = 1 To myRecordset5.Fields.Count - 1
+            myRecordset5.Fields(i).Value = 0
+        Next
+        myRecordset5.Fields(1).Value = "U PRIPREMI"
+        myRecordset5.Fields(2).Value = FIRMA_SIFRA
+        myRecordset5.Fields(3).Value = PJ_SIFRA
+        myRecordset5.Fields(4).Value = POSLOVNA_GODINA
+        myRecordset5.Fields(5).Value = TIPDOK
+        myRecordset5.Fields(6).Value = BROJ_DOK
+        myRecordset5.Fields(25).Value = ""
+        myRecordset5.Fields(27).Value = ""
+        myRecordset5.Fields(28).Value = ""
+        myRecordset5.Fields(15).Value = DATUM_PRIJEMA
+        myRecordset5.Fields(16).Value = DATUM_DOKUMENTA
+        myRecordset5.Fields(17).Value = DATUM_PRIJEMA
+        myRecordset5.Fields(18).Value = "1339"
+        myRecordset5.Fields(7).Value = ""
+        myRecordset5.Fields(8).Value = PARTNER_SIFRA
+        myRecordset5.Fields(19).Value = Wduguje
+        myRecordset5.Fields(20).Value = wPotrazuje
+        myRecordset5.Fields(21).Value = Wduguje - wPotrazuje
+        myRecordset5.Fields(22).Value = 0
+        myRecordset5.Fields(23).Value = 0
+        myRecordset5.Fields(24).Value = 0
+        myRecordset5.Fields(25).Value = "Nivelacija"
+        myRecordset5.Fields(11).Value = ""
+
+        myRecordset5.Fields("epdvporeski").Value = Poreski
+        myRecordset5.Update()
+
+        DBE2.Close()
+        DBE5.Close()
+
+        ' This is set only after all three rows are written. If an earlier step throws, it keeps
+        ' its previous value.
+        KnjizenjeZavrseno = 1
+
+    End Sub
+
+End Class

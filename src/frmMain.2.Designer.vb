@@ -1,0 +1,53 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NalogToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents NoviToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OtvoriToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As ToolStripSeparator
+    Friend WithEvents SpremiToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents IzbrisiToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As ToolStripSeparator
+    Friend WithEvents PregledStampeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents StampajToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As ToolStripSeparator
+    Friend WithEvents ZatvotiKnjizenjeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents ToolStripButton1 As ToolStripButton
+    Friend WithEvents StatusStrip As StatusStrip
+    Friend WithEvents ToolStripStatusLabel As ToolStripStatusLabel
+    Friend WithEvents ToolStripMenuItem4 As ToolStripSeparator
+    Friend WithEvents BrziPristupToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents Button1 As Button
+    Friend WithEvents GroupBox5 As GroupBox
+    Friend WithEvents Button13 As Button
+    Friend WithEvents Button10 As Button
+    Friend WithEvents Button11 As Button
+    Friend WithEvents Button12 As Button
+    Friend WithEvents GroupBox4 As GroupBox
+    Friend WithEvents Button16 As Button
+    Friend WithEvents Button17 As Button
+    Friend WithEvents Button19 As Button
+    Friend WithEvents Button18 As Button
+    Friend WithEvents Button9 As Button
+    Friend WithEvents Button8 As Button
+    Friend WithEvents Button7 As Button
+    Friend WithEvents Button6 As Button
+    Friend WithEvents Button5 As Button
+    Friend WithEvents Button4 As Button
+    Friend WithEvents Button3 As Button
+    Friend WithEvents Button2 As Button
+    Friend WithEvents DokumentiToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DnevnikKnjizenjaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents NaloziToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SintetickeKarticeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AnalitickeKarticeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PregledPotrazivanjaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PregledDugovanjaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents IzvodiOtvorenihStavkiToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BrutoBilansToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DnevnikBlagajneToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As ToolStripSeparator
+    Friend WithEvents ZakljucnaKnjizenjaToolStripMenuItem As ToolStripMenuItem
+End Class
