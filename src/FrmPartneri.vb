@@ -564,7 +564,7 @@ Public Class frmPartneri
             SirineKolonaDG1()
 
         Catch ex As Exception
-            MessageBox.Show("Import Failed, correct Column name in the sheet!")
+            System.Windows.Forms.MessageBox.Show("Import Failed, correct Column name in the sheet!")
         End Try
 
     End Sub

@@ -100,8 +100,8 @@ Public Class frmIzvodi
         Dim DB As Database
         DB = DBEng.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\" & "knjizenja.mdb")
         Dim Dset As DAO.Recordset
-        Dim Konto1 As String = Left(KONTO_KUPCI, 2)
-        Dim Konto2 As String = Left(KONTO_DOBAVLJACI, 2)
+        Dim Konto1 As String = Strings.Left(KONTO_KUPCI, 2)
+        Dim Konto2 As String = Strings.Left(KONTO_DOBAVLJACI, 2)
         ' Both the query's Sum(saldo) and its HAVING read the stored saldo column. That column
         ' must be rewritten from duguje - potrazuje before OpenRecordset, or the balances come out
         ' stale. This writes to the ledger database itself, not a copy.

@@ -106,7 +106,7 @@ Partial Public Class frmKnjizenje
                     Label60.Text = PARTNER_ENTITET
                     ' A partner type starting with "5" selects entry 3 in both combos. Every other
                     ' type selects entry 0.
-                    If Left(PARTNER_TIP, 1) = "5" Then
+                    If Strings.Left(PARTNER_TIP, 1) = "5" Then
                         ComboBox2.SelectedIndex = 3
                         ComboBox3.SelectedIndex = 3
                     Else
@@ -131,7 +131,7 @@ Partial Public Class frmKnjizenje
                             ' For GrupaDOK 1, the customer account is proposed and the cursor
                             ' moves to column 1. For GrupaDOK 0, the supplier account is proposed
                             ' and the cursor moves to column 2.
-                            If Left(PARTNER_TIP, 1) = "5" Then
+                            If Strings.Left(PARTNER_TIP, 1) = "5" Then
                                 DataGridView4.CurrentRow.Cells(0).Value = KONTO_KUPCI_IZVOZ
                                 DataGridView4.CurrentCell = DataGridView4.CurrentRow.Cells(1)
                             Else
@@ -141,7 +141,7 @@ Partial Public Class frmKnjizenje
                         End If
                         If GrupaDOK = 0 Then
 
-                            If Left(PARTNER_TIP, 1) = "5" Then
+                            If Strings.Left(PARTNER_TIP, 1) = "5" Then
                                 DataGridView4.CurrentRow.Cells(0).Value = KONTO_DOBAVLJACI_UVOZ
                                 DataGridView4.CurrentCell = DataGridView4.CurrentRow.Cells(2)
                             Else
@@ -187,7 +187,7 @@ Partial Public Class frmKnjizenje
         Else
             ' The document type is the first two characters of the combo text. GrupaDOK 2 always
             ' uses "0".
-            TIP_DOK_UINO = Left(ComboBox7.Text, 2)
+            TIP_DOK_UINO = Strings.Left(ComboBox7.Text, 2)
 
             ' Focus moves to the partner code only when PromjenaIndexaComba is 0.
             If PromjenaIndexaComba = 0 Then
@@ -302,7 +302,7 @@ Partial Public Class frmKnjizenje
             TIPDOK = DataGridView2.CurrentRow.Cells(5).Value.ToString
         End If
 
-        If Left(TIPDOK, 1) = "0" Then
+        If Strings.Left(TIPDOK, 1) = "0" Then
             ' The type must match this text exactly. An entity other than the three listed leaves
             ' cell 18 as it was.
             If PARTNER_TIP = "5 - Firma stranac" Then
@@ -319,7 +319,7 @@ Partial Public Class frmKnjizenje
             End If
         End If
 
-        If Left(TIPDOK, 1) = "1" Then
+        If Strings.Left(TIPDOK, 1) = "1" Then
             If PARTNER_TIP = "5 - Firma stranac" Then
                 DataGridView2.CurrentRow.Cells(18).Value = KONTO_KUPCI_IZVOZ
 
@@ -344,7 +344,7 @@ Partial Public Class frmKnjizenje
         On Error Resume Next
         If ColIndex = 5 And DataGridView2.CurrentRow.Cells(25).Value.ToString = "" Then  'OSNOV
             For i = 0 To ComboBox11.Items.Count
-                If Left(ComboBox11.Items(i), 2) = DataGridView2.CurrentRow.Cells(5).Value Then
+                If Strings.Left(ComboBox11.Items(i), 2) = DataGridView2.CurrentRow.Cells(5).Value Then
                     ComboBox11.SelectedIndex = i
                     Exit For
                 End If

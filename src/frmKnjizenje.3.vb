@@ -262,14 +262,14 @@ Partial Public Class frmKnjizenje
         If RUCNO_KNJIZENJE = 0 Then
             ' Partners whose type starts with "5" get the import or export VAT document types
             ' matching TIPDOK.
-            If Left(PARTNER_TIP, 1) = "5" Then
+            If Strings.Left(PARTNER_TIP, 1) = "5" Then
                 If TIPDOK = "01" Or TIPDOK = "03" Or TIPDOK = "04" Or TIPDOK = "05" Then Me.ComboBox3.Text = "04 - JCI (Uvoz)"
                 If TIPDOK = "02" Then Me.ComboBox3.Text = "05 – Ostalo (Fakture za usluge primljene iz inostranstva itd)"
                 If TIPDOK = "11" Or TIPDOK = "12" Or TIPDOK = "15" Then Me.ComboBox2.Text = "04 - JCI (Izvoz)"
                 If TIPDOK = "13" Then Me.ComboBox2.Text = "05 – Ostalo (Fakture za usluge izvršene stranom licu itd)"
             End If
         Else
-            If Left(PARTNER_TIP, 1) = "5" Then
+            If Strings.Left(PARTNER_TIP, 1) = "5" Then
                 If TIPDOK = "01" Or TIPDOK = "03" Or TIPDOK = "04" Or TIPDOK = "05" Then Me.ComboBox7.Text = "04 - JCI (Uvoz)"
                 If TIPDOK = "02" Then Me.ComboBox7.Text = "05 – Ostalo (Fakture za usluge primljene iz inostranstva itd)"
                 If TIPDOK = "11" Or TIPDOK = "12" Or TIPDOK = "15" Then Me.ComboBox9.Text = "04 - JCI (Izvoz)"
@@ -293,7 +293,7 @@ Partial Public Class frmKnjizenje
 
         ' This runs after the text choices above. In automatic posting, ComboBox2 and ComboBox3
         ' end at index 3 or 0 whatever TIPDOK set, while ComboBox7 and ComboBox9 keep their text.
-        If Left(PARTNER_TIP, 1) = "5" Then
+        If Strings.Left(PARTNER_TIP, 1) = "5" Then
             Me.ComboBox2.SelectedIndex = 3
             Me.ComboBox3.SelectedIndex = 3
         Else

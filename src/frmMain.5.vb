@@ -450,7 +450,7 @@ Partial Public Class frmMain
         DBR.Close()
     End Sub
 
-    Private Sub ComboBox1_DpiChangedBeforeParent(sender As Object, e As EventArgs) Handles ComboBox1.DpiChangedBeforeParent
+    Private Sub ComboBox1_DpiChangedBeforeParent(sender As Object, e As EventArgs)
 
     End Sub
 End Class

@@ -218,14 +218,14 @@ Partial Public Class frmMain
         Dim ws As DAO.DBEngine = New DAO.DBEngine
         Dim DB As DAO.Database = ws.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb")
         Dim DB_KONTA As DAO.Database = ws.OpenDatabase(KONTA_A)
-        Dim RS As DAO.Recordset = DB.OpenRecordset("select * from dnevnik where left(konto,2)  = '" & Left(KONTO_KUPCI, 2) & "' or left(konto,2)  = '" & Left(KONTO_DOBAVLJACI, 2) & "'  order by val(brojdok)")
+        Dim RS As DAO.Recordset = DB.OpenRecordset("select * from dnevnik where left(konto,2)  = '" & Strings.Left(KONTO_KUPCI, 2) & "' or left(konto,2)  = '" & Strings.Left(KONTO_DOBAVLJACI, 2) & "'  order by val(brojdok)")
         While Not RS.EOF
             System.Windows.Forms.Application.DoEvents()
             ' Analytic customer and supplier accounts are cut back to their first four characters.
             ' For example, "21101" becomes "2110".
             If Len(RS("konto").Value) > 4 Then
                 RS.Edit()
-                RS("konto").Value = Left(RS("konto").Value, 4)
+                RS("konto").Value = Strings.Left(RS("konto").Value, 4)
                 RS.Update(1, False)
             End If
             ProgressBar1.Value = RS.PercentPosition
@@ -237,7 +237,7 @@ Partial Public Class frmMain
         ' Plan entries longer than four characters are deleted only after the journal no longer
         ' uses them. Running this before the loop above would leave journal rows pointing at
         ' deleted accounts.
-        DB_KONTA.Execute("Delete * from kontniplan where (left(konto,2)  = '" & Left(KONTO_KUPCI, 2) & "' or left(konto,2)  = '" & Left(KONTO_DOBAVLJACI, 2) & "')and  len(konto) > 4")
+        DB_KONTA.Execute("Delete * from kontniplan where (left(konto,2)  = '" & Strings.Left(KONTO_KUPCI, 2) & "' or left(konto,2)  = '" & Strings.Left(KONTO_DOBAVLJACI, 2) & "')and  len(konto) > 4")
         DB.Close()
         DB_KONTA.Close()
         ProgressBar1.Visible = False

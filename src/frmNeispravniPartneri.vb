@@ -15,8 +15,8 @@ Public Class frmNeispravniPartneri
 
     Private Sub LoadGrid()
         Dim k2CC As String, k2DC As String
-        k2CC = Left(KONTO_KUPCI, 2)
-        k2DC = Left(KONTO_DOBAVLJACI, 2)
+        k2CC = Strings.Left(KONTO_KUPCI, 2)
+        k2DC = Strings.Left(KONTO_DOBAVLJACI, 2)
 
 
         ' Lists customer and supplier postings with no partner. The first two characters of konto

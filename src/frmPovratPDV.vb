@@ -19,16 +19,16 @@ Public Class frmPovratPDV
         ' "2024" gives "12-23". LTrim/RTrim remove the space Str puts in front of positive
         ' numbers.
         If Format(Date.Now, "MM") = "01" Then
-            GODINAPOREZIPERIOD = "12-" & LTrim(RTrim(Str(Val(Right(POSLOVNA_GODINA, 2)) - 1)))
+            GODINAPOREZIPERIOD = "12-" & LTrim(RTrim(Str(Val(Strings.Right(POSLOVNA_GODINA, 2)) - 1)))
         Else
             ' The month comes from today's date but the year from POSLOVNA_GODINA, e.g. run in
             ' March with year "2024" gives "02-24".
-            GODINAPOREZIPERIOD = Format((Val(Format(Date.Now, "MM")) - 1), "00") & "-" & Right(POSLOVNA_GODINA, 2)
+            GODINAPOREZIPERIOD = Format((Val(Format(Date.Now, "MM")) - 1), "00") & "-" & Strings.Right(POSLOVNA_GODINA, 2)
         End If
         ComboPorPer.Items.Add(GODINAPOREZIPERIOD)
         ComboPorPer.Items.Add(POSLOVNA_GODINA)
         For i = 1 To 12
-            ComboPorPer.Items.Add(Format(i, "00") & "-" & Right(POSLOVNA_GODINA, 2))
+            ComboPorPer.Items.Add(Format(i, "00") & "-" & Strings.Right(POSLOVNA_GODINA, 2))
         Next
         ' Setting the index raises SelectedIndexChanged, which loads both grids.
         ComboPorPer.SelectedIndex = 0

@@ -192,8 +192,8 @@ Public Class frmPrenosPs
         g = "SELECT DISTINCTROW dnevnik.partnersifra, dnevnik.konto, Sum(dnevnik.duguje) AS [Sum Of duguje], Sum(dnevnik.potrazuje) AS [Sum Of potrazuje]" & vbCrLf _
         & "FROM dnevnik" & vbCrLf _
         & "GROUP BY dnevnik.partnersifra, dnevnik.konto" & vbCrLf _
-        & "HAVING (((left(dnevnik.konto,3))  = '" & Left(KONTO_KUPCI, 3) & "') or ((left(dnevnik.konto,3))  = '" & Left(KONTO_KUPCI_BD, 3) & "') or ((left(dnevnik.konto,3))  = '" & Left(KONTO_KUPCI_FBIH, 3) & "') or ((left(dnevnik.konto,3))  = '" & Left(KONTO_KUPCI_IZVOZ, 3) & "') or " _
-        & "((left(dnevnik.konto,3))  = '" & Left(KONTO_DOBAVLJACI, 3) & "') or ((left(dnevnik.konto,3))  = '" & Left(KONTO_DOBAVLJACI_BD, 3) & "')  or ((left(dnevnik.konto,3))  = '" & Left(KONTO_DOBAVLJACI_FBIH, 3) & "') or ((left(dnevnik.konto,3))  = '" & Left(KONTO_DOBAVLJACI_UVOZ, 3) & "')  )  order by konto"
+        & "HAVING (((left(dnevnik.konto,3))  = '" & Strings.Left(KONTO_KUPCI, 3) & "') or ((left(dnevnik.konto,3))  = '" & Strings.Left(KONTO_KUPCI_BD, 3) & "') or ((left(dnevnik.konto,3))  = '" & Strings.Left(KONTO_KUPCI_FBIH, 3) & "') or ((left(dnevnik.konto,3))  = '" & Strings.Left(KONTO_KUPCI_IZVOZ, 3) & "') or " _
+        & "((left(dnevnik.konto,3))  = '" & Strings.Left(KONTO_DOBAVLJACI, 3) & "') or ((left(dnevnik.konto,3))  = '" & Strings.Left(KONTO_DOBAVLJACI_BD, 3) & "')  or ((left(dnevnik.konto,3))  = '" & Strings.Left(KONTO_DOBAVLJACI_FBIH, 3) & "') or ((left(dnevnik.konto,3))  = '" & Strings.Left(KONTO_DOBAVLJACI_UVOZ, 3) & "')  )  order by konto"
 
         Rs = Prevdb.OpenRecordset(g)
 
@@ -307,8 +307,8 @@ Public Class frmPrenosPs
         g = "SELECT DISTINCTROW dnevnik.konto, Sum(dnevnik.duguje) AS [Sum Of duguje], Sum(dnevnik.potrazuje) AS [Sum Of potrazuje]" & vbCrLf _
             & "FROM dnevnik" & vbCrLf _
             & "GROUP BY dnevnik.konto" & vbCrLf _
-            & "HAVING (((left(dnevnik.konto,3))  <> '" & Left(KONTO_KUPCI, 3) & "') and ((left(dnevnik.konto,3))  <> '" & Left(KONTO_KUPCI_BD, 3) & "') and ((left(dnevnik.konto,3))  <> '" & Left(KONTO_KUPCI_FBIH, 3) & "') and ((left(dnevnik.konto,3))  <> '" & Left(KONTO_KUPCI_IZVOZ, 3) & "') and " _
-             & "((left(dnevnik.konto,3))  <> '" & Left(KONTO_DOBAVLJACI, 3) & "') and ((left(dnevnik.konto,3))  <> '" & Left(KONTO_DOBAVLJACI_BD, 3) & "') and ((left(dnevnik.konto,3))  <> '" & Left(KONTO_DOBAVLJACI_FBIH, 3) & "') and ((left(dnevnik.konto,3))  <> '" & Left(KONTO_DOBAVLJACI_UVOZ, 3) & "')) order by konto"
+            & "HAVING (((left(dnevnik.konto,3))  <> '" & Strings.Left(KONTO_KUPCI, 3) & "') and ((left(dnevnik.konto,3))  <> '" & Strings.Left(KONTO_KUPCI_BD, 3) & "') and ((left(dnevnik.konto,3))  <> '" & Strings.Left(KONTO_KUPCI_FBIH, 3) & "') and ((left(dnevnik.konto,3))  <> '" & Strings.Left(KONTO_KUPCI_IZVOZ, 3) & "') and " _
+             & "((left(dnevnik.konto,3))  <> '" & Strings.Left(KONTO_DOBAVLJACI, 3) & "') and ((left(dnevnik.konto,3))  <> '" & Strings.Left(KONTO_DOBAVLJACI_BD, 3) & "') and ((left(dnevnik.konto,3))  <> '" & Strings.Left(KONTO_DOBAVLJACI_FBIH, 3) & "') and ((left(dnevnik.konto,3))  <> '" & Strings.Left(KONTO_DOBAVLJACI_UVOZ, 3) & "')) order by konto"
 
 
         Rs = Prevdb.OpenRecordset(g)

@@ -129,13 +129,13 @@ Partial Public Class frmWelnerio
 
                     ' The amounts and BrojDokulaza are computed only for documents that pass this
                     ' test. The five rows below are written for every tipdok 35 row either way.
-                    If Right(rs2.Fields("brojdok").Value, 2) = "MP" Or Right(rs2.Fields("brojdok").Value, 5) = "MP-Rn" Or Mid(rs2.Fields("brojdokprijem").Value, 3, 1) = "-" Then
+                    If Strings.Right(rs2.Fields("brojdok").Value, 2) = "MP" Or Strings.Right(rs2.Fields("brojdok").Value, 5) = "MP-Rn" Or Mid(rs2.Fields("brojdokprijem").Value, 3, 1) = "-" Then
                         db2 = wsDAO.OpenDatabase(BAZA_IZVOR)
 
                         ' The row is read again through a second connection, matched on brojdok,
                         ' the last two digits of the business year, and the same home and quaviria
                         ' filters. Quotes in brojdok are doubled so the SQL literal stays intact.
-                        rs4 = db2.OpenRecordset("select * from dok_osnovna where  (right(brojdok,2) = 'MP' or right(brojdok,5) = 'MP-Rn' or Mid(brojdokprijem, 3, 1) = '-') and tipdok = '35' and brojdok = '" & Replace(rs2.Fields("brojdok").Value & "", "'", "''") & "' and pg = '" & Right(POSLOVNA_GODINA, 2) & "' and home = '0' and quaviria = 0 ")
+                        rs4 = db2.OpenRecordset("select * from dok_osnovna where  (right(brojdok,2) = 'MP' or right(brojdok,5) = 'MP-Rn' or Mid(brojdokprijem, 3, 1) = '-') and tipdok = '35' and brojdok = '" & Replace(rs2.Fields("brojdok").Value & "", "'", "''") & "' and pg = '" & Strings.Right(POSLOVNA_GODINA, 2) & "' and home = '0' and quaviria = 0 ")
 
                         robaVR10 = Format(rs4.Fields("ProdajnaVrijednostrobesaPDV").Value, "0.00")
                         ' Worked example: robaVR10 = 117.00 gives pdvStavka11 = 117.00 * 14.5299 /
@@ -221,7 +221,7 @@ Partial Public Class frmWelnerio
                     rs3.Fields("uslugeizvoz").Value = Usluge
                     ' The tax period is "mm-yy" cut from the dd.mm.yyyy document date, e.g. month
                     ' 03 of a year ending 24 gives "03-24".
-                    DatDok = Mid(rs2.Fields("datum").Value, 4, 2) & "-" & Right(rs2.Fields("datum").Value, 2)
+                    DatDok = Mid(rs2.Fields("datum").Value, 4, 2) & "-" & Strings.Right(rs2.Fields("datum").Value, 2)
                     rs3.Fields("epdvporeski").Value = DatDok
                     rs3.Fields("osnovicapdv").Value = rs2.Fields("VrRobepoULFakturiBezPDV").Value
                     rs3.Fields("tipknj").Value = "AFIK"
@@ -279,7 +279,7 @@ Partial Public Class frmWelnerio
                     rs3.Fields("uslugeizvoz").Value = 0
                     ' Unlike the first row, this period comes from DatumPrijemIsporuka, not from
                     ' datum.
-                    DatDok = Mid(rs2.Fields("datumPRIJEMISPORUKA").Value, 4, 2) & "-" & Right(rs2.Fields("datumprijemisporuka").Value, 2)
+                    DatDok = Mid(rs2.Fields("datumPRIJEMISPORUKA").Value, 4, 2) & "-" & Strings.Right(rs2.Fields("datumprijemisporuka").Value, 2)
                     rs3.Fields("epdvporeski").Value = DatDok
                     rs3.Fields("osnovicapdv").Value = rs2.Fields("VrRobepoULFakturiBezPDV").Value
 
@@ -358,7 +358,7 @@ Partial Public Class frmWelnerio
                     rs3.Fields("datumblagajne").Value = "0"
                     rs3.Fields("usluge").Value = rs2.Fields("usluge").Value
                     rs3.Fields("uslugeizvoz").Value = 0
-                    DatDok = Mid(rs2.Fields("datumPRIJEMISPORUKA").Value, 4, 2) & "-" & Right(rs2.Fields("datumprijemisporuka").Value, 2)
+                    DatDok = Mid(rs2.Fields("datumPRIJEMISPORUKA").Value, 4, 2) & "-" & Strings.Right(rs2.Fields("datumprijemisporuka").Value, 2)
                     rs3.Fields("epdvporeski").Value = DatDok
                     rs3.Fields("osnovicapdv").Value = rs2.Fields("VrRobepoULFakturiBezPDV").Value
                     rs3.Fields("tipknj").Value = "AFIK"
@@ -431,7 +431,7 @@ Partial Public Class frmWelnerio
                     rs3.Fields("datumblagajne").Value = "0"
                     rs3.Fields("usluge").Value = rs2.Fields("usluge").Value
                     rs3.Fields("uslugeizvoz").Value = 0
-                    DatDok = Mid(rs2.Fields("datumPRIJEMISPORUKA").Value, 4, 2) & "-" & Right(rs2.Fields("datumprijemisporuka").Value, 2)
+                    DatDok = Mid(rs2.Fields("datumPRIJEMISPORUKA").Value, 4, 2) & "-" & Strings.Right(rs2.Fields("datumprijemisporuka").Value, 2)
                     rs3.Fields("epdvporeski").Value = DatDok
                     rs3.Fields("osnovicapdv").Value = rs2.Fields("VrRobepoULFakturiBezPDV").Value
                     rs3.Fields("tipknj").Value = "AFIK"
@@ -505,7 +505,7 @@ Partial Public Class frmWelnerio
                     rs3.Fields("datumblagajne").Value = "0"
                     rs3.Fields("usluge").Value = rs2.Fields("usluge").Value
                     rs3.Fields("uslugeizvoz").Value = 0
-                    DatDok = Mid(rs2.Fields("datumPRIJEMISPORUKA").Value, 4, 2) & "-" & Right(rs2.Fields("datumprijemisporuka").Value, 2)
+                    DatDok = Mid(rs2.Fields("datumPRIJEMISPORUKA").Value, 4, 2) & "-" & Strings.Right(rs2.Fields("datumprijemisporuka").Value, 2)
                     rs3.Fields("epdvporeski").Value = DatDok
                     rs3.Fields("osnovicapdv").Value = rs2.Fields("VrRobepoULFakturiBezPDV").Value
                     rs3.Fields("tipknj").Value = "AFIK"
