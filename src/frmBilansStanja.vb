@@ -1,0 +1,3 @@
+Public Class frmBilansStanja
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmKontniPlan
+
+End Class

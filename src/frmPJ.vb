@@ -1,0 +1,6 @@
+Public Class frmPJ
+
+    Public Sub LoadData()
+    End Sub
+
+End Class

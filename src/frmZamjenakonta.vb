@@ -1,0 +1,3 @@
+Public Class frmZamjenakonta
+
+End Class
