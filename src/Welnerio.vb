@@ -44,7 +44,7 @@ Partial Public Class frmWelnerio
         End If
     End Sub
 
-    Private Sub frmWelnerio_Closed(sender As Object, e As EventArgs)
+    Private Sub frmWelnerio_Closed(sender As Object, e As EventArgs) Handles MyBase.Closed
         UVOZ_UTOKU = 0
     End Sub
 End Class

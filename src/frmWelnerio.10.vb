@@ -8,7 +8,7 @@ Partial Public Class frmWelnerio
     ''' margin lines are added when they apply. It then opens the posting screen with a generated
     ''' description.
     ''' </summary>
-    Private Sub Button8_Click(sender As Object, e As EventArgs)
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
         ' The check only looks at whether TextBox1 is empty. The database actually opened is the
         ' one named by BAZA_IZVOR.
         If TextBox1.Text = "" Then

@@ -13,6 +13,7 @@ Partial Public Class frmWelnerio
     Dim PJ_SIFRA_U As String
     Dim TIP_PJ_KNJ As String
     Dim PJ_SUFIX As String
+    Dim GotovinaNaJednojStavci As Integer
 
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
@@ -107,7 +108,7 @@ Partial Public Class frmWelnerio
     ''' UVOZ_UTOKU is set before anything else. Options and accounts load before the date logic, and
     ''' LoadZadnje runs last, so saved dates and unit override the defaults above.
     ''' </summary>
-    Private Sub frmWelnerio_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub frmWelnerio_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim sf As System.Drawing.Point
         Dim i As Object
         UVOZ_UTOKU = 1
@@ -329,7 +330,7 @@ Partial Public Class frmWelnerio
         End If
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         ' The first 13 characters are the unit code and the name starts at 16, past the " - "
         ' separator. "0000000000000 - ZAJEDNICKA KNJIZENJA" gives code "0000000000000" and name
         ' "ZAJEDNICKA KNJIZENJA".
@@ -415,7 +416,7 @@ Partial Public Class frmWelnerio
     ''' <summary>
     ''' Dates and both combo texts go to firma.ini under Uvoz, which LoadZadnje reads back.
     ''' </summary>
-    Private Sub frmWelnerio_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmWelnerio_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim ff As New IniFile(FIRMA_PATH & "\firma.ini")
         ff.PutINISetting("Uvoz", "Dat1", DateTimePicker1.Value)
         ff.PutINISetting("Uvoz", "Dat2", DateTimePicker2.Value)

@@ -8,7 +8,7 @@ Partial Public Class frmWelnerio
     ''' and price difference lines are added where they apply. At the end the posting form opens,
     ''' carrying a batch description.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' TextBox1 is only tested for being empty. The database actually opened is
         ' ModQUAVIRIA.BAZA_IZVOR.
         If TextBox1.Text = "" Then

@@ -15,7 +15,7 @@ Partial Public Class frmWelnerio
     ''' of lines per document. It then opens the posting screen with a generated description. Every
     ''' line carries brojnaloga "U PRIPREMI" and tipknj "AFIK".
     ''' </summary>
-    Private Sub Button3_Click(sender As Object, e As EventArgs)
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Dim rs As DAO.Recordset
         Dim db As DAO.Database
         Dim RS1 As DAO.Recordset

@@ -66,7 +66,7 @@ Partial Public Class frmWelnerio
 
     End Function
 
-    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
 
         If ComboBox2.SelectedIndex = -1 Then
             Exit Sub

@@ -13,7 +13,7 @@ Partial Public Class frmWelnerio
     ''' Builds the draft journal from unposted price-change documents in the chosen range, with one
     ''' debit line per document and optional VAT and margin credit lines.
     ''' </summary>
-    Private Sub Button4_Click(sender As Object, e As EventArgs)
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
 
         ' An empty TextBox1 stops the run before any database is opened.
         If TextBox1.Text = "" Then
@@ -345,7 +345,7 @@ Partial Public Class frmWelnerio
 
     End Sub
 
-    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
 
         If TabControl1.SelectedIndex = 0 Then
             ' Options and accounts are saved before they are reloaded, so values edited on the tab

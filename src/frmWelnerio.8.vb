@@ -281,7 +281,7 @@ Partial Public Class frmWelnerio
 
     End Sub
 
-    Private Sub Button5_Click(sender As Object, e As EventArgs)
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
 
         'IZRADA ZAHTJEVA ZA POVRAT PDV-a (RUC)
         RekapZahtjevaPovratPDV()
@@ -291,7 +291,7 @@ Partial Public Class frmWelnerio
     ''' WELNERIO_UVOZ_PONOVO mirrors the box, 1 while checked and 0 otherwise, and the red text marks
     ''' the checked state.
     ''' </summary>
-    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged
         If CheckBox4.Checked = True Then
             CheckBox4.ForeColor = Color.Red
             WELNERIO_UVOZ_PONOVO = 1
@@ -306,7 +306,7 @@ Partial Public Class frmWelnerio
     '//////////////////////////////////////////////////////////
 
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
 
         ' Disabled first so the restore runs only once each time the timer is started.
         Timer1.Enabled = False
@@ -339,7 +339,7 @@ Partial Public Class frmWelnerio
     ''' BAZA_IZVOR follows the box only when focus leaves it, not on each keystroke. Text still
     ''' being typed is not yet in the global, and an empty box sets it to an empty string.
     ''' </summary>
-    Private Sub TextBox1_LostFocus(sender As Object, e As EventArgs)
+    Private Sub TextBox1_LostFocus(sender As Object, e As EventArgs) Handles TextBox1.LostFocus
 
         BAZA_IZVOR = TextBox1.Text
 

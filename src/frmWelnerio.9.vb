@@ -3,7 +3,7 @@ Imports DAO
 Partial Public Class frmWelnerio
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button7_Click(sender As Object, e As EventArgs)
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         Dim dat1 As String
         Dim dat2 As String
 

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmWelnerio
     Inherits System.Windows.Forms.Form
 
@@ -1923,4 +1924,22 @@ Partial Class frmWelnerio
 
     End Sub
 
+    'Form overrides dispose to clean up the component list.
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then components.Dispose()
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents Button2, Button5, Button6 As System.Windows.Forms.Button
+    Friend WithEvents CheckBox7 As System.Windows.Forms.CheckBox
+    Friend WithEvents RadioButton5 As System.Windows.Forms.RadioButton
+    Friend WithEvents TabControl2 As System.Windows.Forms.TabControl
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents TabPage1, TabPage2, TabPage4, TabPage5, TabPage6, TabPage7, TabPage8, TabPage9 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel4, Panel5, Panel6, Panel7, Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents Label1, Label3, Label4, Label5, Label6, Label7, Label8, Label9, Label10, Label11, Label12, Label13, Label14, Label15, Label16, Label17, Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label19, Label20, Label21, Label22, Label23, Label24, Label25, Label26, Label27, Label28, Label29, Label30, Label31, Label32, Label33, Label34, Label35, Label36 As System.Windows.Forms.Label
+    Friend WithEvents TextBox45, TextBox46, TextBox48, TextBox49, TextBox50, TextBox51, TextBox55, TextBox57, TextBox58 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox59, TextBox60, TextBox61, TextBox65, TextBox67, TextBox68, TextBox69, TextBox70, TextBox71 As System.Windows.Forms.TextBox
 End Class

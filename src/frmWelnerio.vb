@@ -24,7 +24,7 @@ Partial Public Class frmWelnerio
     Friend WithEvents Button9 As Button
     Friend WithEvents CheckBox8 As CheckBox
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
 
         Me.Close()
 
