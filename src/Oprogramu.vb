@@ -1,0 +1,3 @@
+Public Class Oprogramu
+    Inherits System.Windows.Forms.Form
+End Class

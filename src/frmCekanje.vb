@@ -1,0 +1,3 @@
+Public Class frmCekanje
+    Inherits System.Windows.Forms.Form
+End Class

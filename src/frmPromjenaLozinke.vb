@@ -1,0 +1,3 @@
+Public Class frmPromjenaLozinke
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmWelcome
+    Inherits System.Windows.Forms.Form
+End Class
