@@ -233,4 +233,15 @@ Partial Public Class frmKnjizenje
 
     End Sub
 
+    Private Sub KnjizenjePrivremeno(ByVal Ukupno As Decimal, ByVal Roba As Decimal, ByVal PDV As Decimal, ByVal Nabavna As Decimal, ByVal Prodajna As Decimal, ByVal RazlikaUCijeni As Decimal, ByVal PDVProdaje As Decimal, ByVal PDVPovrat As Decimal, ByVal Usluge As Decimal, ByVal Troskovi As Decimal)
+    End Sub
+
+    Private Function ProvjeriDatum(ByVal Datum As String) As Integer
+        If IsDate(Datum) Then Return 1
+        Return 0
+    End Function
+
+    Private Sub SelektujSledecuKolonu()
+    End Sub
+
 End Class

@@ -20,6 +20,11 @@ Partial Public Class frmKnjizenje
     Dim TipDokAG0(99) As String, TipDokAG1(99) As String, TipDokAG2(99) As String
     Dim mRow As Integer = 0, newpage As Boolean = True
     Dim cell As New DataGridViewComboBoxCell()
+    Dim ColIndex, RowIndexA, Sort, Sakriti, Uredjivanje, Uredjenje_Stavki, SA_GRIDA, NalogKnjizen As Integer
+    Dim FilterOdradjen, IndexKolone, IndexTrazenja, PromjenaIndexaComba As Integer
+    Dim Dozvoljeno, MouseDownX, MouseDownY As Integer
+    Dim KomboKlik2, KomboKlik3, KomboKlikA1, KomboKlikA2, KomboKlikA3 As Integer
+    Dim OpisRUCNO As String = "", OpisAUTO As String = ""
 
     Public Sub New()
         InitializeComponent()

@@ -1,0 +1,4 @@
+Public Class frmFindReplace
+    Inherits System.Windows.Forms.Form
+
+End Class

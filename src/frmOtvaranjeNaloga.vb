@@ -1,0 +1,4 @@
+Public Class frmOtvaranjeNaloga
+    Inherits System.Windows.Forms.Form
+
+End Class

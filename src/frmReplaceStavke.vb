@@ -1,0 +1,4 @@
+Public Class frmReplaceStavke
+    Inherits System.Windows.Forms.Form
+
+End Class
