@@ -11,6 +11,8 @@ Public Class repIzvodi
      
     Public Sub New()
         MyBase.New
+        DodajTabelu("zaglavlje", "pj", "pdv", "nazivdokumenta", "perioddo", "partner", "vrsta")
+        DodajNatpis(0, "Naslov", "IZVOD OTVORENIH STAVKI")
     End Sub
      
     Public Overrides Property ResourceName() As String

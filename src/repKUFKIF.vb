@@ -1,0 +1,42 @@
+Option Strict Off
+Option Explicit On
+
+'''<summary>
+'''Report repKUFKIF: the book of received or issued invoices: kufkif.
+'''</summary>
+Public Class repKUFKIF
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+
+    Public Sub New()
+        MyBase.New
+        DodajTabelu("kufkif")
+        DodajTekst(1, "Text15", "Text12", "Text13", "Text17", "Text11", "Text20", "Text19")
+    End Sub
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "repKUFKIF.rpt"
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return true
+        End Get
+        Set
+            'Do nothing
+        End Set
+    End Property
+
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "quaviria.repKUFKIF.rpt"
+        End Get
+        Set
+            'do nothing
+        End Set
+    End Property
+End Class
