@@ -191,8 +191,8 @@ Public Class frmKnjizenjeIzvoda
         End If
 
 
-        If Not FileExists(appPath + "\" + FIRMA_SIFRA + "_izvodiTMP.mdb") Then
-            File.Copy(appPath + "\template\izvodi.mdb", appPath + "\" + FIRMA_SIFRA + "_izvodiTMP.mdb")
+        If Not FileExists(appPath + "\" + FIRMA_SIFRA + "_izvoditmp.mdb") Then
+            File.Copy(appPath + "\template\izvodi.mdb", appPath + "\" + FIRMA_SIFRA + "_izvoditmp.mdb")
         End If
         If Not FileExists(FIRMA_PATH + "\izvodi.mdb") Then
             File.Copy(appPath + "\template\izvodi.mdb", FIRMA_PATH + "\izvodi.mdb")
@@ -886,6 +886,14 @@ Public Class frmKnjizenjeIzvoda
         Me.Close()
 
 
+    End Sub
+
+    Private Sub ZatvoriToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZatvoriToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
+    Private Sub PodesavanjeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PodesavanjeToolStripMenuItem.Click
+        TabControl1.SelectedTab = TabPage2
     End Sub
 
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
