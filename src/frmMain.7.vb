@@ -3,7 +3,7 @@ Partial Public Class frmMain
 
     Private Sub Button22_Click(sender As Object, e As EventArgs) Handles Button22.Click
         PJIZMAIN = 1
-        frmPJ.Label17.Text = JIB
+        frmPJ.Label17.Text = FIRMA_SIFRA
         frmPJ.Label19.Text = FIRMA_NAZIV
         ' Passing Me makes this window the owner, so frmPJ stays above it and closes with it.
         frmPJ.Show(Me)

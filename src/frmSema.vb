@@ -518,6 +518,10 @@ Public Class frmSema
 
     End Sub
 
+    Private Sub ZatvoriToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZatvoriToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         NovaToolStripMenuItem_Click(Nothing, Nothing)
     End Sub
