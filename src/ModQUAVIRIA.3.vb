@@ -7,7 +7,7 @@ Partial Module ModQUAVIRIA
         Dim httpObj As MSXML2.XMLHTTP
         httpObj = New MSXML2.XMLHTTP
 
-        httpObj.open("POST", "https://registracija.example/registracije/instalacija.php?pgm=" + Program + "&jib=" + JIB + "&mail=" + Email + "&naziv=" + Naziv + "&ser=" + SerialA + "&comp=" + COMPUTER_NAME + "&tlf=" + TelefonA + "&ani=" + AnydeskA)
+        httpObj.open("POST", URLRegistracija + "/registracije/instalacija.php?pgm=" + Program + "&jib=" + JIB + "&mail=" + Email + "&naziv=" + Naziv + "&ser=" + SerialA + "&comp=" + COMPUTER_NAME + "&tlf=" + TelefonA + "&ani=" + AnydeskA)
         httpObj.send()
         ' DoEvents keeps the form responsive while waiting, and the setting is written only after
         ' a 200 reply.
@@ -223,7 +223,7 @@ Partial Module ModQUAVIRIA
 
         ' The False argument makes the request synchronous, so send returns once the exchange has
         ' ended.
-        httpObj.open("POST", "https://registracija.example/registracije/provjera.php?pgm=" + Program + "&jib=" + JIB + "&mail=" + Email + "&naziv=" + Naziv + "&ser=" + SerialA + "&comp=" + COMPUTER_NAME, False)
+        httpObj.open("POST", URLRegistracija + "/registracije/provjera.php?pgm=" + Program + "&jib=" + JIB + "&mail=" + Email + "&naziv=" + Naziv + "&ser=" + SerialA + "&comp=" + COMPUTER_NAME, False)
         httpObj.send()
         While True
             Application.DoEvents()

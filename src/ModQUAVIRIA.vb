@@ -19,7 +19,9 @@ Partial Module ModQUAVIRIA
     ''' Marshal.PtrToStringUni and then release with Marshal.FreeCoTaskMem. Passing IntPtr.Zero for
     ''' hToken means the current user. Being Private, it is callable only from code in ModQUAVIRIA.
     ''' </summary>
-    Private Declare Auto Function SHGetKnownFolderPath Lib "shell32" (<MarshalAs(UnmanagedType.LPStruct)> ByVal rfid As Guid, ByVal dwFlags As UInteger, ByVal hToken As IntPtr, ByRef pszPath As IntPtr) As Integer
+    Private Function SHGetKnownFolderPath(ByVal rfid As Guid, ByVal dwFlags As UInteger, ByVal hToken As IntPtr, ByRef pszPath As IntPtr) As Integer
+        Return WinApi.Shell32.SHGetKnownFolderPath(rfid, dwFlags, hToken, pszPath)
+    End Function
     Public PJ_UDALJENA As Integer
     Public PJIZMAIN As Integer
     ''' <summary>
@@ -296,6 +298,7 @@ Partial Module ModQUAVIRIA
     Public DECIMAL_SEPARATOR As String
     Public appPath As String
     Public URLUpdate As String
+    Public URLRegistracija As String
     Public COMPUTER_NAME As String
     Public PATH_GLAVNA_BAZA As String
     Public DIR_TEMPLATE_BAZA As String

@@ -101,12 +101,12 @@ Partial Public Class frmMain
         P.WindowState = FormWindowState.Maximized
         P.Show()
     End Sub
-    Private Sub frmMain_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub frmMain_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
     End Sub
     ''' <summary>
-    ''' This is Shared with no Handles clause, so it works through the frmMain default instance.
+    ''' The start routine; it works through the frmMain default instance, which is the start form.
     ''' </summary>
-    Public Shared Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         frmCekanje.Show()
         ' The helper is looked up in the current directory, not in appPath, and is started only if
         ' it exists there.

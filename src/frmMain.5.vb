@@ -8,7 +8,7 @@ Imports System.IO.Compression
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         If PorukaIzlazak = 0 Then
             Dim MyAns As Integer
             MyAns = MsgBox("Da li želite da napustite program ?", 4)
@@ -83,7 +83,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
         Me.Cursor = Cursors.Default
     End Sub
 

@@ -1,11 +1,10 @@
 Public Class IniFile
     Public sPath As String
 
-    <System.Runtime.InteropServices.DllImport("kernel32")>
     Private Shared Function WritePrivateProfileString(sSection As String, sKey As String, sValue As String, sFilePath As String) As Long
+        Return WinApi.Kernel32.WritePrivateProfileString(sSection, sKey, sValue, sFilePath)
     End Function
 
-    <System.Runtime.InteropServices.DllImport("kernel32")>
     Private Shared Function GetPrivateProfileString(
         sSection As String,
         sKey As String,
@@ -13,6 +12,7 @@ Public Class IniFile
         sReturnValue As System.Text.StringBuilder,
         iSize As Integer,
         sFilePath As String) As Integer
+        Return WinApi.Kernel32.GetPrivateProfileString(sSection, sKey, sDefinition, sReturnValue, iSize, sFilePath)
     End Function
 
     Public Sub New(INIPath As String)

@@ -80,7 +80,13 @@ Partial Module ModQUAVIRIA
         If INI.GetINISetting("PGM", "URLUpdate") <> "" Then
             URLUpdate = INI.GetINISetting("PGM", "URLUpdate")
         Else
-            URLUpdate = "https://www.mitero.example/quaviria"
+            URLUpdate = "www.mitero.example/quaviria"
+        End If
+        ' The registration server's address, with its scheme.
+        If INI.GetINISetting("PGM", "URLRegistracija") <> "" Then
+            URLRegistracija = INI.GetINISetting("PGM", "URLRegistracija")
+        Else
+            URLRegistracija = "https://registracija.example"
         End If
 
 
@@ -96,7 +102,7 @@ Partial Module ModQUAVIRIA
         ' while the call repeats.
         Do : Application.DoEvents() : Loop Until 0 = modUpdate.DeleteUrlCacheEntry("http://" & URLUpdate & "/version.txt")
 
-        NET_VERSION = modUpdate.NetVerzija(URLUpdate & "/version.php")
+        NET_VERSION = modUpdate.NetVerzija("http://" & URLUpdate & "/version.php")
 
         FileClose(2)
 
@@ -118,6 +124,17 @@ Partial Module ModQUAVIRIA
             ' registration.
             frmREG.TextBox4.Text = COMPUTER_NAME
         Else
+            LOADSETTINGS()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The part of the start-up routine behind the machine check: reads the company, database,
+    ''' rate, working-mode and account settings from appPath\quaviria.ini, opens the settings window
+    ''' when a required key is missing, and loads the company list.
+    ''' </summary>
+    Public Sub LOADSETTINGS()
+        Dim INI As IniFile = New IniFile(appPath & "\quaviria.ini")
 
             JIB = INI.GetINISetting("FIRMA", "JIB")
             Program = "QUAVIRIA"
@@ -479,8 +496,6 @@ Partial Module ModQUAVIRIA
             If Not Directory.Exists(appPath & "\uputstva") Then
                 Directory.CreateDirectory(appPath & "\uputstva")
             End If
-
-        End If
 
     End Sub
 End Module

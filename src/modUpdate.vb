@@ -2,9 +2,15 @@ Imports System.IO
 Imports System.IO.Compression
 Imports System.Windows.Forms
 Module modUpdate
-    Public Declare Function InternetGetConnectedStateEx Lib "wininet.dll" (ByRef lpdwFlags As Long, ByVal lpszConnectionName As String, ByVal dwNameLen As Integer, ByVal dwReserved As Long) As Long
-    Public Declare Sub Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Long)
-    Public Declare Function DeleteUrlCacheEntry Lib "wininet.dll" Alias "DeleteUrlCacheEntryA" (ByVal lpszUrlName As String) As Long
+    Public Function InternetGetConnectedStateEx(ByRef lpdwFlags As Long, ByVal lpszConnectionName As String, ByVal dwNameLen As Integer, ByVal dwReserved As Long) As Long
+        Return WinApi.WinInet.InternetGetConnectedStateEx(lpdwFlags, lpszConnectionName, dwNameLen, dwReserved)
+    End Function
+    Public Sub Sleep(ByVal dwMilliseconds As Long)
+        WinApi.Kernel32.Sleep(dwMilliseconds)
+    End Sub
+    Public Function DeleteUrlCacheEntry(ByVal lpszUrlName As String) As Long
+        Return WinApi.WinInet.DeleteUrlCacheEntry(lpszUrlName)
+    End Function
 
     Public Function NetVerzija(ByVal url) As String
         Dim http As Object, timeout As Integer
@@ -55,7 +61,7 @@ Module modUpdate
             End If
         Loop
 
-        NET_VERSION = NetVerzija(URLUpdate & "/version.php")
+        NET_VERSION = NetVerzija("http://" & URLUpdate & "/version.php")
         If NET_VERSION > LOCAL_VERSION Then
             Dim f As New IniFile(appPath & "\\update.ini")
             f.PutINISetting("update", "url", "updates.example/quaviria")
