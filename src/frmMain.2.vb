@@ -104,7 +104,7 @@ Partial Public Class frmMain
     Private Sub frmMain_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
     End Sub
     ''' <summary>
-    ''' The start routine; it works through the frmMain default instance, which is the start form.
+    ''' The start routine, run when the start form loads.
     ''' </summary>
     Public Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         frmCekanje.Show()
@@ -128,7 +128,7 @@ Partial Public Class frmMain
             ' The count includes this process, so more than 1 means another copy runs. Matching is
             ' by process name, so a copy started from a renamed executable is not counted.
             If Process.GetProcessesByName(moduleName).Length > 1 Then
-                frmMain.Visible = False
+                Me.Visible = False
                 Call frmCekanje.Close()
                 MsgBox("Program je već pokrenut", MsgBoxStyle.Exclamation)
                 End
@@ -137,7 +137,7 @@ Partial Public Class frmMain
 
 
         ' Removes every .pdf under appPath, including subfolders.
-        Call frmMain.DeleteFilesFromFolder(appPath)
+        Call Me.DeleteFilesFromFolder(appPath)
 
         ' ovo je baza quaviria
         Dim DBEngine As New DAO.DBEngine
@@ -149,8 +149,8 @@ Partial Public Class frmMain
         ' The login form is shown only when the administratori table has rows. The main form stays
         ' disabled, and the loop's only exit is Prijavljen becoming non-empty.
         If rs.RecordCount > 0 Then
-			Call frmWelcome.Show(frmMain)
-			frmMain.Enabled = False
+			Call frmWelcome.Show(Me)
+			Me.Enabled = False
 			While 1 = 1
 				Application.DoEvents()
 				If Prijavljen <> "" Then
