@@ -6,7 +6,7 @@ Partial Public Class frmDnevnikBlagajne
     Friend WithEvents ToolStripLabel3 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents Label6 As System.Windows.Forms.Label
 
-    Private Dok As repDnevnikBlagajna
+    Private Dok As New repDnevnikBlagajna
 
     ''' <summary>
     ''' Posts the day's entries from dnevniktmpbl into the ledger under one order number and writes

@@ -1373,6 +1373,9 @@ Public Class frmSP
         Loop Until STAMPA_PRIPREMLJENA = 1
         STAMPANJE = 1
         Dim putanja = appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP" & ".mdb"
+        ' The card report, as frmStampanje picks it, reads DnevnikTMP_Stampanje from the temp mdb.
+        If Strings.Left(TextBox1.Text, 2) = Strings.Left(KONTO_DOBAVLJACI, 2) Then Dok = New repKarticedob Else Dok = New repKartice
+        Dok.Database.Tables(0).ApplyLogOnInfo(New TableLogOnInfo With {.ConnectionInfo = New ConnectionInfo With {.ServerName = putanja}})
         Dok.Refresh()
         Dim ttobj As TextObject
         ttobj = Dok.ReportDefinition.Sections(1).ReportObjects.Item("Text8")

@@ -87,7 +87,7 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
         End Sub
 
         Public Sub PrintToPrinter(ByVal nCopies As Integer, ByVal collated As Boolean, ByVal startPageN As Integer, ByVal endPageN As Integer)
-            Izgled.Stampaj(Lines(), nCopies, collated, startPageN, endPageN)
+            Izgled.Stampaj(Me.GetType().Name, Lines(), nCopies, collated, startPageN, endPageN)
         End Sub
     End Class
 
@@ -271,17 +271,170 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
 
     ''' <summary>Lays a report out as lines of text and writes them to a PDF or a printer.</summary>
     Friend Module Izgled
+        Private Const SirinaKolone As Integer = 40
+
         Friend Function Redovi(ByVal dok As ReportDocument) As List(Of String)
             Dim r As New List(Of String)
+            Dim sekcije = dok.ReportDefinition.Sections
+            ' Report and page header: one line per text object; the details section's own text
+            ' objects (column headings) on one line; then the rows; then the footers.
+            For s = 0 To 1
+                For Each o As ReportObject In sekcije(s).ReportObjects
+                    If TypeOf o Is TextObject AndAlso DirectCast(o, TextObject).Text <> "" Then r.Add(DirectCast(o, TextObject).Text)
+                Next
+            Next
+            Dim naslovi = TekstoviSekcije(sekcije(2))
+            If naslovi <> "" Then r.Add(naslovi)
+            If r.Count > 0 Then r.Add("")
+            If dok.Rows IsNot Nothing Then r.AddRange(Tabela(dok.Rows, dok.KoloneIzvjestaja))
+            For s = 3 To sekcije.Count - 1
+                Dim t = TekstoviSekcije(sekcije(s))
+                If t <> "" Then r.Add(t)
+            Next
             Return r
         End Function
 
+        Private Function TekstoviSekcije(ByVal sekcija As Section) As String
+            Dim dijelovi As New List(Of String)
+            For Each o As ReportObject In sekcija.ReportObjects
+                If TypeOf o Is TextObject AndAlso DirectCast(o, TextObject).Text <> "" Then dijelovi.Add(DirectCast(o, TextObject).Text)
+            Next
+            Return String.Join("   ", dijelovi)
+        End Function
+
+        Private Function Tabela(ByVal dt As DataTable, ByVal kolone As List(Of String)) As List(Of String)
+            Dim izabrane As New List(Of DataColumn)
+            For Each k In kolone
+                If dt.Columns.Contains(k) Then izabrane.Add(dt.Columns(k))
+            Next
+            If izabrane.Count = 0 Then
+                For Each c As DataColumn In dt.Columns
+                    If Not String.Equals(c.ColumnName, "ID", StringComparison.OrdinalIgnoreCase) Then izabrane.Add(c)
+                Next
+            End If
+            Dim celije As New List(Of String())
+            celije.Add(izabrane.Select(Function(c) c.ColumnName.ToUpper()).ToArray())
+            For Each red As DataRow In dt.Rows
+                celije.Add(izabrane.Select(Function(c) Celija(red(c))).ToArray())
+            Next
+            Dim sirine(izabrane.Count - 1) As Integer
+            For Each red In celije
+                For i = 0 To red.Length - 1
+                    sirine(i) = Math.Min(SirinaKolone, Math.Max(sirine(i), red(i).Length))
+                Next
+            Next
+            Dim r As New List(Of String)
+            For n = 0 To celije.Count - 1
+                Dim dijelovi(izabrane.Count - 1) As String
+                For i = 0 To izabrane.Count - 1
+                    Dim v = celije(n)(i)
+                    If v.Length > sirine(i) Then v = v.Substring(0, sirine(i))
+                    dijelovi(i) = If(n > 0 AndAlso JeBroj(izabrane(i).DataType), v.PadLeft(sirine(i)), v.PadRight(sirine(i)))
+                Next
+                r.Add(String.Join(" ", dijelovi).TrimEnd())
+                If n = 0 Then r.Add(New String("-"c, sirine.Sum() + sirine.Length - 1))
+            Next
+            Return r
+        End Function
+
+        Private Function JeBroj(ByVal t As Type) As Boolean
+            Return t Is GetType(Decimal) OrElse t Is GetType(Double) OrElse t Is GetType(Single) OrElse
+                   t Is GetType(Integer) OrElse t Is GetType(Long) OrElse t Is GetType(Short)
+        End Function
+
+        Private Function Celija(ByVal v As Object) As String
+            If v Is Nothing OrElse IsDBNull(v) Then Return ""
+            If TypeOf v Is Decimal OrElse TypeOf v Is Double OrElse TypeOf v Is Single Then Return Format(v, "#,0.00")
+            If TypeOf v Is Date Then Return Format(v, "dd.MM.yyyy")
+            Return CStr(v).Replace(vbCr, " ").Replace(vbLf, " ")
+        End Function
+
+        ''' <summary>Splits the lines into pages of the given height (in lines).</summary>
+        Private Function Strane(ByVal linije As List(Of String), ByVal poStrani As Integer) As List(Of List(Of String))
+            Dim r As New List(Of List(Of String))
+            For i = 0 To Math.Max(linije.Count - 1, 0) Step poStrani
+                r.Add(linije.Skip(i).Take(poStrani).ToList())
+            Next
+            Return r
+        End Function
+
+        ''' <summary>Font size (points) at which the widest line fits the width (points) in a monospaced font.</summary>
+        Private Function Velicina(ByVal linije As List(Of String), ByVal sirina As Double) As Double
+            Dim najduza = If(linije.Count = 0, 1, Math.Max(1, linije.Max(Function(l) l.Length)))
+            Return Math.Max(4, Math.Min(9, sirina / (najduza * 0.61)))
+        End Function
+
         Friend Sub UPdf(ByVal linije As List(Of String), ByVal putanja As String)
+            If PdfSharp.Fonts.GlobalFontSettings.FontResolver Is Nothing Then PdfSharp.Fonts.GlobalFontSettings.FontResolver = New Fontovi
+            Dim pdf As New PdfSharp.Pdf.PdfDocument
+            Const Margina As Double = 36
+            Dim najduza = If(linije.Count = 0, 0, linije.Max(Function(l) l.Length))
+            Dim polozeno = najduza > 110
+            Dim sirina = If(polozeno, 842, 595) - 2 * Margina
+            Dim visina = If(polozeno, 595, 842) - 2 * Margina
+            Dim vel = Velicina(linije, sirina)
+            Dim font As New PdfSharp.Drawing.XFont("DejaVu Sans Mono", vel)
+            For Each strana In Strane(linije, CInt(Math.Floor(visina / (vel * 1.25))))
+                Dim list = pdf.AddPage()
+                list.Size = PdfSharp.PageSize.A4
+                If polozeno Then list.Orientation = PdfSharp.PageOrientation.Landscape
+                Using g = PdfSharp.Drawing.XGraphics.FromPdfPage(list)
+                    Dim y = Margina
+                    For Each l In strana
+                        g.DrawString(l, font, PdfSharp.Drawing.XBrushes.Black, Margina, y, PdfSharp.Drawing.XStringFormats.TopLeft)
+                        y += vel * 1.25
+                    Next
+                End Using
+            Next
+            ' The program builds Windows paths (appPath & "\nalog....pdf").
+            pdf.Save(putanja.Replace("\"c, IO.Path.DirectorySeparatorChar))
         End Sub
 
-        Friend Sub Stampaj(ByVal linije As List(Of String), ByVal kopija As Integer, ByVal slozeno As Boolean, ByVal od As Integer, ByVal [do] As Integer)
+        Friend Sub Stampaj(ByVal naziv As String, ByVal linije As List(Of String), ByVal kopija As Integer, ByVal slozeno As Boolean, ByVal od As Integer, ByVal [do] As Integer)
+            Using pd As New System.Drawing.Printing.PrintDocument
+                pd.DocumentName = naziv
+                pd.PrinterSettings.Copies = CShort(Math.Max(1, kopija))
+                pd.PrinterSettings.Collate = slozeno
+                Dim listovi As List(Of List(Of String)) = Nothing
+                Dim font As System.Drawing.Font = Nothing
+                Dim sledeca = 0
+                AddHandler pd.PrintPage,
+                    Sub(s As Object, e As System.Drawing.Printing.PrintPageEventArgs)
+                        If listovi Is Nothing Then
+                            ' Bounds are in hundredths of an inch, font sizes in points.
+                            Dim vel = Velicina(linije, e.MarginBounds.Width * 0.72)
+                            font = New System.Drawing.Font(System.Drawing.FontFamily.GenericMonospace, CSng(vel))
+                            listovi = Strane(linije, CInt(Math.Floor(e.MarginBounds.Height * 0.72 / (vel * 1.25))))
+                            ' Pages startPageN to endPageN; 0, 0 prints all.
+                            If [do] > 0 AndAlso [do] < listovi.Count Then listovi = listovi.Take([do]).ToList()
+                            If od > 0 Then sledeca = Math.Min(od, listovi.Count) - 1
+                        End If
+                        Dim y As Single = e.MarginBounds.Top
+                        For Each l In listovi(sledeca)
+                            e.Graphics.DrawString(l, font, System.Drawing.Brushes.Black, e.MarginBounds.Left, y)
+                            y += CSng(font.SizeInPoints * 1.25 / 0.72)
+                        Next
+                        sledeca += 1
+                        e.HasMorePages = sledeca < listovi.Count
+                    End Sub
+                pd.Print()
+                If font IsNot Nothing Then font.Dispose()
+            End Using
         End Sub
     End Module
+
+    ''' <summary>PDFsharp finds no fonts of its own on Linux: this gives it DejaVu Sans Mono (Debian fonts-dejavu-core).</summary>
+    Friend Class Fontovi
+        Implements PdfSharp.Fonts.IFontResolver
+
+        Public Function ResolveTypeface(ByVal familyName As String, ByVal bold As Boolean, ByVal italic As Boolean) As PdfSharp.Fonts.FontResolverInfo Implements PdfSharp.Fonts.IFontResolver.ResolveTypeface
+            Return New PdfSharp.Fonts.FontResolverInfo(If(bold, "DejaVuSansMono-Bold", "DejaVuSansMono"))
+        End Function
+
+        Public Function GetFont(ByVal faceName As String) As Byte() Implements PdfSharp.Fonts.IFontResolver.GetFont
+            Return IO.File.ReadAllBytes("/usr/share/fonts/truetype/dejavu/" & faceName & ".ttf")
+        End Function
+    End Class
 
 End Namespace
 
