@@ -1,0 +1,3 @@
+Public Class frmDodajPartnera
+    Inherits System.Windows.Forms.Form
+End Class
