@@ -371,10 +371,10 @@ Public Class frmPartneri
     End Sub
 
     Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click
-        System.Diagnostics.Process.Start(appPath & "\DATA\Template\partneriprimer.mdb")
+        WinApi.Shell32.ShellExecute(appPath & "\DATA\Template\partneriprimer.mdb")
     End Sub
     Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
-        System.Diagnostics.Process.Start(appPath & "\DATA\Template\partneriprimer.xls", 3)
+        WinApi.Shell32.ShellExecute(appPath & "\DATA\Template\partneriprimer.xls")
     End Sub
 
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click

@@ -457,7 +457,7 @@ Public Class frmIzvodi
                 dlg.WindowState = FormWindowState.Maximized
                 dlg.Show()
             Else
-                System.Diagnostics.Process.Start(IzlaziPDF, 3)
+                WinApi.Shell32.ShellExecute(IzlaziPDF)
             End If
             ' The form closes only after a successful export. On failure the message is shown and
             ' the form stays open.

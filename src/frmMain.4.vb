@@ -393,7 +393,7 @@ Partial Public Class frmMain
                 PDF_IZVOR = strExportFile
                 '' launch the proccess
 
-                Process.Start(strExportFile, 3)
+                WinApi.Shell32.ShellExecute(strExportFile)
 
             Catch ex As Exception
 

@@ -103,10 +103,10 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            Process.Start(appPath & "\uputstva\dokumentiknjizenja.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\dokumentiknjizenja.pdf")
         Else
             On Error Resume Next
-            Process.Start(appPath & "\uputstva\dokumentiknjizenja.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\dokumentiknjizenja.pdf")
         End If
     End Sub
 
@@ -125,10 +125,10 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            Process.Start(appPath & "\uputstva\podesavanje.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\podesavanje.pdf")
         Else
             On Error Resume Next
-            Process.Start(appPath & "\uputstva\podesavanje.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\podesavanje.pdf")
         End If
     End Sub
 
@@ -147,10 +147,10 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            Process.Start(appPath & "\uputstva\izradasema.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\izradasema.pdf")
         Else
             On Error Resume Next
-            Process.Start(appPath & "\uputstva\izradasema.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\izradasema.pdf")
         End If
     End Sub
 
@@ -169,10 +169,10 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            Process.Start(appPath & "\uputstva\automatskoknjizenje.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\automatskoknjizenje.pdf")
         Else
             On Error Resume Next
-            Process.Start(appPath & "\uputstva\automatskoknjizenje.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\automatskoknjizenje.pdf")
         End If
     End Sub
 
@@ -191,10 +191,10 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            Process.Start(appPath & "\uputstva\rucnoknjizenjetab.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\rucnoknjizenjetab.pdf")
         Else
             On Error Resume Next
-            Process.Start(appPath & "\uputstva\rucnoknjizenjetab.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\rucnoknjizenjetab.pdf")
         End If
     End Sub
 
@@ -213,10 +213,10 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            Process.Start(appPath & "\uputstva\rucnoknjizenjeprozor.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\rucnoknjizenjeprozor.pdf")
         Else
             On Error Resume Next
-            Process.Start(appPath & "\uputstva\rucnoknjizenjeprozor.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\rucnoknjizenjeprozor.pdf")
         End If
     End Sub
 
@@ -235,10 +235,10 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            Process.Start(appPath & "\uputstva\dokumenti.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\dokumenti.pdf")
         Else
             On Error Resume Next
-            Process.Start(appPath & "\uputstva\dokumenti.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\dokumenti.pdf")
         End If
     End Sub
 
@@ -257,10 +257,10 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            Process.Start(appPath & "\uputstva\naprednostampanje.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\naprednostampanje.pdf")
         Else
             On Error Resume Next
-            Process.Start(appPath & "\uputstva\naprednostampanje.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\naprednostampanje.pdf")
         End If
     End Sub
 
@@ -279,10 +279,10 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            Process.Start(appPath & "\uputstva\ispravkegesaka.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\ispravkegesaka.pdf")
         Else
             On Error Resume Next
-            Process.Start(appPath & "\uputstva\ispravkegesaka.pdf", 3)
+            WinApi.Shell32.ShellExecute(appPath & "\uputstva\ispravkegesaka.pdf")
         End If
     End Sub
 

@@ -1494,7 +1494,7 @@ Public Class frmSP
                 fAcro.WindowState = FormWindowState.Maximized
                 fAcro.Show()
             Else
-                Process.Start(pdfFile, 3)
+                WinApi.Shell32.ShellExecute(pdfFile)
             End If
             Me.Close()
 

@@ -169,7 +169,7 @@ Public Class frmSaldaPart
                 pdfForm.WindowState = FormWindowState.Maximized
                 pdfForm.Show()
             Else
-                System.Diagnostics.Process.Start(Path, 3)
+                WinApi.Shell32.ShellExecute(Path)
             End If
         Catch ex As Exception
             MsgBox(ex.ToString)
