@@ -184,7 +184,7 @@ Partial Public Class frmKnjizenje
         Baza.Close()
     End Sub
 
-    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs) Handles ToolStripButton10.Click
+    Sub ToolStripButton10_Click(sender As Object, e As EventArgs) Handles ToolStripButton10.Click
         Me.Close()
     End Sub
 

@@ -666,4 +666,85 @@ PreskociC2:
         Combo2.DroppedDown = False
     End Sub
 
+    Private Sub Combo1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles Combo1.SelectedIndexChanged
+        PromjenaIndexaComba = 1
+
+    End Sub
+
+    Private Sub Combo3_GotFocus(sender As Object, e As System.EventArgs) Handles Combo3.GotFocus
+
+        PanFocus.Left = Combo3.Left - 3
+        PanFocus.Top = Combo3.Top - 3
+        PanFocus.Visible = True
+        LabelSG1.Visible = False
+        LabelSG2.Visible = False
+        LabelSG3.Visible = False
+        Combo1.SelectedIndex = 0
+        Combo2.SelectedIndex = 0
+        If OTVARANJE_KOMBA = 1 Then
+            Combo3.DroppedDown = True
+        End If
+
+    End Sub
+
+    Private Sub Combo3_LostFocus(sender As Object, e As System.EventArgs) Handles Combo3.LostFocus
+        PanFocus.Visible = False
+        If Combo3.Text = "KORISNIČKI OPIS KNJIŽENJA" Then
+            ' The other documents' typed description is type "299", as on bank statement lines.
+            TIPDOK = "299"
+            GoTo PreskociC3
+        End If
+
+        If Combo3.SelectedIndex <> 0 Then
+            TIPDOK = TipDokRG2(Combo3.SelectedIndex)
+            DOKVRSTA = OpisRG2(Combo3.SelectedIndex)
+            OpisRUCNO = Combo3.Text
+        Else
+            TIPDOK = ""
+        End If
+        If TextBox6.Text = "" Then
+            TextBox6.Text = OpisRUCNO
+        End If
+PreskociC3:
+
+        GrupaDOK = 2
+
+        LabelSG3.Text = Combo3.Text
+        If OZNAKA_GRUPE = 1 Then
+            LabelSG3.Visible = True
+        End If
+
+        Combo3.DroppedDown = False
+    End Sub
+
+    ''' <summary>
+    ''' The scheme-based document type chosen in ComboA1-3 (group 0, 1 or 2): TipDokAG/OpisAG are
+    ''' filled in step with the three lists by LoadVrstaDokAUTO.
+    ''' </summary>
+    Private Sub ComboA_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles ComboA1.SelectedIndexChanged, ComboA2.SelectedIndexChanged, ComboA3.SelectedIndexChanged
+        Dim Kombo As ComboBox = sender
+        If Kombo.SelectedIndex < 1 Then Exit Sub
+        If Kombo Is ComboA1 Then GrupaDOK = 0 : TIPDOK = TipDokAG0(Kombo.SelectedIndex) : DOKVRSTA = OpisAG0(Kombo.SelectedIndex) : LabelAK1.Text = Kombo.Text : LabelAK1.Visible = (OZNAKA_GRUPE = 1)
+        If Kombo Is ComboA2 Then GrupaDOK = 1 : TIPDOK = TipDokAG1(Kombo.SelectedIndex) : DOKVRSTA = OpisAG1(Kombo.SelectedIndex) : LabelAK2.Text = Kombo.Text : LabelAK2.Visible = (OZNAKA_GRUPE = 1)
+        If Kombo Is ComboA3 Then GrupaDOK = 2 : TIPDOK = TipDokAG2(Kombo.SelectedIndex) : DOKVRSTA = OpisAG2(Kombo.SelectedIndex) : LabelAK3.Text = Kombo.Text : LabelAK3.Visible = (OZNAKA_GRUPE = 1)
+        OpisAUTO = Kombo.Text
+        If TextBox6.Text = "" Then TextBox6.Text = OpisAUTO
+    End Sub
+
+    Private Sub Button22_Click(sender As Object, e As System.EventArgs) Handles Button22.Click
+        ' frmDokumenti edits the document types; closing it reloads the lists here (IZ_KNJIZENJA).
+        frmDokumenti.Show(Me)
+    End Sub
+
+    Private Sub CheckPomoc_CheckedChanged(sender As Object, e As System.EventArgs) Handles CheckPomoc.CheckedChanged
+        ' "Kontiraj tabelu" for this session: LoadKontoPr fills DataGridView4 from the account order.
+        If CheckPomoc.Checked Then KONTIRANJE = 1 Else KONTIRANJE = 0
+    End Sub
+
+    Private Sub Timer1_Tick(sender As Object, e As System.EventArgs) Handles Timer1.Tick
+        ' Started after lines were written to the working copy: the grid is read again.
+        Timer1.Enabled = False
+        Datagrid2REFRESH()
+    End Sub
+
 End Class

@@ -251,9 +251,7 @@ DataGridPart.RowHeaderMouseClick
 
         dbs = db.OpenDatabase(appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb")
 
-        ' Ids come from the rows selected in DataGridView1, while DataGridView2 is the grid
-        ' refreshed afterwards.
-        For Each redod In DataGridView1.SelectedRows
+        For Each redod In DataGridView2.SelectedRows
             i = redod.Cells(0).Value
             dbs.Execute("delete * from dnevnik where id = " & i)
         Next

@@ -233,15 +233,129 @@ Partial Public Class frmKnjizenje
 
     End Sub
 
-    Private Sub KnjizenjePrivremeno(ByVal Ukupno As Decimal, ByVal Roba As Decimal, ByVal PDV As Decimal, ByVal Nabavna As Decimal, ByVal Prodajna As Decimal, ByVal RazlikaUCijeni As Decimal, ByVal PDVProdaje As Decimal, ByVal PDVPovrat As Decimal, ByVal Usluge As Decimal, ByVal Troskovi As Decimal)
+    ''' <summary>
+    ''' Writes the document typed in Panel1 into the voucher (TMP dnevnik) by the posting scheme of its
+    ''' type: one line per scheme row, its debit and credit taken from the amount each row names
+    ''' (sema.iznosd / sema.iznosp), then one line per account of the other costs in DataGridView1.
+    ''' The type is the one chosen in ComboA1-3 (TIPDOK); lines whose two amounts are 0 are left out.
+    ''' </summary>
+    Private Sub KnjizenjePrivremeno(ByVal IznosSaPDV As Decimal, ByVal RazlikaUCijeni As Decimal, ByVal IznosPDV As Decimal, ByVal ProdajnaBezPDV As Decimal, ByVal ProdajnaSaPDV As Decimal, ByVal UkalkulisaniPDV As Decimal, ByVal PDVKojiSeMozeOdbiti As Decimal, ByVal PDVKojiSeNeMozeOdbiti As Decimal, ByVal OstaliIznos As Decimal, ByVal ZavisniTroskovi As Decimal)
+        BROJ_DOK = TextBox10.Text
+
+        Dim DBE As New DAO.DBEngine
+        Dim DBSema As DAO.Database = DBE.OpenDatabase(PUTANJA_SEME_KNIZENJA)
+        Dim Upit As DAO.QueryDef = DBSema.CreateQueryDef("", "PARAMETERS pDokument Text, pVrstaPJ Text, pDrzava Text, pEntitet Text; SELECT * FROM sema WHERE dokument = pDokument AND vrstapj = pVrstaPJ AND drzava = pDrzava AND entitet = pEntitet ORDER BY id")
+        Upit.Parameters("pDokument").Value = TIPDOK
+        Upit.Parameters("pVrstaPJ").Value = PJ_TIP
+        Upit.Parameters("pDrzava").Value = FIRMA_DRZAVA
+        Upit.Parameters("pEntitet").Value = FIRMA_ENTITET
+        Dim RsSema As DAO.Recordset = Upit.OpenRecordset()
+        Dim DBTmp As DAO.Database = DBE.OpenDatabase(appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb")
+        Dim Rs As DAO.Recordset = DBTmp.OpenRecordset("dnevnik")
+
+        ' The amount a scheme row names, by the texts frmSema offers for iznosd and iznosp.
+        Dim Iznos = Function(Naziv As String) As Decimal
+                        Select Case UCase(Trim(Naziv & ""))
+                            Case "IZNOS BEZ PDV SA FAKTURE" : Return IznosSaPDV - IznosPDV - OstaliIznos
+                            Case "IZNOS PDV SA FAKTURE" : Return IznosPDV
+                            Case "IZNOS SA PDV SA FAKTURE" : Return IznosSaPDV
+                            Case "PRODAJNA VR BEZ PDV SA KALKULACIJE" : Return ProdajnaBezPDV
+                            Case "PRODAJNA VR SA PDV SA KALKULACIJE" : Return ProdajnaSaPDV
+                            Case "RAZLIKA U CIJENI SA KALKULACIJE" : Return RazlikaUCijeni
+                            Case "UKALKULISANI PDV U KALKULACIJI" : Return UkalkulisaniPDV
+                            Case "ZAVISNI TROSKOVI SA KALKULACIJE" : Return ZavisniTroskovi
+                        End Select
+                        Return 0
+                    End Function
+        Dim Stavka = Sub(Konto As String, Duguje As Decimal, Potrazuje As Decimal, NazivDok As String)
+                         If Duguje = 0 And Potrazuje = 0 Then Exit Sub
+                         ' A foreign partner's account is the import/export one, as in LoadKontoPr.
+                         If PARTNER_TIP = "5 - Firma stranac" Then
+                             If Konto = KONTO_KUPCI Then Konto = KONTO_KUPCI_IZVOZ
+                             If Konto = KONTO_DOBAVLJACI Then Konto = KONTO_DOBAVLJACI_UVOZ
+                         End If
+                         Dim Partnerski As Boolean = (Konto = KONTO_KUPCI Or Konto = KONTO_KUPCI_BD Or Konto = KONTO_KUPCI_FBIH Or Konto = KONTO_KUPCI_IZVOZ Or Konto = KONTO_DOBAVLJACI Or Konto = KONTO_DOBAVLJACI_BD Or Konto = KONTO_DOBAVLJACI_FBIH Or Konto = KONTO_DOBAVLJACI_UVOZ)
+                         Rs.AddNew()
+                         For i As Integer = 1 To Rs.Fields.Count - 1
+                             Rs.Fields(i).Value = 0
+                         Next
+                         Rs.Fields(1).Value = "U PRIPREMI"
+                         Rs.Fields(2).Value = FIRMA_SIFRA
+                         Rs.Fields(3).Value = PJ_SIFRA
+                         Rs.Fields(4).Value = POSLOVNA_GODINA
+                         Rs.Fields(5).Value = TIPDOK
+                         Rs.Fields(6).Value = BROJ_DOK
+                         Rs.Fields(7).Value = If(Partnerski, TIP_DOK_UINO & "", "")
+                         Rs.Fields(8).Value = PARTNER_SIFRA
+                         ' The partner line carries the partner and the VAT of the KUF/KIF book.
+                         If Partnerski Then
+                             Rs.Fields(9).Value = PARTNER_NAZIV
+                             Rs.Fields(10).Value = PARTNER_ENTITET
+                             Rs.Fields(11).Value = PARTNER_MJESTO
+                             Rs.Fields(12).Value = PARTNER_JIB
+                             Rs.Fields(13).Value = PARTNER_PDV
+                             Rs.Fields(14).Value = PARTNER_TIP
+                             Rs.Fields(22).Value = PDVKojiSeMozeOdbiti
+                             Rs.Fields(23).Value = PDVKojiSeNeMozeOdbiti
+                         Else
+                             Rs.Fields(11).Value = ""
+                         End If
+                         Rs.Fields(15).Value = DATUM_PRIJEMA
+                         Rs.Fields(16).Value = DATUM_DOKUMENTA
+                         Rs.Fields(17).Value = DATUM_PRIJEMA
+                         Rs.Fields(18).Value = Konto
+                         Rs.Fields(19).Value = Duguje
+                         Rs.Fields(20).Value = Potrazuje
+                         Rs.Fields(21).Value = Duguje - Potrazuje
+                         Rs.Fields(25).Value = If(NazivDok & "" <> "", NazivDok, DOKVRSTA)
+                         Rs.Fields(26).Value = NazivKonta(Konto)
+                         Rs.Fields(27).Value = ""
+                         Rs.Fields(28).Value = ""
+                         Rs.Fields("epdvporeski").Value = Poreski
+                         Rs.Update()
+                     End Sub
+
+        Do Until RsSema.EOF
+            ' A scheme row may name another account for the partner's entity.
+            Dim Konto As String = RsSema.Fields("konto").Value & ""
+            If PARTNER_ENTITET = "Brcko Distrikt" And RsSema.Fields("KONTOBD").Value & "" <> "" Then Konto = RsSema.Fields("KONTOBD").Value
+            If PARTNER_ENTITET = "Federacija BIH" And RsSema.Fields("KONTOFB").Value & "" <> "" Then Konto = RsSema.Fields("KONTOFB").Value
+            If PARTNER_ENTITET = "Republika Srpska" And RsSema.Fields("KONTORS").Value & "" <> "" Then Konto = RsSema.Fields("KONTORS").Value
+            Stavka(Konto, Iznos(RsSema.Fields("iznosd").Value & ""), Iznos(RsSema.Fields("iznosp").Value & ""), RsSema.Fields("nazivdok").Value & "")
+            RsSema.MoveNext()
+        Loop
+        ' The other costs: account, debit and credit typed in DataGridView1 after TextBox12.
+        For Each Red As DataGridViewRow In DataGridView1.Rows
+            If Red.Cells(0).Value & "" <> "" Then Stavka(Red.Cells(0).Value, Val(Red.Cells(1).Value & ""), Val(Red.Cells(2).Value & ""), "")
+        Next
+
+        DBSema.Close()
+        DBTmp.Close()
+        KnjizenjeZavrseno = 1
     End Sub
 
+    ''' <summary>
+    ''' 1 when the text of a masked date box is a date, otherwise 0 after telling the user.
+    ''' </summary>
     Private Function ProvjeriDatum(ByVal Datum As String) As Integer
         If IsDate(Datum) Then Return 1
+        MsgBox("Neispravan datum: " & Datum, vbExclamation)
         Return 0
     End Function
 
+    ''' <summary>
+    ''' Enter in DataGridView4 moves to the next visible column of the row, and from the last one to
+    ''' the account of the next row.
+    ''' </summary>
     Private Sub SelektujSledecuKolonu()
+        Dim Red As Integer = DataGridView4.CurrentCell.RowIndex
+        For Kol As Integer = DataGridView4.CurrentCell.ColumnIndex + 1 To DataGridView4.Columns.Count - 1
+            If DataGridView4.Columns(Kol).Visible Then
+                DataGridView4.CurrentCell = DataGridView4.Rows(Red).Cells(Kol)
+                Exit Sub
+            End If
+        Next
+        If Red + 1 < DataGridView4.Rows.Count Then DataGridView4.CurrentCell = DataGridView4.Rows(Red + 1).Cells(0)
     End Sub
 
 End Class

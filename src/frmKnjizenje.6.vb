@@ -52,7 +52,7 @@ Partial Public Class frmKnjizenje
         If RadioButton3.Checked = True Then GroupBox8.Visible = True Else GroupBox8.Visible = False
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim msg As Integer
         ' The confirmation is asked only while the status label reads "U PRIPREMI"; in any other
         ' state the journal is cleared without asking.

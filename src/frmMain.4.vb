@@ -239,6 +239,14 @@ Partial Public Class frmMain
         frmKnjizenje.Button3_Click(Nothing, Nothing)
     End Sub
 
+    Private Sub IzbrisiToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IzbrisiToolStripMenuItem.Click
+        frmKnjizenje.Button5_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub ZatvotiKnjizenjeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZatvotiKnjizenjeToolStripMenuItem.Click
+        frmKnjizenje.ToolStripButton10_Click(Nothing, Nothing)
+    End Sub
+
     Private Sub SemaKnjizenjaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SemaKnjizenjaToolStripMenuItem.Click
 
         ' With SEMA_MDI a new child window opens on every call. Otherwise the single default
