@@ -7,7 +7,7 @@
 ' - deletefilewithext.php deletes the files with that extension in its folder (the FTP folder,
 '   relative to the served folder) and answers "1".
 ' Usage: quaviria-server <port> [folder (default: current)] [version (default: 0)]
-Module Server
+Public Module Server
     Private root As String
     Private version As String
 

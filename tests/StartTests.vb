@@ -1,0 +1,189 @@
+''' <summary>
+''' The start: the licence check, the settings behind it, the settings window, login, password
+''' change, the profile-string rules every setting rests on, and a manual from the update site.
+''' </summary>
+Public Class StartTests
+    Private Shared ReadOnly Forms As Object = Global.quaviria.My.MyProject.Forms
+
+    Private Shared Function NewFolder() As String
+        Dim f = IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-start-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(f)
+        Return f
+    End Function
+
+    ' The server stand-in, in this process, on the port given or a free one.
+    Private Shared Function StartServer(folder As String, Optional port As Integer = 0) As Integer
+        If port = 0 Then
+            Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            l.Start() : port = CType(l.LocalEndpoint, Net.IPEndPoint).Port : l.Stop()
+        End If
+        Dim t As New Threading.Thread(Sub()
+                                          Try
+                                              QuaviriaServer.Server.Main({port.ToString(), folder})
+                                          Catch ex As Exception ' the port is taken: a server already answers there
+                                          End Try
+                                      End Sub) With {.IsBackground = True}
+        t.Start()
+        Threading.Thread.Sleep(500)
+        Return port
+    End Function
+
+    ' The program's shipped files, built next to the tests.
+    Private Shared ReadOnly Shipped As String = AppDomain.CurrentDomain.BaseDirectory
+
+    ' The program's folder is Application.StartupPath, under the test host the host's own folder: the
+    ' start routine finds the shipped quaviria.ini and quaviria.mdb laid there (taken away after) and
+    ' the update site that ini names.
+    Private Shared Sub InProgramFolder(body As Action)
+        Dim laid As New List(Of String)
+        For Each name In {"quaviria.ini", "quaviria.mdb", "version.txt"}
+            Dim target = IO.Path.Combine(Application.StartupPath, name)
+            If Not IO.File.Exists(target) Then laid.Add(target)
+            If Not IO.File.Exists(target) And name <> "version.txt" Then IO.File.Copy(IO.Path.Combine(Shipped, name), target)
+        Next
+        Dim url = New IniFile(IO.Path.Combine(Shipped, "quaviria.ini")).GetINISetting("PGM", "URLUpdate")
+        StartServer(NewFolder(), CInt(url.Split(":"c)(1)))
+        Try
+            Ui.Run(body)
+        Finally
+            For Each f In laid
+                IO.File.Delete(f)
+            Next
+        End Try
+    End Sub
+
+    ' A data folder with the shipped quaviria.mdb, holding user ana / tajna added through Alati › Dodaj korisnika.
+    Private Shared Function FolderWithUser() As String
+        Dim f = NewFolder()
+        IO.File.Copy(IO.Path.Combine(Shipped, "quaviria.mdb"), IO.Path.Combine(f, "quaviria.mdb"))
+        appPath = f
+        Dim d = New frmDodajKorisnika
+        d.Show()
+        d.TextBox1.Text = "Ana Anić" : d.TextBox2.Text = "ana" : d.TextBox3.Text = "tajna" : d.ComboBox1.SelectedIndex = 0
+        d.Button1.PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub StartStopsAtTheLicenceCheckWithTheRegistrationWindowShowingTheKey()
+        InProgramFolder(Sub()
+                            PATH_GLAVNA_BAZA = "" : PROGRAM_VISEPUTA = 0
+                            Dim main As frmMain = Forms.frmMain
+                            main.Show()
+                            Application.DoEvents()
+                            Dim reg As frmREG = Forms.frmREG
+                            Assert.True(reg.Visible)
+                            Assert.Equal(COMPUTER_NAME, reg.TextBox4.Text)
+                            Assert.Contains(Environment.MachineName, reg.TextBox4.Text)
+                            ' Nothing behind the check was loaded, and the waiting window is gone.
+                            Assert.Equal("", PATH_GLAVNA_BAZA)
+                            Assert.Equal(0, main.ComboBox2.Items.Count)
+                            Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(f) TypeOf f Is frmCekanje)
+                        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsWindowOpensAtItsGroupAndWritesTheKeys()
+        Dim folder = NewFolder()
+        InProgramFolder(Sub()
+                            appPath = folder : SELEKTNODE = 2
+                            Dim f As frmPodesavanje1 = Forms.frmPodesavanje1
+                            f.Show()
+                            Assert.Equal("Konta", f.TreeView1.SelectedNode.Text)
+                            Assert.True(f.Controls.Find("KONTO_KUPCI", True)(0).Visible)
+                            f.Controls.Find("KONTO_KUPCI", True)(0).Text = "2110"
+                            f.Controls.Find("STOPA_PDV", True)(0).Text = " 17 "
+                            f.Button1.PerformClick()
+                        End Sub)
+        Dim ini As New IniFile(folder & "\quaviria.ini")
+        Assert.Equal("2110", ini.GetINISetting("KONTA", "KONTO_KUPCI"))
+        Assert.Equal("17", ini.GetINISetting("STOPE", "STOPA_PDV"))
+        Assert.DoesNotContain("KONTO_BLAGAJNA", IO.File.ReadAllText(folder & "\quaviria.ini"))
+    End Sub
+
+    <Fact>
+    Public Sub LoginAcceptsAStoredUserAndRefusesAWrongPassword()
+        Ui.Run(Sub()
+                   FolderWithUser()
+                   Prijavljen = ""
+                   Dim w As frmWelcome = Forms.frmWelcome
+                   w.Show()
+                   w.TextBox1.Text = "ana" : w.TextBox2.Text = "Tajna"
+                   w.Button1.PerformClick()
+                   Assert.Equal("", Prijavljen)
+                   Assert.Contains(Ui.Seen, Function(s) s.Contains("Pogrešno"))
+                   w.TextBox2.Text = "tajna"
+                   w.Button1.PerformClick()
+                   Assert.Equal("ana", Prijavljen)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PasswordChangeNeedsTheOldPasswordAndStoresTheNewOne()
+        Ui.Run(Sub()
+                   FolderWithUser()
+                   Prijavljen = "ana"
+                   Dim main As frmMain = Forms.frmMain
+                   main.PromijeniSifruToolStripMenuItem.PerformClick()
+                   Dim p As frmPromjenaLozinke = Forms.frmPromjenaLozinke
+                   Assert.Equal("ana", p.TextBox1.Text)
+                   p.TextBox2.Text = "kriva" : p.TextBox3.Text = "nova" : p.TextBox4.Text = "nova"
+                   p.Button1.PerformClick()
+                   Assert.Contains(Ui.Seen, Function(s) s.Contains("stara lozinka"))
+                   p.TextBox2.Text = "tajna"
+                   p.Button1.PerformClick()
+                   Prijavljen = ""
+                   Dim w As frmWelcome = Forms.frmWelcome
+                   w.Show()
+                   w.TextBox1.Text = "ana" : w.TextBox2.Text = "nova"
+                   w.Button1.PerformClick()
+                   Assert.Equal("ana", Prijavljen)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ProfileStringsFollowWindowsRules()
+        Dim path = NewFolder() & "\quaviria.ini"
+        Dim ini As New IniFile(path)
+        Assert.Equal("", ini.GetINISetting("PGM", "URLUpdate"))
+        ini.PutINISetting("Baze", "Putanja", "c:\data")
+        Assert.True(IO.File.Exists(path))
+        Assert.Equal("c:\data", ini.GetINISetting(" BAZE ", "putanja "))
+        IO.File.AppendAllText(path, "[Druga]" & vbCrLf & "  Kljuc  =  ""a b""  " & vbCrLf)
+        Assert.Equal("a b", ini.GetINISetting("druga", "KLJUC"))
+        ini.PutINISetting("BAZE", "PUTANJA", New String("x"c, 300))
+        Assert.Equal(New String("x"c, 254), ini.GetINISetting("Baze", "Putanja"))
+        ini.PutINISetting("baze", "putanja", Nothing)
+        Assert.Equal("", ini.GetINISetting("Baze", "Putanja"))
+        ini.PutINISetting("DRUGA", Nothing, Nothing)
+        Assert.Equal("", ini.GetINISetting("Druga", "Kljuc"))
+        Assert.DoesNotContain("Druga", IO.File.ReadAllText(path))
+        Assert.Contains("[Baze]", IO.File.ReadAllText(path))
+    End Sub
+
+    <Fact>
+    Public Sub HelpManualDownloadsFromTheUpdateSiteAndOpensInTheViewer()
+        Dim site = NewFolder()
+        IO.Directory.CreateDirectory(site & "/uputstva")
+        IO.File.WriteAllText(site & "/uputstva/podesavanje.pdf", "%PDF-1.4 uputstvo")
+        Dim port = StartServer(site)
+        ' xdg-open as the desktop's viewer: it notes the document it is given.
+        Dim viewer = NewFolder()
+        IO.File.WriteAllText(viewer & "/xdg-open", "#!/bin/sh" & vbLf & "echo ""$1"" > " & viewer & "/opened" & vbLf)
+        Process.Start("chmod", "+x " & viewer & "/xdg-open").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", viewer & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Dim app = NewFolder()
+        IO.Directory.CreateDirectory(app & "/uputstva")
+        Ui.Run(Sub()
+                   appPath = app : URLUpdate = "127.0.0.1:" & port
+                   Dim main As frmMain = Forms.frmMain
+                   main.PodesavanjeProgramaIUnosenjeFirmiToolStripMenuItem.PerformClick()
+               End Sub)
+        Assert.Equal("%PDF-1.4 uputstvo", IO.File.ReadAllText(app & "/uputstva/podesavanje.pdf"))
+        For i = 1 To 50
+            If IO.File.Exists(viewer & "/opened") Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal(app & "/uputstva/podesavanje.pdf", IO.File.ReadAllText(viewer & "/opened").Trim())
+    End Sub
+End Class
