@@ -126,7 +126,7 @@ Public Class frmStavkaBlagajne
             Dim db As DAO.Database = dbe.OpenDatabase(baza)
             Dim qd As DAO.QueryDef = db.CreateQueryDef("", "PARAMETERS pVrsta Long, pTip Text ( 255 ); select tem2 from dnevnikblagajne where tipdok <> '000' and vrsta = pVrsta and left(tipdok,1) = pTip order by val(tem2) desc")
             qd.Parameters("pVrsta").Value = BLAGAJNAD
-            qd.Parameters("pTip").Value = Left(TipD, 1)
+            qd.Parameters("pTip").Value = Strings.Left(TipD, 1)
             Dim rs As DAO.Recordset = qd.OpenRecordset()
             If Not rs.EOF Then
                 If Val(rs.Fields(0).Value & "") > 0 Then
@@ -151,8 +151,8 @@ Public Class frmStavkaBlagajne
         ' With BLAGAJNA_PDV = 1 a receipt's amount proposes its PDV at the set rate (of the gross).
         If BLAGAJNA_PDV <> 1 Or Not RadioButton1.Checked Then Exit Sub
         If e.ColumnIndex < 1 Or e.ColumnIndex > 3 Then Exit Sub
-        Dim iznos As Decimal = Iznos(e.RowIndex, e.ColumnIndex)
-        DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex + 3).Value = Format(iznos * PR_STOPA_PDV / 100, "0.00")
+        Dim ukupno As Decimal = Iznos(e.RowIndex, e.ColumnIndex)
+        DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex + 3).Value = Format(ukupno * PR_STOPA_PDV / 100, "0.00")
     End Sub
 
     Private Function Iznos(r As Integer, c As Integer) As Decimal
