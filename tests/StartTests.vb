@@ -3,7 +3,12 @@
 ''' change, the profile-string rules every setting rests on, and a manual from the update site.
 ''' </summary>
 Public Class StartTests
-    Private Shared ReadOnly Forms As Object = Global.quaviria.My.MyProject.Forms
+    ' The program's default form instances, which are kept per thread: read on the UI thread.
+    Private Shared ReadOnly Property Forms As Object
+        Get
+            Return Global.quaviria.My.MyProject.Forms
+        End Get
+    End Property
 
     Private Shared Function NewFolder() As String
         Dim f = IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-start-" & Guid.NewGuid().ToString("N"))
@@ -80,6 +85,23 @@ Public Class StartTests
                             Assert.Equal(0, main.ComboBox2.Items.Count)
                             Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(f) TypeOf f Is frmCekanje)
                         End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RegistrationIsRefusedAndTheMachineKeyStaysUnwritten()
+        Dim folder = NewFolder()
+        Dim port = StartServer(NewFolder())
+        Ui.Run(Sub()
+                   appPath = folder : URLRegistracija = "http://127.0.0.1:" & port : COMPUTER_NAME = "racunar_kljuc"
+                   Dim reg As frmREG = Forms.frmREG
+                   reg.Show()
+                   reg.TextBox1.Text = "Firma d.o.o." : reg.TextBox2.Text = "4200000000001" : reg.TextBox3.Text = "firma@example.org"
+                   reg.Button2.PerformClick()
+                   Assert.Contains(Ui.Seen, Function(s) s.Contains("nije odobrena"))
+               End Sub)
+        Dim ini As New IniFile(folder & "\quaviria.ini")
+        Assert.Equal("4200000000001", ini.GetINISetting("FIRMA", "JIB"))
+        Assert.Equal("", ini.GetINISetting("FIRMA", "COMPUTER"))
     End Sub
 
     <Fact>
