@@ -1,0 +1,82 @@
+''' <summary>
+''' The shared test fixture: a fresh data folder built from the shipped templates, with one company,
+''' one business unit and the current year, its quaviria.ini read through the program's LOADSETTINGS
+''' (the part of the start behind the licence check), and the company, unit and year chosen as the main
+''' window's lists choose them. Call NewData on the UI thread (inside Ui.Run).
+''' </summary>
+Public Module TestData
+    Public Const FirmaJib As String = "4400000000001"
+    Public Const FirmaNaziv As String = "Test d.o.o."
+    Public Const PjJib As String = "4400000000002"
+    Public Const PjNaziv As String = "Prodavnica 1"
+    Public ReadOnly Godina As String = Format(Now, "yyyy")
+
+    ' Where the build lays the program's shipped files next to the tests.
+    Private ReadOnly Shipped As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
+
+    ''' <summary>The folder (appPath) of a new data set; the company's files are under FIRMA_PATH.</summary>
+    Public Function NewData() As String
+        Dim root = IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-data-" & Guid.NewGuid().ToString("N"))
+        For Each f In {"quaviria.mdb", "DATA/firme.mdb"}.Concat(IO.Directory.GetFiles(Shipped & "template").Concat(IO.Directory.GetFiles(Shipped & "DATA/Template")).Select(Function(x) x.Substring(Shipped.Length)))
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(IO.Path.Combine(root, f)))
+            IO.File.Copy(IO.Path.Combine(Shipped, f), IO.Path.Combine(root, f))
+        Next
+        Dim data = IO.Path.Combine(root, "DATA")
+        Dim firma = IO.Path.Combine(data, FirmaJib)
+
+        ' The company's files as frmFirma copies them for a new company of the Republika Srpska.
+        IO.Directory.CreateDirectory(IO.Path.Combine(firma, Godina))
+        For Each c In {"knjizenja", "partneri", "kontniplanrs|kontniplan"}
+            IO.File.Copy(IO.Path.Combine(data, "Template", c.Split("|"c)(0) & ".mdb"), IO.Path.Combine(firma, Godina, c.Split("|"c).Last() & ".mdb"))
+        Next
+        IO.File.Copy(IO.Path.Combine(data, "Template", "seme.mdb"), IO.Path.Combine(firma, "seme.mdb"))
+
+        Dim db = New DAO.DBEngine().OpenDatabase(IO.Path.Combine(data, "firme.mdb"))
+        Dim rs = db.OpenRecordset("firme")
+        rs.AddNew()
+        Dim values As Object() = {FirmaJib, "400000000001", FirmaNaziv, "Glavna 1", "Banja Luka", "Bosna i Hercegovina", "Republika Srpska",
+            "", "", "", "", "", "051000000", "test@example.com", "", "Privredna organizacija", "Veleprodaja",
+            IO.Path.Combine(firma, "seme.mdb"), firma, "", "", "", ""}
+        For i = 0 To values.Length - 1
+            rs.Fields(i + 1).Value = values(i)
+        Next
+        rs.Fields("webslanje").Value = 0
+        rs.Fields("datumpocetka").Value = "01.01." & Godina
+        rs.Update()
+        rs = db.OpenRecordset("poslovnejedinice")
+        rs.AddNew()
+        values = {FirmaJib, PjJib, PjNaziv, "Glavna 1", "Banja Luka", "Republika Srpska", "", "Veleprodaja", "1", "", 0, "", 0, 0, "", "", "", "", "", ""}
+        For i = 0 To values.Length - 1
+            rs.Fields(i + 1).Value = values(i)
+        Next
+        rs.Update()
+        db.Close()
+
+        IO.File.WriteAllText(IO.Path.Combine(root, "quaviria.ini"), String.Join(vbCrLf, {
+            "[BAZE]", "PATH_GLAVNA_BAZA=" & IO.Path.Combine(data, "firme.mdb"), "SERVER_PUTANJA=" & root, "FASCIKA_TMP=" & root,
+            "DIR_TEMPLATE_BAZA=" & IO.Path.Combine(data, "Template"), "DIR_DATA_FOLDER=" & data,
+            "[STOPE]", "KURSEUR=1.95583", "STOPA_PDV=17", "PR_STOPA_PDV=14.5299", "STOPA_PAUSAL=5",
+            "[NACINRADA]", "IZNOSI_KALK=0", "TRI_KOMBA=0", "ACROBAT_PREGLED=0", "ORAZAC_KNJ_UPRE_NAL=0", "GASENJE_PROZORA_KARTICE=0",
+            "GASENJE_PROZORA_BILANSA=0", "SEMA_MDI=0", "PROGRAM_VISEPUTA=1", "ZAJEDNICKAKNJIZENJA=0", "POSTAVI_NA_PRETODNU_PG=0", "OTVORI_NALOG=0",
+            "[KONTA]", "KONTO_BLAGAJNA=2430", "KONTO_BLAGAJNA_SV=2430", "KONTO_PRELAZNI=2490", "KONTO_PRELAZNI_SV=2490",
+            "KONTO_DOBAVLJACI=4320", "KONTO_DOBAVLJACI_FBIH=4330", "KONTO_DOBAVLJACI_BD=4340", "KONTO_DOBAVLJACI_UVOZ=4350",
+            "KONTO_KUPCI=2010", "KONTO_KUPCI_FBIH=2020", "KONTO_KUPCI_BD=2030", "KONTO_KUPCI_IZVOZ=2040",
+            "KONTO_PDV_ULAZNI=2700", "KONTO_PDV_IZLAZNI=4700", "KONTO_PDV_IZLAZNI_GOT=4710", "KONTO_PDV_IZLAZNI_FLICA=4720",
+            "[ACROBAT]", "ACROBAT_OBAVESTENJE=0", ""}))
+
+        appPath = root
+        LOADSETTINGS()
+
+        ' The company, unit and year as the main window's ComboBox2, ComboBox3 and ComboBox1 set them.
+        FIRMA_SIFRA = FirmaJib : FIRMA_AKTIVNA_SIFRA = FirmaJib : FIRMA_JIB = FirmaJib : FIRMA_NAZIV = FirmaNaziv
+        FIRMA_PDV = "400000000001" : FIRMA_PDV_OBVEZNIK = 1 : FIRMA_IMA_PJ = 1
+        FIRMA_ADRESA = "Glavna 1" : FIRMA_MJESTO = "Banja Luka" : FIRMA_DRZAVA = "Bosna i Hercegovina" : FIRMA_ENTITET = "Republika Srpska"
+        FIRMA_TIP = "Privredna organizacija" : PJ_TIP = "Veleprodaja" : FIRMA_POCETAK = Godina : FIRMA_EMAIL = "test@example.com"
+        FIRMA_PATH = firma : PUTANJA_SEME_KNIZENJA = IO.Path.Combine(firma, "seme.mdb") : FIRMA_BAZA_WELNERIO = ""
+        POSLOVNA_GODINA = Godina : GODINA_ZAKLJUCANA = 0 : ZABRANA = 0
+        PARTNERI_A = firma & "\" & Godina & "\partneri.mdb" : KONTA_A = firma & "\" & Godina & "\kontniplan.mdb"
+        PJ_SIFRA = PjJib : PJ_NAZIV = PjNaziv : PJ_JIB = PjJib : PJ_MJESTO = "Banja Luka" : PJ_ENTITET = "Republika Srpska"
+        PJ_PDV = FIRMA_PDV : PJ_TIP_PART = "0 - Registrovani PDV obveznik" : PJ_UDALJENA = 0
+        Return root
+    End Function
+End Module
