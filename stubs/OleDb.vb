@@ -227,15 +227,86 @@ Namespace Global.System.Data.OleDb
         End Sub
     End Class
 
-    ' The ACE Excel provider: sheets are tables named "Sheet1$"; SELECT * FROM [Sheet1$] reads one.
+    ' The ACE Excel provider: each sheet is a table named "Sheet1$"; SELECT * FROM [Sheet1$] reads one, its first
+    ' row naming the columns unless HDR=NO (then F1, F2, ...). A column of numbers only (or dates only) keeps
+    ' that type; any other column is text.
     Friend NotInheritable Class ExcelSheets
 
+        Private Shared Function Open(ByVal path As String) As DataSet
+            Using st As IO.Stream = IO.File.Open(path, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+                Using r As Global.ExcelDataReader.IExcelDataReader = Global.ExcelDataReader.ExcelReaderFactory.CreateReader(st)
+                    Dim ds As New DataSet
+                    Do
+                        Dim t As DataTable = ds.Tables.Add()
+                        t.ExtendedProperties("name") = r.Name
+                        While r.Read()
+                            While t.Columns.Count < r.FieldCount
+                                t.Columns.Add("c" & t.Columns.Count, GetType(Object))
+                            End While
+                            Dim row(t.Columns.Count - 1) As Object
+                            For k As Integer = 0 To r.FieldCount - 1
+                                row(k) = If(r.GetValue(k), DBNull.Value)
+                            Next
+                            t.Rows.Add(row)
+                        End While
+                    Loop While r.NextResult()
+                    Return ds
+                End Using
+            End Using
+        End Function
+
         Public Shared Function Names(ByVal path As String) As List(Of String)
-            Throw New NotImplementedException()
+            Dim l As New List(Of String)
+            For Each t As DataTable In Open(path).Tables
+                l.Add(CStr(t.ExtendedProperties("name")) & "$")
+            Next
+            Return l
         End Function
 
         Public Shared Function Fill(ByVal path As String, ByVal sql As String, ByVal header As Boolean, ByVal dt As DataTable) As Integer
-            Throw New NotImplementedException()
+            Dim m As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(sql, "from\s+(\[[^\]]*\]|\S+)", Text.RegularExpressions.RegexOptions.IgnoreCase)
+            Dim sheet As String = m.Groups(1).Value.Trim("["c, "]"c, "'"c, "`"c)
+            If sheet.EndsWith("$") Then sheet = sheet.Substring(0, sheet.Length - 1)
+            Dim src As DataTable = Nothing
+            For Each t As DataTable In Open(path).Tables
+                If String.Equals(CStr(t.ExtendedProperties("name")), sheet, StringComparison.OrdinalIgnoreCase) Then src = t
+            Next
+            If src Is Nothing Then Throw New OleDbException("The Microsoft Access database engine could not find the object '" & sheet & "$'.")
+            Dim first As Integer = If(header AndAlso src.Rows.Count > 0, 1, 0)
+            Dim map As New List(Of Integer)
+            For k As Integer = 0 To src.Columns.Count - 1
+                Dim nm As String = "F" & (k + 1)
+                If first = 1 AndAlso Not IsDBNull(src.Rows(0)(k)) AndAlso CStr(src.Rows(0)(k)).Trim() <> "" Then nm = CStr(src.Rows(0)(k)).Trim()
+                While dt.Columns.Contains(nm) AndAlso map.Contains(dt.Columns.IndexOf(nm))
+                    nm &= "1"
+                End While
+                Dim ty As System.Type = Nothing
+                For r As Integer = first To src.Rows.Count - 1
+                    Dim v As Object = src.Rows(r)(k)
+                    If IsDBNull(v) Then Continue For
+                    Dim vt As System.Type = If(TypeOf v Is Date, GetType(Date), If(TypeOf v Is String OrElse TypeOf v Is Boolean, GetType(String), GetType(Double)))
+                    ty = If(ty Is Nothing OrElse ty Is vt, vt, GetType(String))
+                Next
+                If Not dt.Columns.Contains(nm) Then dt.Columns.Add(nm, If(ty, GetType(String)))
+                map.Add(dt.Columns.IndexOf(nm))
+            Next
+            For r As Integer = first To src.Rows.Count - 1
+                Dim dr As DataRow = dt.NewRow()
+                For k As Integer = 0 To src.Columns.Count - 1
+                    Dim v As Object = src.Rows(r)(k)
+                    Dim ct As System.Type = dt.Columns(map(k)).DataType
+                    If IsDBNull(v) Then
+                        dr(map(k)) = DBNull.Value
+                    ElseIf ct Is GetType(String) Then
+                        dr(map(k)) = If(TypeOf v Is Date, CDate(v).ToString("dd.MM.yyyy"), Convert.ToString(v, Globalization.CultureInfo.CurrentCulture))
+                    Else
+                        dr(map(k)) = Convert.ChangeType(v, ct)
+                    End If
+                Next
+                dt.Rows.Add(dr)
+            Next
+            dt.AcceptChanges()
+            Return src.Rows.Count - first
         End Function
     End Class
 
