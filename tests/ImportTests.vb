@@ -29,6 +29,41 @@ Public Class ImportTests
         Return l
     End Function
 
+    ' The goods program's ks2015.mdb (here an SQLite file) with the documents given: tipdok, brojdok,
+    ' datum, partner entity, partner type, then the amounts by column name.
+    Private Shared Function GoodsDb(folder As String, ParamArray docs As Object()()) As String
+        IO.Directory.CreateDirectory(folder)
+        Dim path = folder & "/ks2015.mdb"
+        IO.File.WriteAllBytes(path, {})
+        Dim db = New DAO.DBEngine().OpenDatabase(path)
+        db.Execute("CREATE TABLE dok_osnovna (id COUNTER, brojdok TEXT(50), brojdokprijem TEXT(50), tipdok TEXT(5), pg TEXT(5), datum TEXT(10), " &
+                   "datumprijemisporuka TEXT(10), home TEXT(5), quaviria INTEGER, mp TEXT(5), rn TEXT(5), nacinplacanja TEXT(5), usluge TEXT(5), diskont CURRENCY, " &
+                   "partnersifra TEXT(20), partnernaziv TEXT(100), partneradresa TEXT(100), partnermjesto TEXT(50), partnerdrzava TEXT(50), " &
+                   "partnerentitet TEXT(50), partnerjib TEXT(13), partnerpdv TEXT(12), partnertip TEXT(50), izlaziznosporeza CURRENCY, " &
+                   "izlazosdobrenrabat CURRENCY, izlazvrijednostrobebezpdv CURRENCY, izlazvrijednostrobesapdv CURRENCY, izlazvrijednostrobesarabatom CURRENCY, " &
+                   "iznosrazlikeucijeni CURRENCY, iznosulaznogpdv CURRENCY, prodajnavrijednostrobebezpdv CURRENCY, prodajnavrijednostrobesapdv CURRENCY, " &
+                   "troskovinabavkebezpdv CURRENCY, vrrobepoulaznojfakturisapdv CURRENCY, vrrobepoulfakturibezpdv CURRENCY)")
+        db.Execute("CREATE TABLE dok_stavke (id COUNTER, broj TEXT(50), tipdok TEXT(5), pg TEXT(5), sifra TEXT(20))")
+        Dim rs = db.OpenRecordset("dok_osnovna")
+        For Each d In docs
+            rs.AddNew()
+            For i = 1 To rs.Fields.Count - 1
+                rs.Fields(i).Value = If(rs.Fields(i).Type = 10, CObj(""), 0)
+            Next
+            rs.Fields("tipdok").Value = d(0) : rs.Fields("brojdok").Value = d(1) : rs.Fields("brojdokprijem").Value = "P-" & d(1)
+            rs.Fields("datum").Value = d(2) : rs.Fields("datumprijemisporuka").Value = d(2) : rs.Fields("pg").Value = Strings.Right(d(2), 2)
+            rs.Fields("home").Value = "0" : rs.Fields("usluge").Value = "0" : rs.Fields("nacinplacanja").Value = "4"
+            rs.Fields("partnerentitet").Value = d(3) : rs.Fields("partnertip").Value = d(4) : rs.Fields("partnersifra").Value = "9"
+            rs.Fields("partnernaziv").Value = "Partner " & d(1) : rs.Fields("partnerjib").Value = "4400000000009"
+            For i = 5 To d.Length - 1 Step 2
+                rs.Fields(d(i)).Value = d(i + 1)
+            Next
+            rs.Update()
+        Next
+        db.Close()
+        Return path
+    End Function
+
     ' A click on a row's header, as the user makes it.
     Private Shared Sub ClickRowHeader(g As DataGridView, row As Integer)
         g.CurrentCell = g.Rows(row).Cells(1)
@@ -72,6 +107,28 @@ Public Class ImportTests
                    ' other side of its amounts.
                    f.ProknjiziUFinansijskoKnjigovodstvoToolStripMenuItem.PerformClick()
                    Assert.Equal({"2410 2.00 117.00", "2010 117.00 0.00", "5530 0.00 2.00"}, VoucherLines())
+               End Sub)
+    End Sub
+    <Fact>
+    Public Sub ErkosDocumentsOfThePeriodAreBookedIntoTheVoucher()
+        Ui.Run(Sub()
+                   Dim app = NewData()
+                   Dim g = Strings.Right(Godina, 2)
+                   FIRMA_BAZA_WELNERIO = GoodsDb(app & "/rmk",
+                       {"10", "K1", "10.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "vrrobepoulaznojfakturisapdv", 117, "vrrobepoulfakturibezpdv", 100,
+                        "troskovinabavkebezpdv", 10, "prodajnavrijednostrobesapdv", 175.5, "prodajnavrijednostrobebezpdv", 150},
+                       {"31", "R1", "12.03." & Godina, "Brcko Distrikt", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 234, "izlazvrijednostrobesarabatom", 200},
+                       {"31", "R2", "12.04." & Godina, "Brcko Distrikt", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 50, "izlazvrijednostrobesarabatom", 40})
+                   Dim k = NewVoucher()
+                   k.ERKOSRMKToolStripMenuItem.PerformClick()
+                   Dim f As frmImportFromWelnerio = Forms.frmImportFromWelnerio
+                   f.DatePickerDo.Value = New Date(CInt(Godina), 3, 31)
+                   f.DatePickerOd.Value = New Date(CInt(Godina), 3, 1)
+                   f.Button1.PerformClick()
+                   Assert.Equal({"4320 0.00 117.00", "2700 17.00 0.00", "1330 175.50 0.00", "1335 0.00 25.50", "1339 0.00 40.00",
+                                 "2030 234.00 0.00", "4700 0.00 34.00", "1330 0.00 234.00", "5010 234.00 0.00", "6010 0.00 200.00"}, VoucherLines())
+                   ' The posting form is opened again; its Load takes the description and the period.
+                   Assert.Equal({"ERKOS od 01.03 do 31.03", "01.03." & Godina, "31.03." & Godina}, {IMPORT_OPIS, IMPORT_DATUM_OD, IMPORT_DATUM_DO})
                End Sub)
     End Sub
 End Class
