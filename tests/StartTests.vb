@@ -72,7 +72,7 @@ Public Class StartTests
     <Fact>
     Public Sub StartStopsAtTheLicenceCheckWithTheRegistrationWindowShowingTheKey()
         InProgramFolder(Sub()
-                            PATH_GLAVNA_BAZA = "" : PROGRAM_VISEPUTA = 0
+                            PATH_GLAVNA_BAZA = "" : KONTO_KUPCI = "" : PROGRAM_VISEPUTA = 0
                             Dim main As frmMain = Forms.frmMain
                             main.Show()
                             Application.DoEvents()
@@ -82,9 +82,26 @@ Public Class StartTests
                             Assert.Contains(Environment.MachineName, reg.TextBox4.Text)
                             ' Nothing behind the check was loaded, and the waiting window is gone.
                             Assert.Equal("", PATH_GLAVNA_BAZA)
-                            Assert.Equal(0, main.ComboBox2.Items.Count)
+                            Assert.Equal("", KONTO_KUPCI)
                             Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(f) TypeOf f Is frmCekanje)
                         End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsPartLoadsACompleteIniAndAsksForAMissingKey()
+        Ui.Run(Sub()
+                   Dim folder = TestData.NewData()
+                   Assert.Equal("2010", KONTO_KUPCI)
+                   Assert.Equal(folder & "/DATA/Template", DIR_TEMPLATE_BAZA)
+                   Dim main As frmMain = Forms.frmMain
+                   Assert.Contains(TestData.FirmaJib & " - " & TestData.FirmaNaziv, main.ComboBox2.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+                   Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(f) TypeOf f Is frmPodesavanje1)
+                   Call New IniFile(folder & "\quaviria.ini").PutINISetting("STOPE", "STOPA_PDV", Nothing)
+                   LOADSETTINGS()
+                   Dim p As frmPodesavanje1 = Forms.frmPodesavanje1
+                   Assert.True(p.Visible)
+                   Assert.Equal("Stope", p.TreeView1.SelectedNode.Text)
+               End Sub)
     End Sub
 
     <Fact>
