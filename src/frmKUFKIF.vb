@@ -301,8 +301,8 @@ Partial Public Class frmKUFKIF
             ' Every '47' credit of the period is added to this running sum, whichever radio
             ' button is chosen. SUMKIF turns this sum into the displayed base, VAT and total.
             IznosPDV = IznosPDV + rsNalozi.Fields("sum of potrazuje").Value
-            ' The first two columns both take the counter.
-            Me.DataGridView2.Rows.Add(i, i, rsNalozi.Fields("datumdokumenta").Value, rsNalozi.Fields("datumknjizenja").Value, rsNalozi.Fields("partnernaziv").Value, rsNalozi.Fields("brojdok").Value, rsNalozi.Fields("sum of osnovicapdv").Value, rsNalozi.Fields("sum of potrazuje").Value, rsNalozi.Fields("sum of osnovicapdv").Value + rsNalozi.Fields("sum of potrazuje").Value, rsNalozi.Fields("uslugeizvoz").Value, rsNalozi.Fields("epdvporeski").Value, rsNalozi.Fields("tipdokuino").Value, rsNalozi.Fields("brojnaloga").Value)
+            ' Cell 0 holds the dnevnik id that the KIF edits write back to; cell 1 takes the counter.
+            Me.DataGridView2.Rows.Add(rsNalozi.Fields("id").Value, i, rsNalozi.Fields("datumdokumenta").Value, rsNalozi.Fields("datumknjizenja").Value, rsNalozi.Fields("partnernaziv").Value, rsNalozi.Fields("brojdok").Value, rsNalozi.Fields("sum of osnovicapdv").Value, rsNalozi.Fields("sum of potrazuje").Value, rsNalozi.Fields("sum of osnovicapdv").Value + rsNalozi.Fields("sum of potrazuje").Value, rsNalozi.Fields("uslugeizvoz").Value, rsNalozi.Fields("epdvporeski").Value, rsNalozi.Fields("tipdokuino").Value, rsNalozi.Fields("brojnaloga").Value)
 
             IznosFaktureSaPdv = IznosFaktureSaPdv
             fBradni.Close()

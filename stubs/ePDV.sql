@@ -1,0 +1,16 @@
+-- Stands in for the database of the separate ePDV (e-VAT) program, DIR_ePDV_FOLDER\<VAT number>_ePDV.mdb:
+-- the tables eKUF and eKIF that frmKUFKIF's "Izrada KUF i KIF u ePDV" fills, with the columns it writes.
+-- Here that file is an SQLite file: sqlite3 "<DIR_ePDV_FOLDER>/<VAT number>_ePDV.mdb" < stubs/ePDV.sql
+CREATE TABLE eKUF (ID INTEGER PRIMARY KEY AUTOINCREMENT, RedniBroj INTEGER DEFAULT 0, BrojFakture TEXT(50) COLLATE NOCASE,
+  DatumFakture TEXT(10) COLLATE NOCASE, DatumPrijema TEXT(10) COLLATE NOCASE, NazivDob TEXT(255) COLLATE NOCASE, SjedisteDob TEXT(255) COLLATE NOCASE, JIB TEXT(13) COLLATE NOCASE,
+  PDV TEXT(12) COLLATE NOCASE, IznosBezPDV CURRENCY, IznosSaPDV CURRENCY, IznosPausal CURRENCY, IznosUlaznogPDV CURRENCY,
+  UlazniPDVKojiSeMozeOdbiti CURRENCY, UlazniPDVKojiSeNeMozeOdbiti CURRENCY, PoreskiPeriod TEXT(5) COLLATE NOCASE,
+  ErkosTip TEXT(2) COLLATE NOCASE, TipDok TEXT(2) COLLATE NOCASE, PartnerSifra TEXT(50) COLLATE NOCASE, SifraFirme TEXT(12) COLLATE NOCASE, PJ TEXT(3) COLLATE NOCASE, PG TEXT(2) COLLATE NOCASE);
+CREATE TABLE eKIF (ID INTEGER PRIMARY KEY AUTOINCREMENT, RedniBroj INTEGER DEFAULT 0, BrojFakture TEXT(50) COLLATE NOCASE,
+  DatumFakture TEXT(10) COLLATE NOCASE, NazivKupca TEXT(255) COLLATE NOCASE, SjedisteKupca TEXT(255) COLLATE NOCASE, JIB TEXT(13) COLLATE NOCASE, PDV TEXT(12) COLLATE NOCASE,
+  IznosFakture CURRENCY, IznosFaktureOslobodjenoPDV CURRENCY, IznosFaktureZaIzvozneSvrhe CURRENCY,
+  IznosInterneFaktureUVPSvrhe CURRENCY, OsnovicaZaObracunPDVRegistrovanomPDVObvezniku CURRENCY,
+  IznosIzlaznogPDVRegistrovani CURRENCY, OsnovicaPDVNeregistrovani CURRENCY,
+  IznosIzlaznogPDVNeregistrovani CURRENCY, IznosIzlaznogPDVPolje32 CURRENCY, IznosIzlaznogPDVPolje33 CURRENCY,
+  IznosIzlaznogPDVPolje34 CURRENCY, PoreskiPeriod TEXT(5) COLLATE NOCASE, ErkosTip TEXT(2) COLLATE NOCASE, NasTip TEXT(1) COLLATE NOCASE, TipDok TEXT(2) COLLATE NOCASE,
+  Usluge INTEGER, PartnerSifra TEXT(50) COLLATE NOCASE, SifraFirme TEXT(12) COLLATE NOCASE, PJ TEXT(3) COLLATE NOCASE, PG TEXT(2) COLLATE NOCASE);
