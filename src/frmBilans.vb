@@ -5,8 +5,8 @@
 Public Class frmBilans
     Private Sub frmBilans_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The whole business year is offered by default.
-        DateTimePicker1.Value = CDate("01.01." & POSLOVNA_GODINA)
-        DateTimePicker2.Value = CDate("31.12." & POSLOVNA_GODINA)
+        DateTimePicker1.Value = DateSerial(Val(POSLOVNA_GODINA), 1, 1)
+        DateTimePicker2.Value = DateSerial(Val(POSLOVNA_GODINA), 12, 31)
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

@@ -400,19 +400,27 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
                 Dim sledeca = 0
                 AddHandler pd.PrintPage,
                     Sub(s As Object, e As System.Drawing.Printing.PrintPageEventArgs)
+                        ' Drawn in points: Mono's PostScript printing scales text and lines alike only in this unit.
+                        e.Graphics.PageUnit = System.Drawing.GraphicsUnit.Point
+                        Dim okvir As New System.Drawing.RectangleF(e.MarginBounds.Left * 0.72F, e.MarginBounds.Top * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F)
                         If listovi Is Nothing Then
-                            ' Bounds are in hundredths of an inch, font sizes in points.
-                            Dim vel = Velicina(linije, e.MarginBounds.Width * 0.72)
+                            Dim vel = Velicina(linije, okvir.Width)
                             font = New System.Drawing.Font(System.Drawing.FontFamily.GenericMonospace, CSng(vel))
-                            listovi = Strane(linije, CInt(Math.Floor(e.MarginBounds.Height * 0.72 / (vel * 1.25))))
+                            ' The printer's font may run wider than the estimate: measured, it shrinks to fit.
+                            Dim najsira = e.Graphics.MeasureString(linije.OrderByDescending(Function(l) l.Length).FirstOrDefault() & "", font).Width
+                            If najsira > okvir.Width Then
+                                font.Dispose()
+                                font = New System.Drawing.Font(System.Drawing.FontFamily.GenericMonospace, CSng(vel * okvir.Width / najsira))
+                            End If
+                            listovi = Strane(linije, CInt(Math.Floor(okvir.Height / font.GetHeight(e.Graphics))))
                             ' Pages startPageN to endPageN; 0, 0 prints all.
                             If [do] > 0 AndAlso [do] < listovi.Count Then listovi = listovi.Take([do]).ToList()
                             If od > 0 Then sledeca = Math.Min(od, listovi.Count) - 1
                         End If
-                        Dim y As Single = e.MarginBounds.Top
+                        Dim y = okvir.Top
                         For Each l In listovi(sledeca)
-                            e.Graphics.DrawString(l, font, System.Drawing.Brushes.Black, e.MarginBounds.Left, y)
-                            y += CSng(font.SizeInPoints * 1.25 / 0.72)
+                            e.Graphics.DrawString(l, font, System.Drawing.Brushes.Black, okvir.Left, y)
+                            y += font.GetHeight(e.Graphics)
                         Next
                         sledeca += 1
                         e.HasMorePages = sledeca < listovi.Count

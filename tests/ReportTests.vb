@@ -1,0 +1,123 @@
+''' <summary>
+''' Print jobs: each document is previewed (the viewer's text), printed (the CUPS-PDF printout's
+''' text) or exported (the PDF's text) from the program's own forms, on posted data.
+''' </summary>
+Public Class ReportTests
+    Private Shared ReadOnly Shipped As String = AppDomain.CurrentDomain.BaseDirectory
+    ' cups-pdf writes each printout to ~/PDF (its Out setting).
+    Private Shared ReadOnly PrintDir As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+
+    ' A company "7", year 2024, in a new folder: the year's journal and the work file from the templates.
+    Private Shared Sub Company()
+        Dim f = IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-rep-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(IO.Path.Combine(f, "firma", "2024"))
+        appPath = f : FIRMA_PATH = IO.Path.Combine(f, "firma") : FIRMA_SIFRA = "7" : POSLOVNA_GODINA = "2024"
+        IO.File.Copy(IO.Path.Combine(Shipped, "DATA", "Template", "knjizenjaTMP.mdb"), IO.Path.Combine(f, "7_2024_knjizenjaTMP.mdb"))
+        IO.File.Copy(IO.Path.Combine(Shipped, "DATA", "Template", "knjizenja.mdb"), IO.Path.Combine(f, "firma", "2024", "knjizenja.mdb"))
+        FIRMA_NAZIV = "Javor d.o.o." : FIRMA_ADRESA = "Vuka Karadžića 3" : FIRMA_MJESTO = "Bijeljina" : FIRMA_JIB = "4400001230007"
+        FIRMA_PDV = "400001230007" : PJ_NAZIV = "" : PJ_JIB = "" : PJ_SIFRA = ""
+        ' The main window shown without its start (Load), so that the preview windows open in it.
+        Dim main As frmMain = Global.quaviria.My.MyProject.Forms.frmMain
+        RemoveHandler main.Load, AddressOf main.frmMain_Load
+        main.Show()
+    End Sub
+
+    ' Posts journal lines (voucher, date, account, partner, debit, credit) into a database's dnevnik.
+    Private Shared Sub Post(db As String, ParamArray lines()() As Object)
+        Dim d = New DAO.DBEngine().OpenDatabase(db)
+        Dim rs = d.OpenRecordset("dnevnik")
+        For Each l In lines
+            rs.AddNew()
+            rs.Fields("brojnaloga").Value = l(0) : rs.Fields("datumknjizenja").Value = l(1)
+            rs.Fields("datumdokumenta").Value = l(1) : rs.Fields("konto").Value = l(2)
+            rs.Fields("partnersifra").Value = l(3) : rs.Fields("partnernaziv").Value = l(3)
+            rs.Fields("duguje").Value = l(4) : rs.Fields("potrazuje").Value = l(5)
+            rs.Fields("saldo").Value = l(4) - l(5) : rs.Fields("nazivdok").Value = "UF" : rs.Fields("brojdok").Value = "12"
+            rs.Update()
+        Next
+        d.Close()
+    End Sub
+
+    Private Shared Function TempDb() As String
+        Return IO.Path.Combine(appPath, "7_2024_knjizenjaTMP.mdb")
+    End Function
+
+    Private Shared Function PdfText(path As String) As String
+        Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & path & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim t = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return t
+    End Function
+
+    ' Runs a print job and gives the text of the printout it leaves.
+    Private Shared Function Printout(job As Action) As String
+        IO.Directory.CreateDirectory(PrintDir)
+        Dim before = IO.Directory.GetFiles(PrintDir)
+        job()
+        For i = 1 To 60
+            Threading.Thread.Sleep(500)
+            Dim q = Process.Start(New ProcessStartInfo("lpstat", "-o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim pending = q.StandardOutput.ReadToEnd()
+            q.WaitForExit()
+            Dim made = IO.Directory.GetFiles(PrintDir).Except(before).ToList()
+            If made.Count > 0 AndAlso pending.Trim() = "" Then Return PdfText(made(0))
+        Next
+        Throw New Xunit.Sdk.XunitException("no printout")
+    End Function
+
+    ' The newest PDF the program exported into its folder under the given name prefix.
+    Private Shared Function Exported(prefix As String) As String
+        Dim f = IO.Directory.GetFiles(appPath, prefix & "*.pdf").OrderBy(Function(x) IO.File.GetLastWriteTime(x)).LastOrDefault()
+        Assert.NotNull(f)
+        Return PdfText(f)
+    End Function
+
+    ' What the open preview window (frmStampanje) shows.
+    Private Shared Function Preview() As String
+        Application.DoEvents()
+        Dim v = Application.OpenForms.OfType(Of frmStampanje)().Last().Controls.OfType(Of CrystalDecisions.Windows.Forms.CrystalReportViewer)().Single()
+        Return v.Content
+    End Function
+
+    <Fact>
+    Public Sub VoucherIsPrintedExportedAndPreviewed()
+        Ui.Run(Sub()
+                   Company()
+                   Post(TempDb(), {"5", "10.03.2024", "4320", "Bor", 0D, 1170D}, {"5", "10.03.2024", "5400", "Bor", 1000D, 0D})
+                   Dim main As frmMain = Global.quaviria.My.MyProject.Forms.frmMain
+                   PRIKAZ_PDF = 0
+                   Dim printed = Printout(Sub() main.StampajToolStripMenuItem_Click(Nothing, Nothing))
+                   Assert.Contains("Javor d.o.o.", printed)
+                   Assert.Matches("4320 +Bor +0.00 +1,170.00", printed)
+
+                   PRIKAZ_PDF = 1
+                   main.StampajToolStripMenuItem_Click(Nothing, Nothing)
+                   Dim pdf = Exported("nalog")
+                   Assert.Contains("NALOG ZA KNJIŽENJE", pdf)
+                   Assert.Matches("5400 +Bor +1,000.00", pdf)
+
+                   AKTIVAN_DOKUMENT = "KNJIZENJE"
+                   main.PregledStampeToolStripMenuItem_Click(Nothing, Nothing)
+                   Assert.Matches("4320 +Bor +0.00 +1,170.00", Preview())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TrialBalanceTotalsThePeriodByAccountGroupAndClass()
+        Ui.Run(Sub()
+                   Company()
+                   Post(IO.Path.Combine(FIRMA_PATH, "2024", "knjizenja.mdb"),
+                        {"1", "10.03.2024", "2020", "Bor", 500D, 0D}, {"1", "10.03.2024", "6120", "Bor", 0D, 500D},
+                        {"2", "10.01.2025", "2020", "Bor", 70D, 0D})
+                   Dim f As frmBilans = Global.quaviria.My.MyProject.Forms.frmBilans
+                   f.Show()
+                   f.DateTimePicker1.Value = #1/1/2024# : f.DateTimePicker2.Value = #12/31/2024#
+                   f.Button2.PerformClick()
+                   Dim shown = Preview()
+                   Assert.Contains("BRUTO BILANS ZA PEROD OD: 01.01.2024 DO:31.12.2024", shown)
+                   Assert.Matches("2020 .* 500.00", shown)
+                   Assert.Matches("UKUPAN ZBIR BILANSA .* 500.00 +500.00", shown)
+                   Assert.DoesNotContain("570.00", shown)
+               End Sub)
+    End Sub
+End Class
