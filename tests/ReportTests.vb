@@ -7,16 +7,11 @@ Public Class ReportTests
     ' cups-pdf writes each printout to ~/PDF (its Out setting).
     Private Shared ReadOnly PrintDir As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
 
-    ' A company "7", year 2024, in a new folder: the year's journal and the work file from the templates.
+    ' The test company (TestData) with its work file as the main window makes it when the year is chosen,
+    ' and the main window shown without its start (Load), so that preview windows open in it.
     Private Shared Sub Company()
-        Dim f = IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-rep-" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(IO.Path.Combine(f, "firma", "2024"))
-        appPath = f : FIRMA_PATH = IO.Path.Combine(f, "firma") : FIRMA_SIFRA = "7" : POSLOVNA_GODINA = "2024"
-        IO.File.Copy(IO.Path.Combine(Shipped, "DATA", "Template", "knjizenjaTMP.mdb"), IO.Path.Combine(f, "7_2024_knjizenjaTMP.mdb"))
-        IO.File.Copy(IO.Path.Combine(Shipped, "DATA", "Template", "knjizenja.mdb"), IO.Path.Combine(f, "firma", "2024", "knjizenja.mdb"))
-        FIRMA_NAZIV = "Javor d.o.o." : FIRMA_ADRESA = "Vuka Karadžića 3" : FIRMA_MJESTO = "Bijeljina" : FIRMA_JIB = "4400001230007"
-        FIRMA_PDV = "400001230007" : PJ_NAZIV = "" : PJ_JIB = "" : PJ_SIFRA = ""
-        ' The main window shown without its start (Load), so that the preview windows open in it.
+        TestData.NewData()
+        IO.File.Copy(IO.Path.Combine(appPath, "DATA", "Template", "knjizenjaTMP.mdb"), TempDb())
         Dim main As frmMain = Global.quaviria.My.MyProject.Forms.frmMain
         RemoveHandler main.Load, AddressOf main.frmMain_Load
         main.Show()
@@ -32,14 +27,14 @@ Public Class ReportTests
             rs.Fields("datumdokumenta").Value = l(1) : rs.Fields("konto").Value = l(2)
             rs.Fields("partnersifra").Value = l(3) : rs.Fields("partnernaziv").Value = l(3)
             rs.Fields("duguje").Value = l(4) : rs.Fields("potrazuje").Value = l(5)
-            rs.Fields("saldo").Value = l(4) - l(5) : rs.Fields("nazivdok").Value = "UF" : rs.Fields("brojdok").Value = "12"
+            rs.Fields("saldo").Value = l(4) - l(5) : rs.Fields("nazivdok").Value = "UF" : rs.Fields("brojdok").Value = "12" : rs.Fields("sifrapj").Value = PJ_SIFRA
             rs.Update()
         Next
         d.Close()
     End Sub
 
     Private Shared Function TempDb() As String
-        Return IO.Path.Combine(appPath, "7_2024_knjizenjaTMP.mdb")
+        Return IO.Path.Combine(appPath, FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb")
     End Function
 
     Private Shared Function PdfText(path As String) As String
@@ -87,7 +82,7 @@ Public Class ReportTests
                    Dim main As frmMain = Global.quaviria.My.MyProject.Forms.frmMain
                    PRIKAZ_PDF = 0
                    Dim printed = Printout(Sub() main.StampajToolStripMenuItem_Click(Nothing, Nothing))
-                   Assert.Contains("Javor d.o.o.", printed)
+                   Assert.Contains(TestData.FirmaNaziv, printed)
                    Assert.Matches("4320 +Bor +0.00 +1,170.00", printed)
 
                    PRIKAZ_PDF = 1
@@ -106,15 +101,16 @@ Public Class ReportTests
     Public Sub TrialBalanceTotalsThePeriodByAccountGroupAndClass()
         Ui.Run(Sub()
                    Company()
-                   Post(IO.Path.Combine(FIRMA_PATH, "2024", "knjizenja.mdb"),
-                        {"1", "10.03.2024", "2020", "Bor", 500D, 0D}, {"1", "10.03.2024", "6120", "Bor", 0D, 500D},
-                        {"2", "10.01.2025", "2020", "Bor", 70D, 0D})
+                   Dim g = CInt(TestData.Godina)
+                   Post(IO.Path.Combine(FIRMA_PATH, TestData.Godina, "knjizenja.mdb"),
+                        {"1", "10.03." & g, "2020", "Bor", 500D, 0D}, {"1", "10.03." & g, "6120", "Bor", 0D, 500D},
+                        {"2", "10.01." & (g + 1), "2020", "Bor", 70D, 0D})
                    Dim f As frmBilans = Global.quaviria.My.MyProject.Forms.frmBilans
                    f.Show()
-                   f.DateTimePicker1.Value = #1/1/2024# : f.DateTimePicker2.Value = #12/31/2024#
+                   f.DateTimePicker1.Value = New Date(g, 1, 1) : f.DateTimePicker2.Value = New Date(g, 12, 31)
                    f.Button2.PerformClick()
                    Dim shown = Preview()
-                   Assert.Contains("BRUTO BILANS ZA PEROD OD: 01.01.2024 DO:31.12.2024", shown)
+                   Assert.Contains("BRUTO BILANS ZA PEROD OD: 01.01." & g & " DO:31.12." & g, shown)
                    Assert.Matches("2020 .* 500.00", shown)
                    Assert.Matches("UKUPAN ZBIR BILANSA .* 500.00 +500.00", shown)
                    Assert.DoesNotContain("570.00", shown)
