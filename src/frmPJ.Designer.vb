@@ -34,6 +34,8 @@ Partial Class frmPJ
         Me.TextBox3 = New System.Windows.Forms.TextBox()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.TextBox4 = New System.Windows.Forms.TextBox()
+        Me.Label21 = New System.Windows.Forms.Label()
+        Me.TextBox15 = New System.Windows.Forms.TextBox()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.ComboBox1 = New System.Windows.Forms.ComboBox()
         Me.Label6 = New System.Windows.Forms.Label()
@@ -159,249 +161,264 @@ Partial Class frmPJ
         Me.TextBox4.Size = New System.Drawing.Size(360, 22)
         Me.TextBox4.TabIndex = 11
         '
+        'Label21
+        '
+        Me.Label21.AutoSize = True
+        Me.Label21.Text = "Telefon"
+        Me.Label21.Location = New System.Drawing.Point(17, 190)
+        Me.Label21.Name = "Label21"
+        Me.Label21.TabIndex = 12
+        '
+        'TextBox15
+        '
+        Me.TextBox15.Location = New System.Drawing.Point(250, 187)
+        Me.TextBox15.Name = "TextBox15"
+        Me.TextBox15.Size = New System.Drawing.Size(360, 22)
+        Me.TextBox15.TabIndex = 13
+        '
         'Label5
         '
         Me.Label5.AutoSize = True
         Me.Label5.Text = "Entitet"
-        Me.Label5.Location = New System.Drawing.Point(17, 190)
+        Me.Label5.Location = New System.Drawing.Point(17, 218)
         Me.Label5.Name = "Label5"
-        Me.Label5.TabIndex = 12
+        Me.Label5.TabIndex = 14
         '
         'ComboBox1
         '
         Me.ComboBox1.Items.AddRange(New Object() {"Brcko Distrikt", "Federacija BiH", "Republika Srpska", "Ostalo"})
-        Me.ComboBox1.Location = New System.Drawing.Point(250, 187)
+        Me.ComboBox1.Location = New System.Drawing.Point(250, 215)
         Me.ComboBox1.Name = "ComboBox1"
         Me.ComboBox1.Size = New System.Drawing.Size(360, 22)
-        Me.ComboBox1.TabIndex = 13
+        Me.ComboBox1.TabIndex = 15
         '
         'Label6
         '
         Me.Label6.AutoSize = True
         Me.Label6.Text = "Tip poslovne jedinice"
-        Me.Label6.Location = New System.Drawing.Point(17, 218)
+        Me.Label6.Location = New System.Drawing.Point(17, 246)
         Me.Label6.Name = "Label6"
-        Me.Label6.TabIndex = 14
+        Me.Label6.TabIndex = 16
         '
         'ComboBox2
         '
         Me.ComboBox2.Items.AddRange(New Object() {"Veleprodaja", "Veleprodaja sa diskontom", "Maloprodaja", "Skladiste repromaterijala", "Skladiste gotovih proizvoda #1", "Skladiste gotovih proizvoda #2", "Skladiste gotovih proizvoda #3", "Skladiste gotovih proizvoda #4", "Skladiste gotovih proizvoda #5", "Skladiste nedovrsene proizvodnje", "Ostalo"})
-        Me.ComboBox2.Location = New System.Drawing.Point(250, 215)
+        Me.ComboBox2.Location = New System.Drawing.Point(250, 243)
         Me.ComboBox2.Name = "ComboBox2"
         Me.ComboBox2.Size = New System.Drawing.Size(360, 22)
-        Me.ComboBox2.TabIndex = 15
+        Me.ComboBox2.TabIndex = 17
         '
         'Label7
         '
         Me.Label7.AutoSize = True
         Me.Label7.Text = "Sifra poslovne jedinice u programu ePDV"
-        Me.Label7.Location = New System.Drawing.Point(17, 246)
+        Me.Label7.Location = New System.Drawing.Point(17, 274)
         Me.Label7.Name = "Label7"
-        Me.Label7.TabIndex = 16
+        Me.Label7.TabIndex = 18
         '
         'TextBox5
         '
-        Me.TextBox5.Location = New System.Drawing.Point(250, 243)
+        Me.TextBox5.Location = New System.Drawing.Point(250, 271)
         Me.TextBox5.Name = "TextBox5"
         Me.TextBox5.Size = New System.Drawing.Size(360, 22)
-        Me.TextBox5.TabIndex = 17
+        Me.TextBox5.TabIndex = 19
         '
         'Label8
         '
         Me.Label8.AutoSize = True
         Me.Label8.Text = "Putanja baze poslovne jedinice"
-        Me.Label8.Location = New System.Drawing.Point(17, 274)
+        Me.Label8.Location = New System.Drawing.Point(17, 302)
         Me.Label8.Name = "Label8"
-        Me.Label8.TabIndex = 18
+        Me.Label8.TabIndex = 20
         '
         'TextBox6
         '
-        Me.TextBox6.Location = New System.Drawing.Point(250, 271)
+        Me.TextBox6.Location = New System.Drawing.Point(250, 299)
         Me.TextBox6.Name = "TextBox6"
         Me.TextBox6.Size = New System.Drawing.Size(320, 22)
-        Me.TextBox6.TabIndex = 19
+        Me.TextBox6.TabIndex = 21
         '
         'Label9
         '
         Me.Label9.AutoSize = True
         Me.Label9.Text = "Analitika (nastavak konta)"
-        Me.Label9.Location = New System.Drawing.Point(17, 302)
+        Me.Label9.Location = New System.Drawing.Point(17, 330)
         Me.Label9.Name = "Label9"
-        Me.Label9.TabIndex = 20
+        Me.Label9.TabIndex = 22
         '
         'TextBox7
         '
         Me.TextBox7.MaxLength = 3
-        Me.TextBox7.Location = New System.Drawing.Point(250, 299)
+        Me.TextBox7.Location = New System.Drawing.Point(250, 327)
         Me.TextBox7.Name = "TextBox7"
         Me.TextBox7.Size = New System.Drawing.Size(360, 22)
-        Me.TextBox7.TabIndex = 21
+        Me.TextBox7.TabIndex = 23
         '
         'Label10
         '
         Me.Label10.AutoSize = True
         Me.Label10.Text = "Prosjecna marza"
-        Me.Label10.Location = New System.Drawing.Point(17, 330)
+        Me.Label10.Location = New System.Drawing.Point(17, 358)
         Me.Label10.Name = "Label10"
-        Me.Label10.TabIndex = 22
+        Me.Label10.TabIndex = 24
         '
         'TextBox8
         '
-        Me.TextBox8.Location = New System.Drawing.Point(250, 327)
+        Me.TextBox8.Location = New System.Drawing.Point(250, 355)
         Me.TextBox8.Name = "TextBox8"
         Me.TextBox8.Size = New System.Drawing.Size(360, 22)
-        Me.TextBox8.TabIndex = 23
+        Me.TextBox8.TabIndex = 25
         '
         'CheckBox1
         '
         Me.CheckBox1.Text = "Udaljena poslovna jedinica (baza se preuzima sa FTP-a)"
         Me.CheckBox1.UseVisualStyleBackColor = True
-        Me.CheckBox1.Location = New System.Drawing.Point(250, 355)
+        Me.CheckBox1.Location = New System.Drawing.Point(250, 383)
         Me.CheckBox1.Name = "CheckBox1"
         Me.CheckBox1.Size = New System.Drawing.Size(360, 22)
-        Me.CheckBox1.TabIndex = 24
+        Me.CheckBox1.TabIndex = 26
         '
         'CheckBox2
         '
         Me.CheckBox2.Text = "Pravi razliku u cijeni"
         Me.CheckBox2.UseVisualStyleBackColor = True
-        Me.CheckBox2.Location = New System.Drawing.Point(250, 383)
+        Me.CheckBox2.Location = New System.Drawing.Point(250, 411)
         Me.CheckBox2.Name = "CheckBox2"
         Me.CheckBox2.Size = New System.Drawing.Size(360, 22)
-        Me.CheckBox2.TabIndex = 25
+        Me.CheckBox2.TabIndex = 27
         '
         'Label11
         '
         Me.Label11.AutoSize = True
         Me.Label11.Text = "FTP sajt"
-        Me.Label11.Location = New System.Drawing.Point(17, 414)
+        Me.Label11.Location = New System.Drawing.Point(17, 442)
         Me.Label11.Name = "Label11"
-        Me.Label11.TabIndex = 26
+        Me.Label11.TabIndex = 28
         '
         'TextBox9
         '
-        Me.TextBox9.Location = New System.Drawing.Point(250, 411)
+        Me.TextBox9.Location = New System.Drawing.Point(250, 439)
         Me.TextBox9.Name = "TextBox9"
         Me.TextBox9.Size = New System.Drawing.Size(360, 22)
-        Me.TextBox9.TabIndex = 27
+        Me.TextBox9.TabIndex = 29
         '
         'Label12
         '
         Me.Label12.AutoSize = True
         Me.Label12.Text = "Direktorij na web sajtu"
-        Me.Label12.Location = New System.Drawing.Point(17, 442)
+        Me.Label12.Location = New System.Drawing.Point(17, 470)
         Me.Label12.Name = "Label12"
-        Me.Label12.TabIndex = 28
+        Me.Label12.TabIndex = 30
         '
         'TextBox10
         '
-        Me.TextBox10.Location = New System.Drawing.Point(250, 439)
+        Me.TextBox10.Location = New System.Drawing.Point(250, 467)
         Me.TextBox10.Name = "TextBox10"
         Me.TextBox10.Size = New System.Drawing.Size(360, 22)
-        Me.TextBox10.TabIndex = 29
+        Me.TextBox10.TabIndex = 31
         '
         'Label13
         '
         Me.Label13.AutoSize = True
         Me.Label13.Text = "Lokalni direktorij za preuzimanje"
-        Me.Label13.Location = New System.Drawing.Point(17, 470)
+        Me.Label13.Location = New System.Drawing.Point(17, 498)
         Me.Label13.Name = "Label13"
-        Me.Label13.TabIndex = 30
+        Me.Label13.TabIndex = 32
         '
         'TextBox11
         '
-        Me.TextBox11.Location = New System.Drawing.Point(250, 467)
+        Me.TextBox11.Location = New System.Drawing.Point(250, 495)
         Me.TextBox11.Name = "TextBox11"
         Me.TextBox11.Size = New System.Drawing.Size(320, 22)
-        Me.TextBox11.TabIndex = 31
+        Me.TextBox11.TabIndex = 33
         '
         'Label14
         '
         Me.Label14.AutoSize = True
         Me.Label14.Text = "FTP korisnik"
-        Me.Label14.Location = New System.Drawing.Point(17, 498)
+        Me.Label14.Location = New System.Drawing.Point(17, 526)
         Me.Label14.Name = "Label14"
-        Me.Label14.TabIndex = 32
+        Me.Label14.TabIndex = 34
         '
         'TextBox12
         '
-        Me.TextBox12.Location = New System.Drawing.Point(250, 495)
+        Me.TextBox12.Location = New System.Drawing.Point(250, 523)
         Me.TextBox12.Name = "TextBox12"
         Me.TextBox12.Size = New System.Drawing.Size(360, 22)
-        Me.TextBox12.TabIndex = 33
+        Me.TextBox12.TabIndex = 35
         '
         'Label15
         '
         Me.Label15.AutoSize = True
         Me.Label15.Text = "FTP lozinka"
-        Me.Label15.Location = New System.Drawing.Point(17, 526)
+        Me.Label15.Location = New System.Drawing.Point(17, 554)
         Me.Label15.Name = "Label15"
-        Me.Label15.TabIndex = 34
+        Me.Label15.TabIndex = 36
         '
         'TextBox13
         '
         Me.TextBox13.UseSystemPasswordChar = True
-        Me.TextBox13.Location = New System.Drawing.Point(250, 523)
+        Me.TextBox13.Location = New System.Drawing.Point(250, 551)
         Me.TextBox13.Name = "TextBox13"
         Me.TextBox13.Size = New System.Drawing.Size(360, 22)
-        Me.TextBox13.TabIndex = 35
+        Me.TextBox13.TabIndex = 37
         '
         'Label20
         '
         Me.Label20.AutoSize = True
         Me.Label20.Text = "Ekstenzije datoteka"
-        Me.Label20.Location = New System.Drawing.Point(17, 554)
+        Me.Label20.Location = New System.Drawing.Point(17, 582)
         Me.Label20.Name = "Label20"
-        Me.Label20.TabIndex = 36
+        Me.Label20.TabIndex = 38
         '
         'TextBox14
         '
-        Me.TextBox14.Location = New System.Drawing.Point(250, 551)
+        Me.TextBox14.Location = New System.Drawing.Point(250, 579)
         Me.TextBox14.Name = "TextBox14"
         Me.TextBox14.Size = New System.Drawing.Size(360, 22)
-        Me.TextBox14.TabIndex = 37
+        Me.TextBox14.TabIndex = 39
         '
         'Button3
         '
         Me.Button3.Text = "..."
         Me.Button3.UseVisualStyleBackColor = True
-        Me.Button3.Location = New System.Drawing.Point(575, 271)
+        Me.Button3.Location = New System.Drawing.Point(575, 299)
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(35, 24)
-        Me.Button3.TabIndex = 38
+        Me.Button3.TabIndex = 40
         '
         'Button4
         '
         Me.Button4.Text = "..."
         Me.Button4.UseVisualStyleBackColor = True
-        Me.Button4.Location = New System.Drawing.Point(575, 467)
+        Me.Button4.Location = New System.Drawing.Point(575, 495)
         Me.Button4.Name = "Button4"
         Me.Button4.Size = New System.Drawing.Size(35, 24)
-        Me.Button4.TabIndex = 39
+        Me.Button4.TabIndex = 41
         '
         'Button2
         '
         Me.Button2.Text = "Odustani"
         Me.Button2.UseVisualStyleBackColor = True
-        Me.Button2.Location = New System.Drawing.Point(250, 591)
+        Me.Button2.Location = New System.Drawing.Point(250, 619)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(127, 30)
-        Me.Button2.TabIndex = 40
+        Me.Button2.TabIndex = 42
         '
         'Button1
         '
         Me.Button1.Text = "Dodaj"
         Me.Button1.UseVisualStyleBackColor = True
-        Me.Button1.Location = New System.Drawing.Point(483, 591)
+        Me.Button1.Location = New System.Drawing.Point(483, 619)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(127, 30)
-        Me.Button1.TabIndex = 41
+        Me.Button1.TabIndex = 43
         '
         'frmPJ
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(630, 641)
+        Me.ClientSize = New System.Drawing.Size(630, 669)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.CheckBox2)
@@ -432,6 +449,8 @@ Partial Class frmPJ
         Me.Controls.Add(Me.Label6)
         Me.Controls.Add(Me.ComboBox1)
         Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.TextBox15)
+        Me.Controls.Add(Me.Label21)
         Me.Controls.Add(Me.TextBox4)
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.TextBox3)
@@ -465,6 +484,8 @@ Partial Class frmPJ
     Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents TextBox15 As System.Windows.Forms.TextBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
     Friend WithEvents Label6 As System.Windows.Forms.Label

@@ -25,6 +25,7 @@ Public Class frmPJ
             TextBox2.Text = tabela("naziv").Value & ""
             TextBox3.Text = tabela("adresa").Value & ""
             TextBox4.Text = tabela("mjesto").Value & ""
+            TextBox15.Text = tabela("telefon").Value & ""
             ComboBox1.Text = tabela("entitet").Value & ""
             ComboBox2.Text = tabela("TipPoslovneJedinica").Value & ""
             TextBox5.Text = tabela("SifraPoslovneJediniceuPDV").Value & ""
@@ -70,6 +71,7 @@ Public Class frmPJ
         tabela("naziv").Value = TextBox2.Text
         tabela("adresa").Value = TextBox3.Text
         tabela("mjesto").Value = TextBox4.Text
+        tabela("telefon").Value = TextBox15.Text
         tabela("entitet").Value = ComboBox1.Text
         tabela("TipPoslovneJedinica").Value = ComboBox2.Text
         tabela("SifraPoslovneJediniceuPDV").Value = TextBox5.Text
