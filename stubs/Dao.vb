@@ -559,15 +559,14 @@ Namespace Global.DAO
             Dim m As Integer = mode
             mode = 0
             If m = 2 Then
-                Dim rid As Long = JetSql.Insert(db.Path, table, names, vals)
-                Dim row As Object() = JetSql.ReadRow(db.Path, table, cols, rid)
+                Dim rid As Long
+                Dim row As Object() = JetSql.Insert(db.Path, table, names, vals, cols, rid)
                 Dim atEnd As Boolean = pos >= rows.Count
                 rows.Add(row)
                 rids.Add(rid)
                 If atEnd Then pos = rows.Count
             Else
-                JetSql.UpdateRow(db.Path, table, names, vals, rids(pos))
-                rows(pos) = JetSql.ReadRow(db.Path, table, cols, rids(pos))
+                rows(pos) = JetSql.UpdateRow(db.Path, table, names, vals, cols, rids(pos))
             End If
         End Sub
 
@@ -1320,7 +1319,8 @@ Namespace Global.DAO
             End Using
         End Sub
 
-        Public Shared Function Insert(ByVal path As String, ByVal table As String, ByVal cols As List(Of JetColumn), ByVal vals As List(Of Object)) As Long
+        ' AddNew's Update: the new row, read back as the recordset's columns; rid gets its row id.
+        Public Shared Function Insert(ByVal path As String, ByVal table As String, ByVal cols As List(Of JetColumn), ByVal vals As List(Of Object), ByVal rsCols As List(Of JetColumn), ByRef rid As Long) As Object()
             Using cn As Mono.Data.Sqlite.SqliteConnection = Connect(path)
                 Dim sql As String
                 If cols.Count = 0 Then
@@ -1340,14 +1340,16 @@ Namespace Global.DAO
                     c.ExecuteNonQuery()
                 End Using
                 Using c As New Mono.Data.Sqlite.SqliteCommand("SELECT last_insert_rowid()", cn)
-                    Return CLng(c.ExecuteScalar())
+                    rid = CLng(c.ExecuteScalar())
                 End Using
+                Return ReadRow(cn, table, rsCols, rid)
             End Using
         End Function
 
-        Public Shared Sub UpdateRow(ByVal path As String, ByVal table As String, ByVal cols As List(Of JetColumn), ByVal vals As List(Of Object), ByVal rid As Long)
-            If cols.Count = 0 Then Return
+        ' Edit's Update: the row written back and read again.
+        Public Shared Function UpdateRow(ByVal path As String, ByVal table As String, ByVal cols As List(Of JetColumn), ByVal vals As List(Of Object), ByVal rsCols As List(Of JetColumn), ByVal rid As Long) As Object()
             Using cn As Mono.Data.Sqlite.SqliteConnection = Connect(path)
+                If cols.Count = 0 Then Return ReadRow(cn, table, rsCols, rid)
                 Dim n As New List(Of String)
                 For k As Integer = 0 To cols.Count - 1
                     n.Add("[" & cols(k).Name & "] = @v" & k)
@@ -1359,35 +1361,34 @@ Namespace Global.DAO
                     c.Parameters.Add(New Mono.Data.Sqlite.SqliteParameter("@rid", rid))
                     c.ExecuteNonQuery()
                 End Using
+                Return ReadRow(cn, table, rsCols, rid)
             End Using
-        End Sub
+        End Function
 
         ' The stored row rid, in the recordset's columns (a computed column keeps Null).
-        Public Shared Function ReadRow(ByVal path As String, ByVal table As String, ByVal cols As List(Of JetColumn), ByVal rid As Long) As Object()
+        Private Shared Function ReadRow(ByVal cn As Mono.Data.Sqlite.SqliteConnection, ByVal table As String, ByVal cols As List(Of JetColumn), ByVal rid As Long) As Object()
             Dim row(cols.Count - 1) As Object
-            Using cn As Mono.Data.Sqlite.SqliteConnection = Connect(path)
-                Using c As New Mono.Data.Sqlite.SqliteCommand("SELECT * FROM [" & table & "] WHERE _rowid_ = @rid", cn)
-                    c.Parameters.Add(New Mono.Data.Sqlite.SqliteParameter("@rid", rid))
-                    Using r As Mono.Data.Sqlite.SqliteDataReader = c.ExecuteReader()
-                        If r.Read() Then
-                            For k As Integer = 0 To cols.Count - 1
-                                row(k) = DBNull.Value
-                                If Not cols(k).IsTableColumn Then Continue For
-                                For m As Integer = 0 To r.FieldCount - 1
-                                    If String.Equals(r.GetName(m), cols(k).Name, StringComparison.OrdinalIgnoreCase) Then
-                                        Dim v As Object
-                                        Try
-                                            v = r.GetValue(m)
-                                        Catch ex As Exception
-                                            v = r.GetString(m)
-                                        End Try
-                                        row(k) = FromColumn(v, cols(k).DaoType)
-                                        Exit For
-                                    End If
-                                Next
+            Using c As New Mono.Data.Sqlite.SqliteCommand("SELECT * FROM [" & table & "] WHERE _rowid_ = @rid", cn)
+                c.Parameters.Add(New Mono.Data.Sqlite.SqliteParameter("@rid", rid))
+                Using r As Mono.Data.Sqlite.SqliteDataReader = c.ExecuteReader()
+                    If r.Read() Then
+                        For k As Integer = 0 To cols.Count - 1
+                            row(k) = DBNull.Value
+                            If Not cols(k).IsTableColumn Then Continue For
+                            For m As Integer = 0 To r.FieldCount - 1
+                                If String.Equals(r.GetName(m), cols(k).Name, StringComparison.OrdinalIgnoreCase) Then
+                                    Dim v As Object
+                                    Try
+                                        v = r.GetValue(m)
+                                    Catch ex As Exception
+                                        v = r.GetString(m)
+                                    End Try
+                                    row(k) = FromColumn(v, cols(k).DaoType)
+                                    Exit For
+                                End If
                             Next
-                        End If
-                    End Using
+                        Next
+                    End If
                 End Using
             End Using
             Return row
