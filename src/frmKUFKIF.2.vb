@@ -12,8 +12,9 @@ Partial Public Class frmKUFKIF
         da = MsgBox("Ukoliko je otvoren program ePDV. Moram ga zatvoriti" & vbNewLine & "Da lizelite nastaviti ?", MsgBoxStyle.YesNo)
         If da = vbNo Then Exit Sub
         ' The e-VAT program is closed first so it holds no handle on its database while rows are
-        ' rewritten and the file is compacted.
-        For Each p As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses()
+        ' rewritten and the file is compacted. The processes are looked up by name: reading the name
+        ' of every process throws under Mono for one that ends meanwhile.
+        For Each p As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("ePDV")
             If p.ProcessName = "ePDV" Then
                 p.Kill()
             End If

@@ -14,9 +14,9 @@ Public Class KufKifTests
         Return Format(m, "00") & "-" & Right(Godina, 2)
     End Function
 
-    ' One voucher line: account, debit, credit, VAT base, document number, tax period, partner type.
-    Private Shared Function Stavka(konto As String, d As Decimal, p As Decimal, osnovica As Decimal, brojdok As String, period As String, Optional tip As String = "0 - Registrovani PDV obveznik") As Object()
-        Return {konto, d, p, osnovica, brojdok, period, tip}
+    ' One voucher line: account, debit, credit, VAT base, document number, tax period, partner type, receipt day.
+    Private Shared Function Stavka(konto As String, d As Decimal, p As Decimal, osnovica As Decimal, brojdok As String, period As String, Optional tip As String = "0 - Registrovani PDV obveznik", Optional prijem As String = "05.03.") As Object()
+        Return {konto, d, p, osnovica, brojdok, period, tip, prijem & Godina}
     End Function
 
     ' Posts a voucher as the posting window leaves it: its lines in the working journal, then SpremiNalog.
@@ -34,7 +34,7 @@ Public Class KufKifTests
             rs.Fields("partnerentitet").Value = "Republika Srpska" : rs.Fields("partnermjesto").Value = "Doboj"
             rs.Fields("partenrjib").Value = "4400000000007" : rs.Fields("partnerpdv").Value = "400000000007"
             rs.Fields("partnertip").Value = l(6)
-            rs.Fields("datumdokumenta").Value = "05.03." & Godina : rs.Fields("datumprijema").Value = "05.03." & Godina
+            rs.Fields("datumdokumenta").Value = l(7) : rs.Fields("datumprijema").Value = l(7)
             rs.Fields("konto").Value = l(0) : rs.Fields("duguje").Value = l(1) : rs.Fields("potrazuje").Value = l(2)
             rs.Fields("osnovicapdv").Value = l(3) : rs.Fields("epdvporeski").Value = l(5)
             rs.Update()
@@ -185,7 +185,6 @@ Public Class KufKifTests
     Public Sub VatRefundsListIssuedRequestsAndPaidRefundsOfTheMonth()
         Ui.Run(Sub()
                    NewData()
-                   KreirajTabele(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
                    Dim db = New DAO.DBEngine().OpenDatabase(FIRMA_PATH & "\" & Godina & "\knjizenja.mdb")
                    Dim rs = db.OpenRecordset("povratipdv")
                    For Each r In {({"12.03." & Godina, "John Smith", "100"}), ({"20.03." & Godina, "Anna Berg", "50"}), ({"02.04." & Godina, "Ola Nordmann", "10"})}
@@ -209,6 +208,82 @@ Public Class KufKifTests
                    Assert.Equal(3, f.DataGridView2.Rows.Count)
                    Assert.Equal("John Smith", f.DataGridView2.Rows(0).Cells(2).Value)
                    Assert.Equal("17.00", CStr(f.DataGridView2.Rows(1).Cells(9).Value).Replace(",", "."))
+               End Sub)
+    End Sub
+    <Fact>
+    Public Sub KufAndKifTakeTheLinesOfTheirMonth()
+        Ui.Run(Sub()
+                   NewData()
+                   NewEpdv()
+                   PostMarch()
+                   ' A supplier outside VAT, an April purchase, and a sale without VAT.
+                   Post(Stavka("5500", 50D, 0D, 0D, "U-2", Mj(3), "1 - Firma koja nije obveznik PDV"), Stavka("4320", 0D, 50D, 0D, "U-2", Mj(3), "1 - Firma koja nije obveznik PDV"))
+                   Post(Stavka("2700", 10D, 0D, 0D, "U-3", Mj(4)), Stavka("4320", 0D, 10D, 0D, "U-3", Mj(4)))
+                   Post(Stavka("2010", 50D, 0D, 0D, "I-2", Mj(3)), Stavka("6120", 0D, 50D, 0D, "I-2", Mj(3)))
+                   Dim k = OpenBooks(Mj(3))
+                   Assert.Equal({"U-1", "U-2"}, k.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(6).Value)))
+                   Assert.Equal(0D, CDec(k.DataGridView1.Rows(1).Cells(7).Value))
+                   k.TabControl2.SelectedIndex = 1
+                   Settle(k)
+                   Assert.Equal({"I-1"}, k.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(5).Value)))
+                   k.Button1.PerformClick()
+                   Dim kuf = Query(FIRMA_BAZA_EPDV, "select brojfakture, iznosbezpdv, iznosulaznogpdv from ekuf order by rednibroj")
+                   Assert.Equal(2, kuf.RecordCount)
+                   kuf.MoveNext()
+                   Assert.Equal("U-2", kuf.Fields(0).Value)
+                   Assert.Equal({50D, 0D}, {CDec(kuf.Fields(1).Value), CDec(kuf.Fields(2).Value)})
+                   ' The sale without VAT comes from the customer account, marked F.
+                   Dim kif = Query(FIRMA_BAZA_EPDV, "select brojfakture, iznosfakture, nastip from ekif where brojfakture = 'I-2'")
+                   Assert.Equal(1, kif.RecordCount)
+                   Assert.Equal({"50", "F"}, {CDec(kif.Fields(1).Value).ToString(), CStr(kif.Fields(2).Value)})
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeductibleVatIsTheVatLessItsNonDeductiblePart()
+        Ui.Run(Sub()
+                   NewData()
+                   NewEpdv()
+                   PostMarch()
+                   ' A farmer's invoice posted with its VAT only: the base is worked out at 17 %.
+                   Post(Stavka("2700", 10D, 0D, 0D, "U-4", Mj(3), "3 - Fizicko lice poljoprivreda i sumarstvo"), Stavka("4320", 0D, 10D, 0D, "U-4", Mj(3), "3 - Fizicko lice poljoprivreda i sumarstvo"))
+                   Dim k = OpenBooks(Mj(3))
+                   EditCell(k.DataGridView1, 0, 10, "5")
+                   k.Button1.PerformClick()
+                   Dim kuf = Query(FIRMA_BAZA_EPDV, "select iznosulaznogpdv, ulaznipdvkojisemozeodbiti, ulaznipdvkojisenemozeodbiti, iznosbezpdv, iznossapdv, iznospausal from ekuf where brojfakture = 'U-1'")
+                   Assert.Equal({17D, 12D, 5D, 100D, 117D, 0D}, Enumerable.Range(0, 6).Select(Function(i) CDec(kuf.Fields(i).Value)))
+                   kuf = Query(FIRMA_BAZA_EPDV, "select iznosulaznogpdv, ulaznipdvkojisemozeodbiti, ulaznipdvkojisenemozeodbiti, iznosbezpdv, iznossapdv, iznospausal from ekuf where brojfakture = 'U-4'")
+                   Assert.Equal({10D, 10D, 0D, 58.82D, 68.82D, 10D}, Enumerable.Range(0, 6).Select(Function(i) CDec(kuf.Fields(i).Value)))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TaxPeriodsComeFromTheReceiptDateAndTheMonthsRecordsAreReplaced()
+        Ui.Run(Sub()
+                   NewData()
+                   NewEpdv()
+                   ' No period given: the receipt date decides. A period given by hand stays.
+                   Post(Stavka("2700", 17D, 0D, 100D, "U-1", "", , "20.03."), Stavka("4320", 0D, 117D, 0D, "U-1", "", , "20.03."))
+                   Post(Stavka("2700", 34D, 0D, 200D, "U-5", Mj(4), , "06.03."), Stavka("4320", 0D, 234D, 0D, "U-5", Mj(4), , "06.03."))
+                   Post(Stavka("2700", 1.7D, 0D, 10D, "U-6", "00-00", , "02.03."), Stavka("4320", 0D, 11.7D, 0D, "U-6", "00-00", , "02.03."))
+                   ' What the ePDV program holds already: an earlier run for March, another kind of record, April.
+                   Dim db = New DAO.DBEngine().OpenDatabase(FIRMA_BAZA_EPDV)
+                   db.Execute("insert into ekuf (rednibroj, brojfakture, poreskiperiod, erkostip) values (1, 'STARO', '" & Mj(3) & "', 'FP')")
+                   db.Execute("insert into ekuf (rednibroj, brojfakture, datumprijema, poreskiperiod, erkostip) values (7, 'RUCNO', '10.03." & Godina & "', '" & Mj(3) & "', 'RU')")
+                   db.Execute("insert into ekuf (rednibroj, brojfakture, poreskiperiod, erkostip) values (1, 'APRIL', '" & Mj(4) & "', 'FP')")
+                   Dim k = OpenBooks(Mj(3))
+                   Assert.Equal(Mj(3), Ledger("select epdvporeski from dnevnik where brojdok = 'U-1' and konto = '2700'"))
+                   Assert.Equal(Mj(4), Ledger("select epdvporeski from dnevnik where brojdok = 'U-5' and konto = '2700'"))
+                   Assert.Equal({"U-1", "U-6"}, k.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(6).Value)))
+                   k.Button1.PerformClick()
+                   Dim kuf = Query(FIRMA_BAZA_EPDV, "select brojfakture, rednibroj from ekuf where poreskiperiod = '" & Mj(3) & "' order by rednibroj")
+                   Dim got As New List(Of String)
+                   While Not kuf.EOF
+                       got.Add(kuf.Fields(0).Value & " " & kuf.Fields(1).Value)
+                       kuf.MoveNext()
+                   End While
+                   Assert.Equal({"U-6 1", "RUCNO 2", "U-1 3"}, got)
+                   Assert.Equal("APRIL", Query(FIRMA_BAZA_EPDV, "select brojfakture from ekuf where poreskiperiod = '" & Mj(4) & "'").Fields(0).Value)
                End Sub)
     End Sub
 End Class
