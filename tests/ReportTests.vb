@@ -12,9 +12,14 @@ Public Class ReportTests
     Private Shared Sub Company()
         TestData.NewData()
         IO.File.Copy(IO.Path.Combine(appPath, "DATA", "Template", "knjizenjaTMP.mdb"), TempDb())
+        KreirajTabele(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
         Dim main As frmMain = Global.quaviria.My.MyProject.Forms.frmMain
         RemoveHandler main.Load, AddressOf main.frmMain_Load
         main.Show()
+        ' An error in a window's event handler is noted instead of Mono's error dialog, whose Quit ends the
+        ' test host (frmMain's FormClosing calls Application.Exit again).
+        If Not Hooked Then AddHandler Application.ThreadException, Sub(o, e) Ui.Seen.Add(e.Exception.Message)
+        Hooked = True
     End Sub
 
     ' Posts journal lines (voucher, date, account, partner, debit, credit) into a database's dnevnik.
@@ -67,6 +72,22 @@ Public Class ReportTests
         Return PdfText(f)
     End Function
 
+    Private Shared Hooked As Boolean
+
+    Private Shared Function Journal() As String
+        Return IO.Path.Combine(FIRMA_PATH, TestData.Godina, "knjizenja.mdb")
+    End Function
+
+    ' The text of the PDF that frmAkrobat shows (it takes the file on its first timer tick).
+    Private Shared Function ShownPdf() As String
+        Dim a = Application.OpenForms.OfType(Of frmAkrobat)().Single()
+        For i = 1 To 50
+            If a.Acrobat.src <> "" Then Exit For
+            Threading.Thread.Sleep(100) : Application.DoEvents()
+        Next
+        Return PdfText(a.Acrobat.src.Replace("\", "/"))
+    End Function
+
     ' What the open preview window (frmStampanje) shows.
     Private Shared Function Preview() As String
         Application.DoEvents()
@@ -114,6 +135,74 @@ Public Class ReportTests
                    Assert.Matches("2020 .* 500.00", shown)
                    Assert.Matches("UKUPAN ZBIR BILANSA .* 500.00 +500.00", shown)
                    Assert.DoesNotContain("570.00", shown)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub JournalIsPreviewedWithEveryPostedLine()
+        Ui.Run(Sub()
+                   Company()
+                   Post(Journal(), {"1", "10.01." & TestData.Godina, "2020", "Bor", 300D, 0D}, {"2", "15.01." & TestData.Godina, "6120", "Lipa", 0D, 300D})
+                   Global.quaviria.My.MyProject.Forms.frmMain.DnevnikKnjizenjaToolStripMenuItem.PerformClick()
+                   Dim shown = Preview()
+                   Assert.Contains("DNEVNIK KNJIŽENJA", shown)
+                   Assert.Matches("2020 +Bor +300.00 +0.00", shown)
+                   Assert.Matches("6120 +Lipa +0.00 +300.00", shown)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AccountCardIsPrintedAndExportedWithItsRunningBalance()
+        Ui.Run(Sub()
+                   Company()
+                   Dim g = TestData.Godina
+                   Post(Journal(), {"1", "10.01." & g, "2020", "Bor", 300D, 0D}, {"2", "15.01." & g, "2020", "Bor", 0D, 120D}, {"2", "15.01." & g, "6120", "Bor", 0D, 300D})
+                   ANALITIKA = 0 : ACROBAT_IMA = 1 : ACROBAT_PREGLED = 0
+                   Dim f As frmSP = Global.quaviria.My.MyProject.Forms.frmSP
+                   f.Show()
+                   f.TextBox1.Text = "2020"
+                   f.DateTimePicker1.Value = New Date(CInt(g), 1, 1) : f.DateTimePicker2.Value = New Date(CInt(g), 12, 31)
+                   Dim printed = Printout(Sub() f.Button2.PerformClick())
+                   Assert.Contains("Period od 01.01." & g & " do 31.12." & g, printed)
+                   Assert.Matches("2020 +Bor +300.00 +0.00 +300.00", printed)
+                   Assert.Matches("2020 +Bor +0.00 +120.00 +180.00", printed)
+                   Assert.DoesNotContain("6120", printed)
+                   f.Button4.PerformClick()
+                   Assert.Matches("2020 +Bor +0.00 +120.00 +180.00", ShownPdf())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReceivablesAreExportedPerPartner()
+        Ui.Run(Sub()
+                   Company()
+                   Dim g = TestData.Godina
+                   Post(Journal(), {"1", "10.01." & g, "2020", "Bor", 300D, 0D}, {"2", "15.01." & g, "2020", "Bor", 0D, 120D}, {"3", "16.01." & g, "2010", "Lipa", 50D, 0D})
+                   POTRAZIVANJA = 1 : DUGOVANJA = 0 : ACROBAT_PREGLED = 0
+                   Dim f As frmSaldaPart = Global.quaviria.My.MyProject.Forms.frmSaldaPart
+                   f.Show()
+                   f.DateTimePicker2.Value = New Date(CInt(g), 12, 31)
+                   f.Button4.PerformClick()
+                   Dim pdf = ShownPdf()
+                   Assert.Matches("Bor .* 300.00 +120.00 +180.00", pdf)
+                   Assert.Matches("Lipa .* 50.00 +0.00 +50.00", pdf)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CashBookIsPrinted()
+        Ui.Run(Sub()
+                   Company()
+                   Dim d = New DAO.DBEngine().OpenDatabase(TempDb())
+                   d.Execute("INSERT INTO dnevnikblagajne (rbr, datum, tem1, opis, ulaz, izlaz) VALUES ('1', '05.02." & TestData.Godina & "', '7', 'Uplata pazara', 250, 0)")
+                   d.Close()
+                   Dim f As frmDnevnikBlagajne = Global.quaviria.My.MyProject.Forms.frmDnevnikBlagajne
+                   f.Show()
+                   f.Label6.Text = "250.00"
+                   Dim printed = Printout(Sub() f.ToolStripButton3.PerformClick())
+                   Assert.Contains(TestData.FirmaNaziv, printed)
+                   Assert.Matches("Uplata pazara +250.00 +0.00", printed)
+                   Assert.Contains("250.00 KM", printed)
                End Sub)
     End Sub
 End Class
