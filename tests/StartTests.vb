@@ -39,7 +39,7 @@ Public Class StartTests
     ' The program's folder is Application.StartupPath, under the test host the host's own folder: the
     ' start routine finds the shipped quaviria.ini and quaviria.mdb laid there (taken away after) and
     ' the update site that ini names.
-    Private Shared Sub InProgramFolder(body As Action)
+    Public Shared Sub InProgramFolder(body As Action)
         Dim laid As New List(Of String)
         For Each name In {"quaviria.ini", "quaviria.mdb", "version.txt"}
             Dim target = IO.Path.Combine(Application.StartupPath, name)

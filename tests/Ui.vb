@@ -22,6 +22,9 @@ Public Module Ui
                                                         Next
                                                     End Sub)
             UiThread.SetApartmentState(System.Threading.ApartmentState.STA)
+            ' The regional settings the program was written for (short date dd.MM.yyyy, decimal comma),
+            ' which the start command and .ci/run give through LANG=de_DE.UTF-8.
+            UiThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
             UiThread.IsBackground = True
             UiThread.Start()
         End If
