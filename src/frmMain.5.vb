@@ -43,7 +43,9 @@ Partial Public Class frmMain
             End If
 
         Else
-            Application.Exit()
+            ' Mono's Application.Exit raises this FormClosing again, so it is called once.
+            Static Izlazak As Boolean
+            If Not Izlazak Then Izlazak = True : Application.Exit()
             Exit Sub
         End If
     End Sub

@@ -88,6 +88,19 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub ClosingTheMainWindowAsksOnceAndCloses()
+        InProgramFolder(Sub()
+                            Dim main As frmMain = Forms.frmMain
+                            main.Show()
+                            Application.DoEvents()
+                            BACKUP_PODSJETNIK = 0
+                            main.Close()
+                            Assert.Equal(1, Ui.Seen.Where(Function(s) s.Contains("napustite program")).Count())
+                            Assert.False(main.Visible)
+                        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SettingsPartLoadsACompleteIniAndAsksForAMissingKey()
         Ui.Run(Sub()
                    Dim folder = TestData.NewData()
