@@ -7,11 +7,10 @@ Public Class ReportTests
     ' cups-pdf writes each printout to ~/PDF (its Out setting).
     Private Shared ReadOnly PrintDir As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
 
-    ' The test company (TestData) with its work file as the main window makes it when the year is chosen,
+    ' The test company (TestData) with the tables the main window makes when the year is chosen,
     ' and the main window shown without its start (Load), so that preview windows open in it.
     Private Shared Sub Company()
         TestData.NewData()
-        IO.File.Copy(IO.Path.Combine(appPath, "DATA", "Template", "knjizenjaTMP.mdb"), TempDb())
         KreirajTabele(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
         Dim main As frmMain = Global.quaviria.My.MyProject.Forms.frmMain
         RemoveHandler main.Load, AddressOf main.frmMain_Load
@@ -75,7 +74,7 @@ Public Class ReportTests
     Private Shared Hooked As Boolean
 
     Private Shared Function Journal() As String
-        Return IO.Path.Combine(FIRMA_PATH, TestData.Godina, "knjizenja.mdb")
+        Return FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb"
     End Function
 
     ' The text of the PDF that frmAkrobat shows (it takes the file on its first timer tick).
@@ -203,6 +202,52 @@ Public Class ReportTests
                    Assert.Contains(TestData.FirmaNaziv, printed)
                    Assert.Matches("Uplata pazara +250.00 +0.00", printed)
                    Assert.Contains("250.00 KM", printed)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub VatRefundRequestsAndPaymentsArePreviewed()
+        Ui.Run(Sub()
+                   Company()
+                   Dim g = TestData.Godina
+                   Dim d = New DAO.DBEngine().OpenDatabase(Journal())
+                   d.Execute("INSERT INTO povratipdv (datum, partnernaziv, brojfakture, iznosbezpdv, iznospdv, iznossapdv) VALUES ('12.03." & g & "', 'John Smith', 'R-100', 100, 17, 117)")
+                   d.Execute("INSERT INTO povratipdv (datum, partnernaziv, brojfakture, iznosbezpdv, iznospdv, iznossapdv) VALUES ('02.04." & g & "', 'Ola Nordmann', 'R-10', 10, 1.7, 11.7)")
+                   d.Execute("INSERT INTO dnevnikblagajne (datum, tipdok, izlaz, partnersifra, partnernaziv) VALUES ('25.03." & g & "', '104', 17, '', 'John Smith')")
+                   d.Close()
+                   Dim f As frmPovratPDV = Global.quaviria.My.MyProject.Forms.frmPovratPDV
+                   f.Show()
+                   f.ComboPorPer.SelectedItem = "03-" & Right(g, 2)
+                   f.Button1.PerformClick()
+                   Dim shown = Preview()
+                   Assert.Matches("John Smith .*R-100 +100.00 +17.00 +117.00", shown)
+                   Assert.DoesNotContain("Ola Nordmann", shown)
+                   f.TabControl1.SelectedIndex = 1
+                   f.Button1.PerformClick()
+                   Assert.Matches("John Smith .* 17.00", Preview())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PeriodicCashReportIsPreviewedWithItsBalance()
+        Ui.Run(Sub()
+                   Company()
+                   Dim g = TestData.Godina
+                   Dim d = New DAO.DBEngine().OpenDatabase(Journal())
+                   d.Execute("INSERT INTO dnevnikblagajne (datum, tipdok, tem1, tem2, opisd, opis, ulaz, izlaz) VALUES ('05.02." & g & "', '101', '1', '', 'Uplata', 'pazar', 250, 0)")
+                   d.Execute("INSERT INTO dnevnikblagajne (datum, tipdok, tem1, tem2, opisd, opis, ulaz, izlaz) VALUES ('06.02." & g & "', '102', '', '1', 'Isplata', 'gorivo', 0, 40)")
+                   d.Execute("INSERT INTO dnevnikblagajne (datum, tipdok, tem1, tem2, opisd, opis, ulaz, izlaz) VALUES ('06.05." & g & "', '102', '', '2', 'Isplata', 'kasnije', 0, 5)")
+                   d.Close()
+                   Dim f As frmPeriodivniBlagajna = Global.quaviria.My.MyProject.Forms.frmPeriodivniBlagajna
+                   f.Show()
+                   f.DateTimePicker1.Value = New Date(CInt(g), 2, 1) : f.DateTimePicker2.Value = New Date(CInt(g), 2, 28)
+                   f.Button2.PerformClick()
+                   Dim shown = Preview()
+                   Assert.Contains("IZVJEŠTAJ BLAGAJNE ZA PEROD OD: 01.02." & g & " DO:28.02." & g, shown)
+                   Assert.Matches("Uplata - pazar +250.00 +0.00", shown)
+                   Assert.Matches("Isplata - gorivo +0.00 +40.00", shown)
+                   Assert.DoesNotContain("kasnije", shown)
+                   Assert.Contains("210.00", shown)
                End Sub)
     End Sub
 End Class
