@@ -1230,7 +1230,7 @@ Namespace Global.DAO
                 For Each row As Object() In res.Rows
                     Dim v As Object = row(k + If(res.HasRowId, 1, 0))
                     If v Is Nothing OrElse IsDBNull(v) Then Continue For
-                    jc.DaoType = If(TypeOf v Is Integer, 4, If(TypeOf v Is Long, 16, If(TypeOf v Is Double, 7, If(TypeOf v Is Boolean, 1, If(TypeOf v Is Date, 8, 10)))))
+                    jc.DaoType = If(TypeOf v Is Integer, 4, If(TypeOf v Is Long, 16, If(TypeOf v Is Decimal, 5, If(TypeOf v Is Double, 7, If(TypeOf v Is Boolean, 1, If(TypeOf v Is Date, 8, 10))))))
                     Exit For
                 Next
                 If jc.DaoType = 10 Then jc.Size = 255
@@ -1238,9 +1238,11 @@ Namespace Global.DAO
             Return res
         End Function
 
+        ' A computed value: a count as Long (Integer), a number as Currency (Decimal), as Jet gives them for
+        ' sums and differences of the program's currency columns.
         Private Shared Function Expr(ByVal v As Object) As Object
             If TypeOf v Is Long AndAlso CLng(v) >= Integer.MinValue AndAlso CLng(v) <= Integer.MaxValue Then Return CInt(v)
-            If TypeOf v Is Decimal Then Return CDbl(v)
+            If TypeOf v Is Double AndAlso Math.Abs(CDbl(v)) < 900000000000000.0 Then Return Math.Round(CDec(CDbl(v)), 4)
             Return v
         End Function
 
