@@ -15,6 +15,9 @@ Public Class MessageBox
         Button1 = New System.Windows.Forms.Button()
         Button2 = New System.Windows.Forms.Button()
         Me.SuspendLayout()
+        Label1.Name = "Label1"
+        Button1.Name = "Button1"
+        Button2.Name = "Button2"
         Label1.Location = New System.Drawing.Point(12, 12)
         Label1.Size = New System.Drawing.Size(416, 110)
         Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!)
@@ -46,6 +49,7 @@ Public Class MessageBox
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Name = "MessageBox"
         Me.Text = Naslov
         Me.ResumeLayout(False)
     End Sub

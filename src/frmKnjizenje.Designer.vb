@@ -1483,6 +1483,7 @@ Partial Class frmKnjizenje
         Me.TextBox13.Name = "TextBox13"
         Me.TextBox13.Size = New System.Drawing.Size(120, 20)
         Me.TextBox13.TabIndex = 100
+        Me.TextBox13.Text = "0"
         '
         'Label10
         '
