@@ -50,7 +50,7 @@ Public Class frmStavkaBlagajne
         rs = qd.OpenRecordset()
         If Not rs.EOF Then
             ' A payment has its number in tem2 or an outflow.
-            If rs.Fields("tem2").Value & "" <> "" Or Val(rs.Fields("izlaz").Value & "") <> 0 Then
+            If rs.Fields("tem2").Value & "" <> "" Or Broj(rs.Fields("izlaz").Value) <> 0 Then
                 RadioButton2.Checked = True
             Else
                 RadioButton1.Checked = True
@@ -76,7 +76,7 @@ Public Class frmStavkaBlagajne
                                        New String() {"virman", "virmanp", "virmanu", "VukPDV", "VPPDV", "VUPDV"}}
             For r As Integer = 0 To 2
                 For c As Integer = 0 To 5
-                    DataGridView1.Rows(r).Cells(c + 1).Value = Format(Val(rs.Fields(polja(r)(c)).Value & ""), "0.00")
+                    DataGridView1.Rows(r).Cells(c + 1).Value = Format(Broj(rs.Fields(polja(r)(c)).Value), "0.00")
                 Next
             Next
         End If
@@ -155,6 +155,12 @@ Public Class frmStavkaBlagajne
         DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex + 3).Value = Format(ukupno * PR_STOPA_PDV / 100, "0.00")
     End Sub
 
+    Private Function Broj(v As Object) As Decimal
+        If v Is Nothing OrElse IsDBNull(v) Then Return 0
+        Return CDec(v)
+    End Function
+
+    ' An amount typed with a decimal comma or point.
     Private Function Iznos(r As Integer, c As Integer) As Decimal
         Dim v As String = Replace(DataGridView1.Rows(r).Cells(c).Value & "", ",", ".")
         Return CDec(Val(v))

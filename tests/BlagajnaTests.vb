@@ -1,0 +1,268 @@
+''' <summary>
+''' The cash book (Dokumenti › Dnevnik blagajne): entries of a day, saving and opening days, the
+''' proposed ledger voucher and its posting, the periodic report's data, numbering, the balance
+''' carried forward and the settings; then the rules they rest on.
+''' </summary>
+Public Class BlagajnaTests
+    Private Shared ReadOnly Property Forms As Object
+        Get
+            Return Global.quaviria.My.MyProject.Forms
+        End Get
+    End Property
+
+    Private Shared Function Tmp() As String
+        Return appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb"
+    End Function
+
+    Private Shared Function Knj() As String
+        Return FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb"
+    End Function
+
+    ' Rows of a query as "a|b|c" lines, amounts as 0.00.
+    Private Shared Function Rows(db As String, sql As String) As List(Of String)
+        Dim l As New List(Of String)
+        Dim d = New DAO.DBEngine().OpenDatabase(db)
+        Dim rs = d.OpenRecordset(sql)
+        While Not rs.EOF
+            Dim s As New List(Of String)
+            For i = 0 To rs.Fields.Count - 1
+                Dim v = rs.Fields(i).Value
+                s.Add(If(TypeOf v Is Decimal OrElse TypeOf v Is Double, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v & ""))
+            Next
+            l.Add(String.Join("|", s))
+            rs.MoveNext()
+        End While
+        d.Close()
+        Return l
+    End Function
+
+    ' konto, duguje, potrazuje of voucher lines.
+    Private Shared Function Lines(db As String, table As String, Optional where As String = "") As List(Of String)
+        Return Rows(db, "select konto, duguje, potrazuje from " & table & " " & where & " order by id")
+    End Function
+
+    ' Lets the form's timers (grid refresh, totals) run.
+    Private Shared Sub Pump()
+        For i = 1 To 8
+            Application.DoEvents()
+            Threading.Thread.Sleep(60)
+        Next
+    End Sub
+
+    ' A company at the start (its tables made as the start makes them), with the cash book's
+    ' settings (blagajna.ini), a receipt type and two payment types (a deposit to the bank, a
+    ' supplier payment), a supplier from the Federation, and the cash book opened from Dokumenti ›
+    ' Dnevnik blagajne in the main window.
+    Private Shared Function CashBook() As frmDnevnikBlagajne
+        NewData()
+        KreirajTabele(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
+        AzurirajBaze(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
+        Dim ini As New IniFile(FIRMA_PATH & "\blagajna.ini")
+        For Each kv In {"KONTOBL_PVR=6010", "KONTOBL_NVR=5010", "KONTOBL_PPVR=1340", "KONTOBL_UKPDV=1349", "KONTOBL_PRP=6110",
+                        "KONTOBL_PRU=6120", "KONTOBL_KARTICE=2433", "KONTOBL_VIRMAN=2434", "KONTOBL_SKLPR=1200", "KONTOBL_TRPR=5110", "KONTOBL_PDVPR=4709"}
+            ini.PutINISetting("KONTA", kv.Split("="c)(0), kv.Split("="c)(1))
+        Next
+        ini.PutINISetting("BLAGAJNA", "BLAGAJNA_SIFRA", "1")
+        ini.PutINISetting("BLAGAJNA", "BLAGAJNA_BROJ", "1")
+        ini.PutINISetting("BLAGAJNA", "BLAGAJNA_PDV", "0")
+        ini.PutINISetting("BLAGAJNA", "BLAGAJNA_DONOS_DA", "0")
+        Dim db = New DAO.DBEngine().OpenDatabase(PUTANJA_SEME_KNIZENJA)
+        db.Execute("insert into dokumentiblagajne (tip, opis, grupa, kontod, kontop, artikl) values ('001', 'Uplatnica', 0, '2430', '', 1)")
+        db.Execute("insert into dokumentiblagajne (tip, opis, grupa, kontod, kontop, artikl) values ('101', 'Polog pazara', 1, '', '2430', 0)")
+        db.Execute("insert into dokumentiblagajne (tip, opis, grupa, kontod, kontop, artikl) values ('102', 'Isplata dobavljacu', 1, '', '2430', 0)")
+        db.Close()
+        db = New DAO.DBEngine().OpenDatabase(PARTNERI_A)
+        db.Execute("insert into partneri (sifra, naziv, mjesto, entitet, tippartnera, jib, pdv) values ('77', 'Dobavljac FB', 'Sarajevo', 'Federacija BIH', '0 - Registrovani PDV obveznik', '4200000000007', '200000000007')")
+        db.Close()
+        Dim main As frmMain = Forms.frmMain
+        RemoveHandler main.Load, AddressOf main.frmMain_Load
+        main.Show()
+        main.DnevnikBlagajneToolStripMenuItem.PerformClick()
+        Pump()
+        Return Forms.frmDnevnikBlagajne
+    End Function
+
+    ' One entry through Nova stavka (or Izmjena stavke of the current row): document type, number
+    ' (proposed when empty), description, partner and the cash, card and PDV amounts.
+    Private Shared Sub Entry(button As ToolStripButton, tip As String, opis As String, gotovina As Decimal,
+                             Optional partner As String = "", Optional broj As String = Nothing, Optional kartica As Decimal = 0, Optional pdv As Decimal = 0)
+        button.PerformClick()
+        Dim s As frmStavkaBlagajne = Forms.frmStavkaBlagajne
+        If tip.StartsWith("1") Then s.RadioButton2.Checked = True Else s.RadioButton1.Checked = True
+        s.ComboBox1.SelectedIndex = s.ComboBox1.Items.Cast(Of String).ToList().FindIndex(Function(i) i.StartsWith(tip))
+        If broj IsNot Nothing Then s.TextBox1.Text = broj
+        s.TextBox2.Text = opis
+        s.TextBox4.Text = partner
+        s.TextBox4.Focus() : s.TextBox2.Focus()
+        s.DataGridView1.Rows(0).Cells(1).Value = Format(gotovina, "0.00")
+        s.DataGridView1.Rows(0).Cells(4).Value = Format(pdv, "0.00")
+        s.DataGridView1.Rows(1).Cells(1).Value = Format(kartica, "0.00")
+        s.Button1.PerformClick()
+        Pump()
+    End Sub
+
+    ' A day: a cash and card receipt of goods with its PDV, and a payment to the supplier.
+    Private Shared Sub TypicalDay(f As frmDnevnikBlagajne)
+        Entry(f.ToolStripButton1, "001", "Pazar", 117, kartica:=58.5, pdv:=25.5)
+        Entry(f.ToolStripButton1, "102", "Roba", 40, "77")
+    End Sub
+
+    ' The voucher the typical day proposes: the cash lines, the supplier's side on the Federation's
+    ' supplier account, the card receipts, the output PDV, then the goods sold (sales, cost, stock,
+    ' PDV in stock).
+    Private Shared ReadOnly Voucher As String() = {"2430|117.00|0.00", "2430|0.00|40.00", "4330|40.00|0.00", "2433|58.50|0.00", "4700|0.00|25.50",
+                                                    "6010|0.00|175.50", "5010|150.00|0.00", "1340|0.00|150.00", "1349|25.50|0.00"}
+
+    Private Shared Function Dan(f As frmDnevnikBlagajne) As String
+        Return Format(f.DateTimePicker1.Value, "dd.MM.yyyy")
+    End Function
+
+    <Fact>
+    Public Sub EntryIsEnteredAndEdited()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   Entry(f.ToolStripButton1, "001", "Pazar", 100)
+                   Entry(f.ToolStripButton1, "102", "Gorivo", 30, "77")
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(3)
+                   Entry(f.ToolStripButton2, "102", "Gorivo i ulje", 35, "77")
+                   Assert.Equal({"1|1||Pazar|100.00|0.00|001|Uplatnica||2430|", "2||1|Gorivo i ulje|0.00|35.00|102|Isplata dobavljacu|Dobavljac FB||2430"},
+                                Rows(Tmp, "select rbr, tem1, tem2, opis, ulaz, izlaz, tipdok, opisd, partnernaziv, kontod, kontop from dnevnikblagajne order by id"))
+                   Assert.Equal(2, f.DataGridView1.Rows.Count)
+                   Assert.Equal(65D, CDec(f.Label6.Text))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeletedEntryLeavesTheOthersRenumbered()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   Entry(f.ToolStripButton1, "001", "A", 10)
+                   Entry(f.ToolStripButton1, "001", "B", 20)
+                   Entry(f.ToolStripButton1, "001", "C", 30)
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(3)
+                   f.ToolStripButton5.PerformClick()
+                   Assert.Equal({"1|A", "2|C"}, Rows(Tmp, "select rbr, opis from dnevnikblagajne order by id"))
+                   Assert.Equal(2, f.DataGridView1.Rows.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DayIsSavedIntoTheYearsLedger()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   TypicalDay(f)
+                   f.ToolStripButton7.PerformClick()
+                   f.ToolStripButton7.PerformClick()
+                   Assert.Equal({Dan(f) & "|1|Pazar|117.00|0.00", Dan(f) & "|2|Roba|0.00|40.00"},
+                                Rows(Knj, "select datum, rbr, opis, ulaz, izlaz from dnevnikblagajne order by id"))
+                   Assert.Contains(Ui.Seen, Function(m) m.Contains("uspjesno spremljen"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NewDayIsStartedAndTheSavedDayOpened()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   TypicalDay(f)
+                   f.ToolStripButton7.PerformClick()
+                   Ui.Seen.Clear()
+                   f.ToolStripButton8.PerformClick()
+                   Pump()
+                   Assert.DoesNotContain(Ui.Seen, Function(m) m.Contains("nije spremljen"))
+                   Assert.Equal(0, f.DataGridView1.Rows.Count)
+                   f.ToolStripButton9.PerformClick()
+                   Dim o As frmOpenDB = Forms.frmOpenDB
+                   Assert.Equal({Dan(f) & "|117,00|40,00|77,00"}, o.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.FormattedValue))))
+                   o.Button1.PerformClick()
+                   Pump()
+                   Assert.Equal({"Pazar", "Roba"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(6).Value))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ProposedVoucherOfTheDayIsShown()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   TypicalDay(f)
+                   f.TabControl1.SelectedIndex = 1
+                   Pump()
+                   Assert.Equal(Voucher, Lines(Tmp, "dnevniktmpbl"))
+                   Assert.Equal(Voucher.Count, f.DataGridView2.Rows.Count)
+                   Assert.Equal({391D, 391D, 0D}, {CDec(f.Label18.Text), CDec(f.Label19.Text), CDec(f.Label39.Text)})
+                   Assert.True(f.ToolStripButton13.Available)
+                   Assert.Equal("Blagajna " & Dan(f), f.TextBox6.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DayIsPostedToTheLedger()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   TypicalDay(f)
+                   f.TabControl1.SelectedIndex = 1
+                   Pump()
+                   f.ToolStripButton13.PerformClick()
+                   Assert.Equal("2", f.Label3.Text)
+                   Assert.Equal(Voucher, Lines(Knj, "dnevnik", "where brojnaloga = '2'"))
+                   Assert.Equal({"2|Blagajna " & Dan(f) & "|391.00|391.00"}, Rows(Knj, "select brojnaloga, opisnaloga, duguje, potrazuje from nalozi"))
+                   Assert.Equal({"2", "2"}, Rows(Tmp, "select brojnaloga from dnevnikblagajne"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DayGoesIntoTheVoucherInProgress()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   TypicalDay(f)
+                   f.TabControl1.SelectedIndex = 1
+                   Pump()
+                   Ui.Answer = DialogResult.No
+                   f.ToolStripButton4.PerformClick()
+                   Assert.Equal(Voucher, Lines(Tmp, "dnevnik", "where brojnaloga = 'U PRIPREMI'"))
+                   Assert.Equal({"U PRIPREMI|391.00|391.00"}, Rows(Tmp, "select brojnaloga, duguje, potrazuje from nalozi"))
+                   Assert.Equal(2, Rows(Knj, "select id from dnevnikblagajne").Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DayIsDeletedWithItsLedgerVoucher()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   TypicalDay(f)
+                   f.TabControl1.SelectedIndex = 1
+                   Pump()
+                   f.ToolStripButton13.PerformClick()
+                   f.TabControl1.SelectedIndex = 0
+                   f.ToolStripButton7.PerformClick()
+                   f.ToolStripButton12.PerformClick()
+                   Pump()
+                   Assert.Empty(Rows(Tmp, "select id from dnevnikblagajne"))
+                   Assert.Empty(Rows(Knj, "select id from dnevnikblagajne"))
+                   Assert.Empty(Rows(Knj, "select id from dnevnik"))
+                   Assert.Equal(0, f.DataGridView1.Rows.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PeriodicReportGetsTheEntriesOfThePeriod()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   Dim d1 = New Date(CInt(Godina), 3, 10)
+                   f.DateTimePicker1.Value = d1
+                   TypicalDay(f)
+                   f.ToolStripButton7.PerformClick()
+                   f.ToolStripButton8.PerformClick()
+                   f.DateTimePicker1.Value = d1.AddMonths(1)
+                   Entry(f.ToolStripButton1, "001", "Kasnije", 5)
+                   f.ToolStripButton7.PerformClick()
+                   f.ToolStripButton15.PerformClick()
+                   Dim p As frmPeriodivniBlagajna = Forms.frmPeriodivniBlagajna
+                   p.DateTimePicker1.Value = New Date(CInt(Godina), 3, 1)
+                   p.DateTimePicker2.Value = New Date(CInt(Godina), 3, 31)
+                   p.Button2.PerformClick()
+                   Assert.Equal({"1|10.03." & Godina & "|1||Uplatnica - Pazar|117.00|0.00", "2|10.03." & Godina & "||1|Isplata dobavljacu - Roba|0.00|40.00"},
+                                Rows(Tmp, "select rbr, datum, tem1, tem2, opis, ulaz, izlaz from PeriodicniBlagajna order by id"))
+                   Assert.Equal(77D, CDec(Saldo_Blagajne))
+               End Sub)
+    End Sub
+End Class
