@@ -241,6 +241,8 @@ Partial Public Class frmKnjizenje
     End Sub
 
     Private Sub PrintDocument1_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Drawn in points scaled to hundredths of an inch: Mono's PostScript printing enlarges text drawn in Display units.
+        e.Graphics.PageUnit = GraphicsUnit.Point : e.Graphics.ScaleTransform(0.72F, 0.72F)
         Dim gridview As DataGridView = DataGridSelekt
 
 

@@ -73,6 +73,11 @@ Public Class ReportTests
 
     Private Shared Hooked As Boolean
 
+    ' A pattern for one line of a report: its parts in order, amounts as the culture writes them.
+    Private Shared Function Line(ParamArray parts() As Object) As String
+        Return String.Join(" +", parts.Select(Function(p) Text.RegularExpressions.Regex.Escape(If(TypeOf p Is Decimal, Format(p, "#,0.00"), CStr(p)))))
+    End Function
+
     Private Shared Function Journal() As String
         Return FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb"
     End Function
@@ -103,17 +108,17 @@ Public Class ReportTests
                    PRIKAZ_PDF = 0
                    Dim printed = Printout(Sub() main.StampajToolStripMenuItem_Click(Nothing, Nothing))
                    Assert.Contains(TestData.FirmaNaziv, printed)
-                   Assert.Matches("4320 +Bor +0.00 +1,170.00", printed)
+                   Assert.Matches(Line("4320", "Bor", 0.00D, 1170.00D), printed)
 
                    PRIKAZ_PDF = 1
                    main.StampajToolStripMenuItem_Click(Nothing, Nothing)
                    Dim pdf = Exported("nalog")
                    Assert.Contains("NALOG ZA KNJIŽENJE", pdf)
-                   Assert.Matches("5400 +Bor +1,000.00", pdf)
+                   Assert.Matches(Line("5400", "Bor", 1000.00D), pdf)
 
                    AKTIVAN_DOKUMENT = "KNJIZENJE"
                    main.PregledStampeToolStripMenuItem_Click(Nothing, Nothing)
-                   Assert.Matches("4320 +Bor +0.00 +1,170.00", Preview())
+                   Assert.Matches(Line("4320", "Bor", 0.00D, 1170.00D), Preview())
                End Sub)
     End Sub
 
@@ -131,9 +136,9 @@ Public Class ReportTests
                    f.Button2.PerformClick()
                    Dim shown = Preview()
                    Assert.Contains("BRUTO BILANS ZA PEROD OD: 01.01." & g & " DO:31.12." & g, shown)
-                   Assert.Matches("2020 .* 500.00", shown)
-                   Assert.Matches("UKUPAN ZBIR BILANSA .* 500.00 +500.00", shown)
-                   Assert.DoesNotContain("570.00", shown)
+                   Assert.Matches(Line("2020") & ".*" & Line(500.00D), shown)
+                   Assert.Matches(Line("UKUPAN", "ZBIR", "BILANSA") & ".*" & Line(500.00D, 500.00D), shown)
+                   Assert.DoesNotContain(Format(570D, "#,0.00"), shown)
                End Sub)
     End Sub
 
@@ -145,8 +150,8 @@ Public Class ReportTests
                    Global.quaviria.My.MyProject.Forms.frmMain.DnevnikKnjizenjaToolStripMenuItem.PerformClick()
                    Dim shown = Preview()
                    Assert.Contains("DNEVNIK KNJIŽENJA", shown)
-                   Assert.Matches("2020 +Bor +300.00 +0.00", shown)
-                   Assert.Matches("6120 +Lipa +0.00 +300.00", shown)
+                   Assert.Matches(Line("2020", "Bor", 300.00D, 0.00D), shown)
+                   Assert.Matches(Line("6120", "Lipa", 0.00D, 300.00D), shown)
                End Sub)
     End Sub
 
@@ -163,11 +168,11 @@ Public Class ReportTests
                    f.DateTimePicker1.Value = New Date(CInt(g), 1, 1) : f.DateTimePicker2.Value = New Date(CInt(g), 12, 31)
                    Dim printed = Printout(Sub() f.Button2.PerformClick())
                    Assert.Contains("Period od 01.01." & g & " do 31.12." & g, printed)
-                   Assert.Matches("2020 +Bor +300.00 +0.00 +300.00", printed)
-                   Assert.Matches("2020 +Bor +0.00 +120.00 +180.00", printed)
+                   Assert.Matches(Line("2020", "Bor", 300.00D, 0.00D, 300.00D), printed)
+                   Assert.Matches(Line("2020", "Bor", 0.00D, 120.00D, 180.00D), printed)
                    Assert.DoesNotContain("6120", printed)
                    f.Button4.PerformClick()
-                   Assert.Matches("2020 +Bor +0.00 +120.00 +180.00", ShownPdf())
+                   Assert.Matches(Line("2020", "Bor", 0.00D, 120.00D, 180.00D), ShownPdf())
                End Sub)
     End Sub
 
@@ -183,8 +188,8 @@ Public Class ReportTests
                    f.DateTimePicker2.Value = New Date(CInt(g), 12, 31)
                    f.Button4.PerformClick()
                    Dim pdf = ShownPdf()
-                   Assert.Matches("Bor .* 300.00 +120.00 +180.00", pdf)
-                   Assert.Matches("Lipa .* 50.00 +0.00 +50.00", pdf)
+                   Assert.Matches(Line("Bor") & ".*" & Line(300.00D, 120.00D, 180.00D), pdf)
+                   Assert.Matches(Line("Lipa") & ".*" & Line(50.00D, 0.00D, 50.00D), pdf)
                End Sub)
     End Sub
 
@@ -200,7 +205,7 @@ Public Class ReportTests
                    f.Label6.Text = "250.00"
                    Dim printed = Printout(Sub() f.ToolStripButton3.PerformClick())
                    Assert.Contains(TestData.FirmaNaziv, printed)
-                   Assert.Matches("Uplata pazara +250.00 +0.00", printed)
+                   Assert.Matches(Line("Uplata", "pazara", 250.00D, 0.00D), printed)
                    Assert.Contains("250.00 KM", printed)
                End Sub)
     End Sub
@@ -220,11 +225,11 @@ Public Class ReportTests
                    f.ComboPorPer.SelectedItem = "03-" & Right(g, 2)
                    f.Button1.PerformClick()
                    Dim shown = Preview()
-                   Assert.Matches("John Smith .*R-100 +100.00 +17.00 +117.00", shown)
+                   Assert.Matches(Line("John", "Smith") & ".*" & Line("R-100", 100D, 17D, 117D), shown)
                    Assert.DoesNotContain("Ola Nordmann", shown)
                    f.TabControl1.SelectedIndex = 1
                    f.Button1.PerformClick()
-                   Assert.Matches("John Smith .* 17.00", Preview())
+                   Assert.Matches(Line("John", "Smith") & ".*" & Line(17.00D), Preview())
                End Sub)
     End Sub
 
@@ -244,10 +249,35 @@ Public Class ReportTests
                    f.Button2.PerformClick()
                    Dim shown = Preview()
                    Assert.Contains("IZVJEŠTAJ BLAGAJNE ZA PEROD OD: 01.02." & g & " DO:28.02." & g, shown)
-                   Assert.Matches("Uplata - pazar +250.00 +0.00", shown)
-                   Assert.Matches("Isplata - gorivo +0.00 +40.00", shown)
+                   Assert.Matches(Line("Uplata", "-", "pazar", 250.00D, 0.00D), shown)
+                   Assert.Matches(Line("Isplata", "-", "gorivo", 0.00D, 40.00D), shown)
                    Assert.DoesNotContain("kasnije", shown)
-                   Assert.Contains("210.00", shown)
+                   Assert.Contains(Format(210D, "0.00"), shown)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SelectedVoucherLinesArePrintedFromThePreview()
+        Ui.Run(Sub()
+                   Company()
+                   Dim k As frmKnjizenje = Global.quaviria.My.MyProject.Forms.frmKnjizenje
+                   k.Show()
+                   Dim t As New DataTable()
+                   t.Columns.Add("konto") : t.Columns.Add("partnernaziv") : t.Columns.Add("duguje")
+                   t.Rows.Add("2020", "Bor", "300.00") : t.Rows.Add("6120", "Lipa", "0.00")
+                   k.TabControl1.SelectedIndex = 1 : k.DataGridSelekt.Visible = True
+                   k.DataGridSelekt.DataSource = t
+                   Application.DoEvents()
+                   Assert.Equal(2, k.DataGridSelekt.RowCount)
+                   ' The preview's own print button: the preview dialog prints its document.
+                   Ui.OnDialog = Sub(d)
+                                     Ui.OnDialog = Nothing
+                                     CType(d, PrintPreviewDialog).Document.Print()
+                                     d.Close()
+                                 End Sub
+                   Dim printed = Printout(Sub() k.Button16.PerformClick())
+                   Assert.Matches(Line("konto", "partnernaziv", "duguje"), printed)
+                   Assert.Matches(Line("6120", "Lipa", "0.00"), printed)
                End Sub)
     End Sub
 End Class
