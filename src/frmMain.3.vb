@@ -168,9 +168,9 @@ Partial Public Class frmMain
                     If PARTNERI_ZAJEDNICKI = 1 Then
                         PARTNERI_A = PARTNERI_BAZA
                     Else
-                        ' POSLOVNA_GODINA here is whatever year was in effect before this handler
-                        ' picks a year further down.
-                        PARTNERI_A = FIRMA_PATH + "\" + POSLOVNA_GODINA + "\partneri.mdb"
+                        ' The current year, which DodajGodine below makes POSLOVNA_GODINA (the year
+                        ' chosen before may not exist for this company).
+                        PARTNERI_A = FIRMA_PATH + "\" + Format(Now, "yyyy") + "\partneri.mdb"
                     End If
                 End If
                 If prec.Fields.Item(10).Value <> "" Then
@@ -179,7 +179,7 @@ Partial Public Class frmMain
                     If KONTNIPLAN_ZAJEDNICKI = 1 Then
                         KONTA_A = KONTNIPLAN_BAZA
                     Else
-                        KONTA_A = FIRMA_PATH + "\" + POSLOVNA_GODINA + "\kontniplan.mdb"
+                        KONTA_A = FIRMA_PATH + "\" + Format(Now, "yyyy") + "\kontniplan.mdb"
                     End If
                 End If
                 If Not IsDBNull(prec.Fields.Item(13).Value) Then FIRMA_TELEFON = prec.Fields.Item(13).Value

@@ -3,7 +3,7 @@ Public Class AllFormsTests
     <Fact>
     Public Sub EveryFormOpens()
         Dim failed As New List(Of String)
-        StartTests.InProgramFolder(Sub()
+        InProgramFolder(Sub()
                                        TestData.NewData()
                                        For Each t In GetType(Global.quaviria.frmMain).Assembly.GetTypes().Where(Function(x) GetType(Form).IsAssignableFrom(x) AndAlso Not x.IsAbstract).OrderBy(Function(x) x.Name)
                                            Try

@@ -16,46 +16,8 @@ Public Class StartTests
         Return f
     End Function
 
-    ' The server stand-in, in this process, on the port given or a free one.
-    Private Shared Function StartServer(folder As String, Optional port As Integer = 0) As Integer
-        If port = 0 Then
-            Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-            l.Start() : port = CType(l.LocalEndpoint, Net.IPEndPoint).Port : l.Stop()
-        End If
-        Dim t As New Threading.Thread(Sub()
-                                          Try
-                                              QuaviriaServer.Server.Main({port.ToString(), folder})
-                                          Catch ex As Exception ' the port is taken: a server already answers there
-                                          End Try
-                                      End Sub) With {.IsBackground = True}
-        t.Start()
-        Threading.Thread.Sleep(500)
-        Return port
-    End Function
-
     ' The program's shipped files, built next to the tests.
     Private Shared ReadOnly Shipped As String = AppDomain.CurrentDomain.BaseDirectory
-
-    ' The program's folder is Application.StartupPath, under the test host the host's own folder: the
-    ' start routine finds the shipped quaviria.ini and quaviria.mdb laid there (taken away after) and
-    ' the update site that ini names.
-    Public Shared Sub InProgramFolder(body As Action)
-        Dim laid As New List(Of String)
-        For Each name In {"quaviria.ini", "quaviria.mdb", "version.txt"}
-            Dim target = IO.Path.Combine(Application.StartupPath, name)
-            If Not IO.File.Exists(target) Then laid.Add(target)
-            If Not IO.File.Exists(target) And name <> "version.txt" Then IO.File.Copy(IO.Path.Combine(Shipped, name), target)
-        Next
-        Dim url = New IniFile(IO.Path.Combine(Shipped, "quaviria.ini")).GetINISetting("PGM", "URLUpdate")
-        StartServer(NewFolder(), CInt(url.Split(":"c)(1)))
-        Try
-            Ui.Run(body)
-        Finally
-            For Each f In laid
-                IO.File.Delete(f)
-            Next
-        End Try
-    End Sub
 
     ' A data folder with the shipped quaviria.mdb, holding user ana / tajna added through Alati › Dodaj korisnika.
     Private Shared Function FolderWithUser() As String

@@ -80,4 +80,42 @@ Public Module TestData
         PJ_PDV = FIRMA_PDV : PJ_TIP_PART = "0 - Registrovani PDV obveznik" : PJ_UDALJENA = 0
         Return root
     End Function
+
+    ' The server stand-in, in this process, on the port given or a free one.
+    Public Function StartServer(folder As String, Optional port As Integer = 0) As Integer
+        If port = 0 Then
+            Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            l.Start() : port = CType(l.LocalEndpoint, Net.IPEndPoint).Port : l.Stop()
+        End If
+        Dim t As New Threading.Thread(Sub()
+                                          Try
+                                              QuaviriaServer.Server.Main({port.ToString(), folder})
+                                          Catch ex As Exception ' the port is taken: a server already answers there
+                                          End Try
+                                      End Sub) With {.IsBackground = True}
+        t.Start()
+        Threading.Thread.Sleep(500)
+        Return port
+    End Function
+
+    ' The program's folder is Application.StartupPath, under the test host the host's own folder: the
+    ' start routine finds the shipped quaviria.ini and quaviria.mdb laid there (taken away after) and
+    ' the update site that ini names.
+    Public Sub InProgramFolder(body As Action)
+        Dim laid As New List(Of String)
+        For Each name In {"quaviria.ini", "quaviria.mdb", "version.txt"}
+            Dim target = IO.Path.Combine(Application.StartupPath, name)
+            If Not IO.File.Exists(target) Then laid.Add(target)
+            If Not IO.File.Exists(target) And name <> "version.txt" Then IO.File.Copy(IO.Path.Combine(Shipped, name), target)
+        Next
+        Dim url = New IniFile(IO.Path.Combine(Shipped, "quaviria.ini")).GetINISetting("PGM", "URLUpdate")
+        StartServer(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-site-" & Guid.NewGuid().ToString("N"))).FullName, CInt(url.Split(":"c)(1)))
+        Try
+            Ui.Run(body)
+        Finally
+            For Each f In laid
+                IO.File.Delete(f)
+            Next
+        End Try
+    End Sub
 End Module

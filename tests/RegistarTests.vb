@@ -1,0 +1,204 @@
+''' <summary>
+''' Companies and registers: choosing the company, unit and year in the main window, the company
+''' register, partners (with their import), postings without a partner, posting document types,
+''' program users.
+''' </summary>
+Public Class RegistarTests
+    Private Shared ReadOnly Property Forms As Object
+        Get
+            Return Global.quaviria.My.MyProject.Forms
+        End Get
+    End Property
+
+    ' The rows of a query on a database of the data folder, each row's fields joined with "|".
+    Private Shared Function Rows(path As String, sql As String) As List(Of String)
+        Dim l As New List(Of String)
+        Dim db = New DAO.DBEngine().OpenDatabase(path)
+        Dim rs = db.OpenRecordset(sql)
+        While Not rs.EOF
+            l.Add(String.Join("|", Enumerable.Range(0, rs.Fields.Count).Select(Function(i) CStr(If(IsDBNull(rs.Fields(i).Value), "", rs.Fields(i).Value)))))
+            rs.MoveNext()
+        End While
+        db.Close()
+        Return l
+    End Function
+
+    Private Shared Sub Execute(path As String, sql As String)
+        Dim db = New DAO.DBEngine().OpenDatabase(path)
+        db.Execute(sql)
+        db.Close()
+    End Sub
+
+    ' A second company as frmFirma saves one (the first one's settings), its folder not made yet.
+    Private Shared Sub AddCompany(jib As String, naziv As String, dir As String)
+        Dim db = New DAO.DBEngine().OpenDatabase(PATH_GLAVNA_BAZA)
+        Dim first = db.OpenRecordset("select * from firme")
+        Dim values = Enumerable.Range(0, first.Fields.Count).Select(Function(i) first.Fields(i).Value).ToArray()
+        Dim rs = db.OpenRecordset("firme")
+        rs.AddNew()
+        For i = 1 To values.Length - 1
+            rs.Fields(i).Value = values(i)
+        Next
+        rs.Fields("jib").Value = jib : rs.Fields("naziv").Value = naziv
+        rs.Fields("BazaSema").Value = dir & "\seme.mdb" : rs.Fields("DirektorijumFirma").Value = dir
+        rs.Update()
+        db.Close()
+    End Sub
+
+    ' The main window shown, so that the windows it opens as its children open: showing it runs the start,
+    ' which stops at the licence check and leaves the data folder's settings as they were (inside InProgramFolder).
+    Private Shared Function ShownMain(folder As String) As frmMain
+        Dim main As frmMain = Forms.frmMain
+        PROGRAM_VISEPUTA = 0
+        main.Show()
+        appPath = folder
+        Return main
+    End Function
+
+    ' Works the window of type T once the program shows it and waits for it in a loop of its own.
+    Private Shared Sub WhenShown(Of T As Form)(work As Action(Of T))
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                If f Is Nothing OrElse Not f.Visible Then Return
+                                tm.Stop()
+                                work(f)
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ' An event the user's mouse or keyboard raises on a control (its protected On... method).
+    Private Shared Sub Raise(c As Control, name As String, e As EventArgs)
+        c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
+    ' A click on the header of a grid row, as the user picks a row.
+    Private Shared Sub ClickRowHeader(grid As DataGridView, row As Integer)
+        grid.CurrentCell = grid.Rows(row).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        Raise(grid, "OnRowHeaderMouseClick", New DataGridViewCellMouseEventArgs(-1, row, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+    End Sub
+
+    ' Pumps the window messages until the condition holds (the program refreshes some grids from timers).
+    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+        Dim till = Now.AddSeconds(10)
+        While Not condition() AndAlso Now < till
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.True(condition())
+    End Sub
+
+    <Fact>
+    Public Sub MainWindowPicksCompanyUnitAndYearAndRemembersTheYear()
+        Ui.Run(Sub()
+                   Dim folder = TestData.NewData()
+                   Dim prev = (CInt(TestData.Godina) - 1).ToString()
+                   ' The company began last year: that year's ledger holds a posting whose date still has this year in it.
+                   Execute(PATH_GLAVNA_BAZA, "update firme set datumpocetka = '01.01." & prev & "'")
+                   Dim firma = folder & "/DATA/" & TestData.FirmaJib
+                   IO.Directory.CreateDirectory(firma & "/" & prev)
+                   For Each f In {"knjizenja", "partneri", "kontniplan"}
+                       IO.File.Copy(firma & "/" & TestData.Godina & "/" & f & ".mdb", firma & "/" & prev & "/" & f & ".mdb")
+                   Next
+                   Execute(firma & "/" & prev & "/knjizenja.mdb", "insert into dnevnik (brojnaloga, konto, datumknjizenja, datumdokumenta, duguje) values ('1', '1200', '15.03." & TestData.Godina & "', '15.03." & prev & "', 10)")
+                   ' A second company with no folder yet: the start makes its year's databases from the templates.
+                   Dim druga = folder & "/DATA/Druga"
+                   AddCompany("4400000000020", "Druga d.o.o.", druga.Replace("/", "\"))
+
+                   Dim main As frmMain = Forms.frmMain
+                   DodajFirme()
+                   Assert.Equal({"4400000000020 - Druga d.o.o.", TestData.FirmaJib & " - " & TestData.FirmaNaziv}, main.ComboBox2.Items.Cast(Of String))
+                   For Each f In {"/knjizenja.mdb", "/partneri.mdb", "/kontniplan.mdb"}
+                       Assert.True(IO.File.Exists(druga & "/" & TestData.Godina & f), f)
+                   Next
+                   Assert.Contains("korisnik", New DAO.DBEngine().OpenDatabase(druga & "/seme.mdb").TableDefs.Cast(Of DAO.TableDef).Select(Function(t) t.Name))
+
+                   main.ComboBox2.SelectedIndex = 1
+                   Assert.Equal(firma.Replace("/", "\"), FIRMA_PATH.Replace("/", "\"))
+                   Assert.Equal({TestData.Godina, prev}, main.ComboBox1.Items.Cast(Of Object).Select(Function(o) o.ToString()))
+                   Assert.True(IO.File.Exists(folder & "/" & TestData.FirmaJib & "_" & TestData.Godina & "_knjizenjaTMP.mdb"))
+                   Assert.Equal({TestData.PjJib & " - " & TestData.PjNaziv}, main.ComboBox3.Items.Cast(Of String))
+                   main.ComboBox3.SelectedIndex = 0
+                   Assert.Equal(TestData.PjJib, PJ_SIFRA)
+                   Assert.Equal("Banja Luka", PJ_MJESTO)
+
+                   main.ComboBox1.SelectedIndex = 1
+                   Assert.Equal(prev, POSLOVNA_GODINA)
+                   Assert.Equal({"15.03." & prev}, Rows(firma & "/" & prev & "/knjizenja.mdb", "select datumknjizenja from dnevnik"))
+                   ' Remember this year for the company; the other company has only this year.
+                   main.CheckBox1.Checked = True
+                   Assert.Equal(prev, New IniFile(folder & "\quaviria.ini").GetINISetting(TestData.FirmaJib, "PG"))
+                   main.ComboBox2.SelectedIndex = 0
+                   Assert.Equal(TestData.Godina, POSLOVNA_GODINA)
+                   Assert.Equal((druga & "/" & TestData.Godina & "/partneri.mdb").Replace("/", "\"), PARTNERI_A.Replace("/", "\"))
+                   main.ComboBox2.SelectedIndex = 1
+                   Assert.Equal(prev, main.ComboBox1.Text)
+                   Assert.Equal(prev, POSLOVNA_GODINA)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CompanyRegisterListsRefreshesAndDeletesACompanyWithItsUnits()
+        InProgramFolder(Sub()
+                   Dim folder = TestData.NewData()
+                   frmFirme.JIB = Nothing
+                   Dim main = ShownMain(folder)
+                   main.RedoToolStripMenuItem.PerformClick()
+                   Dim reg = main.MdiChildren.OfType(Of frmFirme)().Single()
+                   Assert.Equal({TestData.FirmaJib}, reg.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+                   AddCompany("4400000000020", "Druga d.o.o.", folder & "\DATA\Druga")
+                   ' Coming back to the register refreshes it.
+                   Raise(reg, "OnGotFocus", EventArgs.Empty)
+                   Assert.Equal({TestData.FirmaJib, "4400000000020"}, reg.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+
+                   ClickRowHeader(reg.DataGridView1, 0)
+                   Assert.Equal({TestData.PjNaziv}, reg.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)))
+                   Ui.Answer = DialogResult.No
+                   reg.Button3.PerformClick()
+                   Assert.Equal(2, Rows(PATH_GLAVNA_BAZA, "select jib from firme").Count)
+                   Ui.Answer = DialogResult.Yes
+                   reg.Button3.PerformClick()
+                   Assert.Contains(Ui.Seen, Function(s) s.Contains("uspjesno izbrisana"))
+                   Assert.Equal({"4400000000020"}, Rows(PATH_GLAVNA_BAZA, "select jib from firme"))
+                   Assert.Empty(Rows(PATH_GLAVNA_BAZA, "select jib from poslovnejedinice"))
+                   WaitFor(Function() reg.DataGridView1.Rows.Count = 1)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CompanyIsAddedWithItsYearDatabasesFromTheTemplatesAndEdited()
+        InProgramFolder(Sub()
+                            Dim folder = TestData.NewData()
+                            Dim data = DIR_DATA_FOLDER.Replace("\", "/")
+                            frmFirme.JIB = Nothing
+                            Dim main = ShownMain(folder)
+                            main.RedoToolStripMenuItem.PerformClick()
+                            Dim reg = main.MdiChildren.OfType(Of frmFirme)().Single()
+                            WhenShown(Of frmFirma)(Sub(f)
+                                                       f.TextBox1.Text = "4400000000030" : f.TextBox2.Text = "400000000030" : f.TextBox3.Text = "Nova firma d.o.o."
+                                                       f.TextBox4.Text = "Nova 1" : f.TextBox5.Text = "Sarajevo"
+                                                       f.ComboBox3.Text = "Privredna organizacija" : f.ComboBox4.Text = "Veleprodaja"
+                                                       f.ComboBox1.Text = "Bosna i Hercegovina" : f.ComboBox2.SelectedItem = "Federacija BiH"
+                                                       f.Button1.PerformClick()
+                                                   End Sub)
+                            reg.Button1.PerformClick()
+                            Assert.Contains(Ui.Seen, Function(s) s.Contains("uspjesno dodat"))
+                            Dim dir = data & "/Nova firma d_o_o"
+                            Assert.Equal("Nova firma d.o.o.|Sarajevo|Federacija BiH|" & dir & "/seme.mdb|" & dir,
+                                         Rows(PATH_GLAVNA_BAZA, "select naziv, mjesto, entitet, BazaSema, DirektorijumFirma from firme where jib = '4400000000030'").Single().Replace("\", "/"))
+                            For Each f In {TestData.Godina & "/knjizenja.mdb", TestData.Godina & "/partneri.mdb", TestData.Godina & "/kontniplan.mdb", "seme.mdb"}
+                                Assert.True(IO.File.Exists(dir & "/" & f), f)
+                            Next
+                            Assert.Equal(2, reg.DataGridView1.Rows.Count)
+
+                            ClickRowHeader(reg.DataGridView1, reg.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = "4400000000030").Index)
+                            WhenShown(Of frmFirma)(Sub(f)
+                                                       Assert.Equal("Nova firma d.o.o.", f.TextBox3.Text)
+                                                       f.TextBox4.Text = "Nova 2"
+                                                       f.Button1.PerformClick()
+                                                   End Sub)
+                            reg.Button2.PerformClick()
+                            Assert.Equal({"Nova 2|Sarajevo"}, Rows(PATH_GLAVNA_BAZA, "select adresa, mjesto from firme where jib = '4400000000030'"))
+                        End Sub)
+    End Sub
+End Class
