@@ -1622,8 +1622,10 @@ Namespace Global.DAO
         Inherits Mono.Data.Sqlite.SqliteFunction
         Public Overrides Function Invoke(ByVal a As Object()) As Object
             If a(0) Is Nothing OrElse IsDBNull(a(0)) Then Return DBNull.Value
-            If Not TypeOf a(0) Is String Then Return Convert.ToDouble(a(0))
-            Return Val(CStr(a(0)))
+            Dim v As Double = If(TypeOf a(0) Is String, Val(CStr(a(0))), Convert.ToDouble(a(0)))
+            ' A whole number is Jet's "2026", not "2026.0", when it is joined to text with &.
+            If v = Math.Floor(v) AndAlso Math.Abs(v) < 1.0E+15 Then Return CLng(v)
+            Return v
         End Function
     End Class
 

@@ -64,6 +64,16 @@ Public Class ImportTests
         Return path
     End Function
 
+    ' The business unit's own goods database (poslovnejedinice.erkospath) and its import settings.
+    Private Shared Sub UnitGoodsDb(path As String)
+        POSLOVNA_GODINA_TEKUCA = Godina ' set by the start before the licence check
+        Dim db = New DAO.DBEngine().OpenDatabase(PATH_GLAVNA_BAZA)
+        db.Execute("update poslovnejedinice set erkospath = '" & path & "'")
+        Dim main As frmMain = Forms.frmMain
+        main.ComboBox3.Items.Add(PjJib & " - " & PjNaziv)
+        main.ComboBox3.SelectedIndex = 0
+    End Sub
+
     ' A click on a row's header, as the user makes it.
     Private Shared Sub ClickRowHeader(g As DataGridView, row As Integer)
         g.CurrentCell = g.Rows(row).Cells(1)
@@ -129,6 +139,27 @@ Public Class ImportTests
                                  "2030 234.00 0.00", "4700 0.00 34.00", "1330 0.00 234.00", "5010 234.00 0.00", "6010 0.00 200.00"}, VoucherLines())
                    ' The posting form is opened again; its Load takes the description and the period.
                    Assert.Equal({"ERKOS od 01.03 do 31.03", "01.03." & Godina, "31.03." & Godina}, {IMPORT_OPIS, IMPORT_DATUM_OD, IMPORT_DATUM_DO})
+               End Sub)
+    End Sub
+    <Fact>
+    Public Sub GoodsProgramSalesAreBookedIntoTheVoucherWithTheUnitsAccounts()
+        Ui.Run(Sub()
+                   Dim app = NewData()
+                   UnitGoodsDb(GoodsDb(app & "/rmk",
+                       {"31", "R1", "12.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 117, "izlazvrijednostrobebezpdv", 100,
+                        "izlaziznosporeza", 17, "izlazvrijednostrobesarabatom", 100}))
+                   IO.File.WriteAllText(FIRMA_PATH & "/inport_konta.ini", "[UVOZ_KONTA]" & vbCrLf & "INPORT_KONTO_SKLR_VP=1320" & vbCrLf &
+                                        "INPORT_KONTO_TROSKOVI_VP=5010" & vbCrLf & "INPORT_KONTO_PRIHODI_VP=6120" & vbCrLf)
+                   IO.File.WriteAllText(FIRMA_PATH & "/firma.ini", "[welnerio]" & vbCrLf & "ObracunajPdv=1" & vbCrLf)
+                   Dim k = NewVoucher()
+                   k.ToolStripButton23.PerformClick()
+                   Dim w As frmWelnerio = Forms.frmWelnerio
+                   Assert.Equal(app & "/rmk/ks2015.mdb", w.TextBox1.Text)
+                   w.DateTimePicker1.Value = New Date(CInt(Godina), 3, 1)
+                   w.DateTimePicker2.Value = New Date(CInt(Godina), 3, 31)
+                   w.Button1.PerformClick()
+                   Assert.Equal({"2010 117.00 0.00", "4720 0.00 17.00", "1320 0.00 100.00", "5010 100.00 0.00", "6120 0.00 100.00"}, VoucherLines())
+                   Assert.StartsWith("Izlazi od 01.03 do 31.03 dok:R1 - R1", OPIS_NALOGA_WELNERIO)
                End Sub)
     End Sub
 End Class
