@@ -84,46 +84,57 @@ Public Class ImportTests
     <Fact>
     Public Sub BankStatementIsSavedOpenedAndPostedIntoTheVoucher()
         Ui.Run(Sub()
-                   NewData()
-                   Dim k = NewVoucher()
-                   k.ToolStripButton20.PerformClick()
-                   Dim f As frmKnjizenjeIzvoda = Forms.frmKnjizenjeIzvoda
-                   ' Podesavanje › Banke and Vrste knjizenja.
-                   f.PodesavanjeToolStripMenuItem.PerformClick()
-                   f.DataGridView2.Rows.Add("01", "Banka A", "2410", "Glavna 2", "Banja Luka", "555-1")
-                   f.Button1.PerformClick()
-                   f.DataGridView3.Rows.Add("N01", "Naplata od kupca", "2010", "Naplata", "1")
-                   f.Button2.PerformClick()
-                   ' A statement: the bank, its number, two lines and the totals.
-                   f.TabControl1.SelectedTab = f.TabPage1
-                   f.ComboBox1.SelectedIndex = 0
-                   f.TextBox1.Text = "7"
-                   f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 15)
-                   f.DataGridView1.Rows.Add("", "Naplata od kupca", "Uplata", "2010", "Kupci", "1", "Kupac", "Banja Luka", "Republika Srpska", "0", "4400000000009", "", 0, 117, 0, "", "")
-                   f.DataGridView1.Rows.Add("", "", "Provizija", "5530", "Troskovi", "", "", "", "", "", "", "", 2, 0, 0, "", "")
-                   f.TextBox2.Text = "2" : f.TextBox3.Text = "117"
-                   f.SpremiToolStripMenuItem.PerformClick()
-                   Assert.Contains(Ui.Seen, Function(s) s.Contains("spremljen"))
-                   ' Izvod › Novi, then Otvori it again from the archive.
-                   f.NoviToolStripMenuItem.PerformClick()
-                   Assert.Equal(0, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
-                   f.OtvoriToolStripMenuItem.PerformClick()
-                   Dim o As frmOtvoriIzvode = Forms.frmOtvoriIzvode
-                   Assert.Equal("7", o.DataGridView1.Rows(0).Cells(1).Value)
-                   ClickRowHeader(o.DataGridView1, 0)
-                   o.Button1.PerformClick()
-                   Assert.Equal("7", f.TextBox1.Text)
-                   ' Alati › Proknjizi u finansijsko knjigovodstvo: the bank's line takes the totals, each line the
-                   ' other side of its amounts.
-                   f.ProknjiziUFinansijskoKnjigovodstvoToolStripMenuItem.PerformClick()
-                   Assert.Equal({"2410 2.00 117.00", "2010 117.00 0.00", "5530 0.00 2.00"}, VoucherLines())
+                   ' The regional settings the program is made for (its start runs RegionalBIH.exe): dates read as dd.MM.yyyy.
+                   Dim c = Threading.Thread.CurrentThread.CurrentCulture
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("bs-Latn-BA")
+                   Try
+                       BankStatement()
+                   Finally
+                       Threading.Thread.CurrentThread.CurrentCulture = c
+                   End Try
                End Sub)
     End Sub
+
+    Private Shared Sub BankStatement()
+        NewData()
+        Dim k = NewVoucher()
+        k.ToolStripButton20.PerformClick()
+        Dim f As frmKnjizenjeIzvoda = Forms.frmKnjizenjeIzvoda
+        ' Podesavanje › Banke and Vrste knjizenja.
+        f.PodesavanjeToolStripMenuItem.PerformClick()
+        f.DataGridView2.Rows.Add("01", "Banka A", "2410", "Glavna 2", "Banja Luka", "555-1")
+        f.Button1.PerformClick()
+        f.DataGridView3.Rows.Add("N01", "Naplata od kupca", "2010", "Naplata", "1")
+        f.Button2.PerformClick()
+        ' A statement: the bank, its number, two lines and the totals.
+        f.TabControl1.SelectedTab = f.TabPage1
+        f.ComboBox1.SelectedIndex = 0
+        f.TextBox1.Text = "7"
+        f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 15)
+        f.DataGridView1.Rows.Add("", "Naplata od kupca", "Uplata", "2010", "Kupci", "1", "Kupac", "Banja Luka", "Republika Srpska", "0", "4400000000009", "", 0, 117, 0, "", "")
+        f.DataGridView1.Rows.Add("", "", "Provizija", "5530", "Troskovi", "", "", "", "", "", "", "", 2, 0, 0, "", "")
+        f.TextBox2.Text = "2" : f.TextBox3.Text = "117"
+        f.SpremiToolStripMenuItem.PerformClick()
+        Assert.Contains(Ui.Seen, Function(s) s.Contains("spremljen"))
+        ' Izvod › Novi, then Otvori it again from the archive.
+        f.NoviToolStripMenuItem.PerformClick()
+        Assert.Equal(0, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        f.OtvoriToolStripMenuItem.PerformClick()
+        Dim o As frmOtvoriIzvode = Forms.frmOtvoriIzvode
+        Assert.Equal("7", o.DataGridView1.Rows(0).Cells(1).Value)
+        ClickRowHeader(o.DataGridView1, 0)
+        o.Button1.PerformClick()
+        Assert.Equal("7", f.TextBox1.Text)
+        ' Alati › Proknjizi u finansijsko knjigovodstvo: the bank's line takes the totals, each line the
+        ' other side of its amounts.
+        f.ProknjiziUFinansijskoKnjigovodstvoToolStripMenuItem.PerformClick()
+        Assert.Equal({"2410 2.00 117.00", "2010 117.00 0.00", "5530 0.00 2.00"}, VoucherLines())
+    End Sub
+
     <Fact>
     Public Sub ErkosDocumentsOfThePeriodAreBookedIntoTheVoucher()
         Ui.Run(Sub()
                    Dim app = NewData()
-                   Dim g = Strings.Right(Godina, 2)
                    FIRMA_BAZA_WELNERIO = GoodsDb(app & "/rmk",
                        {"10", "K1", "10.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "vrrobepoulaznojfakturisapdv", 117, "vrrobepoulfakturibezpdv", 100,
                         "troskovinabavkebezpdv", 10, "prodajnavrijednostrobesapdv", 175.5, "prodajnavrijednostrobebezpdv", 150},
