@@ -11,7 +11,7 @@ Public Class repIzvodi
      
     Public Sub New()
         MyBase.New
-        DodajTabelu("zaglavlje", "pj", "pdv", "nazivdokumenta", "perioddo", "partner", "vrsta")
+        DodajTabelu("zaglavlje", "firma", "adresa", "mjesto", "pj", "pdv", "nazivdokumenta", "perioddo", "partner", "vrsta")
         DodajNatpis(0, "Naslov", "IZVOD OTVORENIH STAVKI")
     End Sub
      

@@ -9,7 +9,7 @@ Public Class repIzvodi2
 
     Public Sub New()
         MyBase.New
-        DodajTabelu("zaglavlje", "pj", "pdv", "nazivdokumenta", "perioddo", "partner", "vrsta")
+        DodajTabelu("zaglavlje", "firma", "adresa", "pj", "pdv", "nazivdokumenta", "perioddo", "partner", "vrsta")
         DodajNatpis(0, "Naslov", "IZVOD OTVORENIH STAVKI")
     End Sub
 

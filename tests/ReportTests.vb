@@ -42,7 +42,8 @@ Public Class ReportTests
     End Function
 
     Private Shared Function PdfText(path As String) As String
-        Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & path & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        ' pdftotext writes UTF-8 whatever the locale (de_DE.UTF-8 may not be installed; Mono then reads ASCII).
+        Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & path & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
         Dim t = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
         Return t
@@ -278,6 +279,93 @@ Public Class ReportTests
                    Dim printed = Printout(Sub() k.Button16.PerformClick())
                    Assert.Matches(Line("konto", "partnernaziv", "duguje"), printed)
                    Assert.Matches(Line("6120", "Lipa", "0.00"), printed)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenItemStatementsArePreviewedPrintedAndExported()
+        Ui.Run(Sub()
+                   Company()
+                   Dim g = TestData.Godina
+                   Post(Journal(), {"1", "10.01." & g, "2010", "Bor", 300D, 0D}, {"2", "15.01." & g, "2010", "Bor", 0D, 120D}, {"3", "16.01." & g, "2010", "Lipa", 50D, 50D})
+                   ACROBAT_PREGLED = 0
+                   Dim main As frmMain = Global.quaviria.My.MyProject.Forms.frmMain
+                   For Each a4 In {1, 0}
+                       IOSA4 = a4
+                       main.IzvodiOtvorenihStavkiToolStripMenuItem.PerformClick()
+                       Dim f = Application.OpenForms.OfType(Of frmIzvodi)().Single()
+                       f.ComboBox1.SelectedIndex = 0
+                       f.DateTimePicker1.Value = New Date(CInt(g), 12, 31)
+                       f.Button1.PerformClick()
+                       If a4 = 1 Then
+                           ' A4: the firm's address carries its place.
+                           f.ToolStripButton1.PerformClick()
+                           Dim shown = Preview()
+                           Assert.Matches(Line(TestData.FirmaNaziv, "Glavna 1, Banja Luka", "Bor") & ".*" & Line("31.12." & g, 180D) & " KM +U NAŠU KORIST", shown)
+                           Assert.DoesNotContain("Lipa", shown)
+                           f.Close()
+                       Else
+                           Dim printed = Printout(Sub() f.ToolStripButton2.PerformClick())
+                           Assert.Matches(Line(TestData.FirmaNaziv, "Glavna 1", "Banja Luka", "Bor") & ".*" & Line(180D) & " KM +U NAŠU KORIST", printed)
+                           f.ToolStripButton3.PerformClick()
+                           Assert.Matches(Line("Bor") & ".*" & Line(180D) & " KM +U NAŠU KORIST", ShownPdf())
+                       End If
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceBooksArePreviewed()
+        Ui.Run(Sub()
+                   Company()
+                   Dim g = CInt(TestData.Godina)
+                   Post(Journal(), {"1", "10.03." & g, "4320", "Bor", 0D, 117D}, {"1", "10.03." & g, "2700", "Bor", 17D, 0D},
+                        {"2", "12.03." & g, "2010", "Lipa", 234D, 0D}, {"2", "12.03." & g, "4700", "Lipa", 0D, 34D}, {"3", "12.04." & g, "4320", "Jela", 0D, 58.5D})
+                   Dim d = New DAO.DBEngine().OpenDatabase(Journal())
+                   d.Execute("UPDATE dnevnik SET datumprijema = datumknjizenja, pdvkojisemozeodbiti = 17 WHERE konto = '4320' AND partnernaziv = 'Bor'")
+                   d.Execute("UPDATE dnevnik SET pdvkojisemozeodbiti = 34 WHERE konto = '2010'")
+                   d.Close()
+                   Dim f As frmFakture = Global.quaviria.My.MyProject.Forms.frmFakture
+                   f.Show()
+                   f.DateTimePicker1.Value = New Date(g, 3, 1) : f.DateTimePicker2.Value = New Date(g, 3, 31)
+                   f.ToolStripButton9.PerformClick()
+                   Application.DoEvents() : Threading.Thread.Sleep(200) : Application.DoEvents()
+                   Dim shown = Preview()
+                   Assert.Contains("KNJIGA ULAZNIH FAKTURA", shown)
+                   Assert.Matches(Line("Bor") & ".*" & Line(100D, 17D, 117D), shown)
+                   Assert.DoesNotContain("Jela", shown)
+                   f.ToolStripComboBox1.SelectedIndex = 0
+                   f.ToolStripButton9.PerformClick()
+                   Application.DoEvents() : Threading.Thread.Sleep(200) : Application.DoEvents()
+                   shown = Preview()
+                   Assert.Contains("KNJIGA IZLAZNIH FAKTURA", shown)
+                   Assert.Matches(Line("Lipa") & ".*" & Line(200D, 34D, 234D), shown)
+                   Assert.DoesNotContain("Bor", shown)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CashReceiptAndPaymentOrdersArePreviewed()
+        Ui.Run(Sub()
+                   Company()
+                   Dim d = New DAO.DBEngine().OpenDatabase(TempDb())
+                   d.Execute("INSERT INTO dnevnikblagajne (rbr, datum, tem1, tem2, opis, ulaz, izlaz, vrsta) VALUES ('1', '05.02." & TestData.Godina & "', '7', '', 'Uplata pazara', 250, 0, " & BLAGAJNAD & ")")
+                   d.Execute("INSERT INTO dnevnikblagajne (rbr, datum, tem1, tem2, opis, ulaz, izlaz, vrsta) VALUES ('2', '05.02." & TestData.Godina & "', '', '3', 'Gorivo', 0, 40, " & BLAGAJNAD & ")")
+                   d.Close()
+                   Dim f As frmDnevnikBlagajne = Global.quaviria.My.MyProject.Forms.frmDnevnikBlagajne
+                   f.Show()
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(3)
+                   f.ToolStripButton10.PerformClick()
+                   Dim shown = Preview()
+                   Assert.Contains("NALOG BLAGAJNI DA NAPLATI", shown)
+                   Assert.Matches(Line("Uplata", "pazara", 250D, 0D), shown)
+                   Assert.DoesNotContain("Gorivo", shown)
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(3)
+                   f.ToolStripButton10.PerformClick()
+                   shown = Preview()
+                   Assert.Contains("NALOG BLAGAJNI DA ISPLATI", shown)
+                   Assert.Matches(Line("Gorivo", 0D, 40D), shown)
+                   Assert.DoesNotContain("pazara", shown)
                End Sub)
     End Sub
 End Class
