@@ -42,8 +42,7 @@ Public Class ReportTests
     End Function
 
     Private Shared Function PdfText(path As String) As String
-        ' pdftotext writes UTF-8 whatever the locale (de_DE.UTF-8 may not be installed; Mono then reads ASCII).
-        Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & path & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+        Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & path & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim t = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
         Return t
