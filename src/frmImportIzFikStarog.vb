@@ -288,7 +288,7 @@ L0:
         Dim Prvibroj As Integer
         For j = 1 To Len(Opis)
             If IsNumeric(Mid(Opis, j, 1)) = True Then
-                Prvibroj = j
+                Prvibroj = j - 1
                 Exit For
             Else
                 Prvibroj = Len(Opis)

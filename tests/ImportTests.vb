@@ -74,6 +74,49 @@ Public Class ImportTests
         main.ComboBox3.SelectedIndex = 0
     End Sub
 
+    ' The regional settings the program is made for (its start runs RegionalBIH.exe): dates read as
+    ' dd.MM.yyyy. Set on the UI thread for the body only.
+    Private Shared Sub Bosnian(body As Action)
+        Dim c = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("bs-Latn-BA")
+        Try
+            body()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = c
+        End Try
+    End Sub
+
+    ' The old program's fik9000.mdb (an SQLite file): its chart of accounts laid out as the
+    ' program's own, its companies, units, journal and vouchers; and its separate partneri.mdb.
+    Private Shared Function OldProgramDb(folder As String) As String
+        IO.Directory.CreateDirectory(folder)
+        Dim path = folder & "/fik9000.mdb"
+        IO.File.Copy(DIR_TEMPLATE_BAZA & "/kontniplan.mdb", path)
+        IO.File.Copy(DIR_TEMPLATE_BAZA & "/partneri.mdb", folder & "/partneri.mdb")
+        Dim g = Strings.Right(Godina, 2)
+        Dim db = New DAO.DBEngine().OpenDatabase(folder & "/partneri.mdb")
+        db.Execute("insert into partneri (sifra, naziv, mjesto, entitet, jib, pdv, tippartnera) values ('15', 'Stari kupac', 'Doboj', 'Republika Srpska', '4400000000015', '400000000015', '0 - Registrovani PDV obveznik')")
+        db = New DAO.DBEngine().OpenDatabase(path)
+        db.Execute("insert into kontniplan (konto, nazivkonta, partner) values ('2021', 'Kupci iz starog programa', 1)")
+        db.Execute("CREATE TABLE Firme (id COUNTER, sifra TEXT(5), Nazivfirme TEXT(100), JIB TEXT(13))")
+        db.Execute("insert into Firme (sifra, Nazivfirme, JIB) values ('ABC" & g & "', 'Stara firma', '4400000000001')")
+        db.Execute("CREATE TABLE poslovnejedinice (sifra TEXT(5), naziv TEXT(100))")
+        db.Execute("insert into poslovnejedinice (sifra, naziv) values ('1', 'Prodavnica')")
+        db.Execute("CREATE TABLE dnevnik (id COUNTER, sifrafirme TEXT(5), nalogbroj TEXT(10), datum DATETIME, opispromjene TEXT(100), partner TEXT(10), " &
+                   "konto TEXT(10), duguje CURRENCY, potrazuje CURRENCY, saldo CURRENCY, kuf TEXT(10))")
+        db.Execute("insert into dnevnik (sifrafirme, nalogbroj, datum, opispromjene, partner, konto, duguje, potrazuje, saldo, kuf) values " &
+                   "('ABC" & g & "', '11001', '15.03." & Godina & "', 'Faktura 44', '15', '2021', 117, 0, 117, '')")
+        db.Execute("insert into dnevnik (sifrafirme, nalogbroj, datum, opispromjene, partner, konto, duguje, potrazuje, saldo, kuf) values " &
+                   "('ABC" & g & "', '11001', '15.03." & Godina & "', 'Faktura 44', '', '6120', 0, 117, -117, '')")
+        db.Execute("insert into dnevnik (sifrafirme, nalogbroj, datum, opispromjene, partner, konto, duguje, potrazuje, saldo, kuf) values " &
+                   "('XYZ" & g & "', '7', '15.03." & Godina & "', 'Druga firma', '', '2410', 5, 0, 5, '')")
+        db.Execute("CREATE TABLE naloziosnovna (id COUNTER, sifrafirme TEXT(5), BrojNaloga TEXT(10), opisnaloga TEXT(100), DatumOtvaranja TEXT(10), DatumZatvaranja TEXT(10), " &
+                   "DonosUkupnoDuguje CURRENCY, DonosUkupnoPotrazuje CURRENCY, NalogDuguje CURRENCY, NalogPotrazuje CURRENCY, Prenosduguje CURRENCY, Prenospotrazuje CURRENCY)")
+        db.Execute("insert into naloziosnovna (sifrafirme, BrojNaloga, opisnaloga, DatumOtvaranja, DatumZatvaranja, DonosUkupnoDuguje, DonosUkupnoPotrazuje, NalogDuguje, NalogPotrazuje, Prenosduguje, Prenospotrazuje) " &
+                   "values ('ABC" & g & "', '11001', 'Fakture marta', '15.03.', '31.03.', 0, 0, 117, 117, 117, 117)")
+        Return path
+    End Function
+
     ' A click on a row's header, as the user makes it.
     Private Shared Sub ClickRowHeader(g As DataGridView, row As Integer)
         g.CurrentCell = g.Rows(row).Cells(1)
@@ -83,16 +126,7 @@ Public Class ImportTests
 
     <Fact>
     Public Sub BankStatementIsSavedOpenedAndPostedIntoTheVoucher()
-        Ui.Run(Sub()
-                   ' The regional settings the program is made for (its start runs RegionalBIH.exe): dates read as dd.MM.yyyy.
-                   Dim c = Threading.Thread.CurrentThread.CurrentCulture
-                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("bs-Latn-BA")
-                   Try
-                       BankStatement()
-                   Finally
-                       Threading.Thread.CurrentThread.CurrentCulture = c
-                   End Try
-               End Sub)
+        Ui.Run(Sub() Bosnian(AddressOf BankStatement))
     End Sub
 
     Private Shared Sub BankStatement()
@@ -172,5 +206,37 @@ Public Class ImportTests
                    Assert.Equal({"2010 117.00 0.00", "4720 0.00 17.00", "1320 0.00 100.00", "5010 100.00 0.00", "6120 0.00 100.00"}, VoucherLines())
                    Assert.StartsWith("Izlazi od 01.03 do 31.03 dok:R1 - R1", OPIS_NALOGA_WELNERIO)
                End Sub)
+    End Sub
+    <Fact>
+    Public Sub OldProgramsJournalVouchersPartnersAndAccountsAreImported()
+        Ui.Run(Sub() Bosnian(Sub()
+                                 Dim app = NewData()
+                                 Dim fik = OldProgramDb(app & "/stari")
+                                 Dim main As frmMain = Forms.frmMain
+                                 main.ServisniAlatiToolStripMenuItem.PerformClick()
+                                 Dim f As frmImportIzFikStarog = Forms.frmImportIzFikStarog
+                                 ' "..." picks fik9000.mdb (the dialog is left: the path stays as typed).
+                                 f.TextBox1.Text = fik
+                                 f.Button1.PerformClick()
+                                 f.ComboBox2.SelectedIndex = 0
+                                 f.ComboBox1.SelectedIndex = 0
+                                 f.ComboBox4.SelectedIndex = 0 ' the current year, first in the list
+                                 f.DataGridView1.Rows(0).Cells(2).Value = PjJib
+                                 f.TextBox2.Text = app & "/stari/partneri.mdb"
+                                 f.CheckBox1.Checked = True : f.CheckBox2.Checked = True : f.CheckBox3.Checked = True
+                                 f.Button2.PerformClick()
+                                 Assert.Contains(Ui.Seen, Function(x) x.Contains("Uvoz je uspjesno zavrsen"))
+                             End Sub))
+        Dim y = FIRMA_PATH & "/" & Godina
+        Dim rs = New DAO.DBEngine().OpenDatabase(y & "/knjizenja.mdb").OpenRecordset("select * from dnevnik order by id")
+        Assert.Equal(2, rs.RecordCount)
+        Assert.Equal({"11001", PjJib, "Faktura", "44", "2021", "Stari kupac", "01", "15.03." & Godina}, {rs.Fields("brojnaloga").Value, rs.Fields("sifrapj").Value,
+                     rs.Fields("nazivdok").Value, rs.Fields("brojdok").Value, rs.Fields("konto").Value, rs.Fields("partnernaziv").Value, rs.Fields("tipdokuino").Value, rs.Fields("datumknjizenja").Value})
+        rs = New DAO.DBEngine().OpenDatabase(y & "/knjizenja.mdb").OpenRecordset("select * from nalozi")
+        Assert.Equal({"11001", "Fakture marta", "15.03." & Godina, PjJib}, {rs.Fields("brojnaloga").Value, rs.Fields("opisnaloga").Value, rs.Fields("datumotvaranja").Value, rs.Fields("pjsifra").Value})
+        rs = New DAO.DBEngine().OpenDatabase(y & "/partneri.mdb").OpenRecordset("select * from partneri where sifra = '15'")
+        Assert.Equal("Stari kupac", rs.Fields("naziv").Value)
+        rs = New DAO.DBEngine().OpenDatabase(y & "/kontniplan.mdb").OpenRecordset("select * from kontniplan where konto = '2021'")
+        Assert.Equal("Kupci iz starog programa", rs.Fields("nazivkonta").Value)
     End Sub
 End Class
