@@ -9,10 +9,23 @@ Public Class ImportTests
         End Get
     End Property
 
+    ' The test company, its unit chosen in the main window, which is shown without its start (Load)
+    ' so that the posting form opens in it; the year's work file as the main window makes it.
+    Private Shared Function Company() As String
+        Dim app = NewData()
+        POSLOVNA_GODINA_TEKUCA = Godina ' set by the start before the licence check
+        Dim t = appPath & "/" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb"
+        If Not IO.File.Exists(t) Then IO.File.Copy(DIR_TEMPLATE_BAZA & "/knjizenjaTMP.mdb", t)
+        Dim main As frmMain = Forms.frmMain
+        RemoveHandler main.Load, AddressOf main.frmMain_Load
+        main.Show()
+        main.ComboBox3.Items.Add(PjJib & " - " & PjNaziv)
+        main.ComboBox3.SelectedIndex = 0
+        Return app
+    End Function
+
     ' The voucher in preparation: the posting form on a new voucher, as Nalog › Novi opens it.
     Private Shared Function NewVoucher() As frmKnjizenje
-        Dim tmp = appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb"
-        If Not IO.File.Exists(tmp.Replace("\", "/")) Then IO.File.Copy(DIR_TEMPLATE_BAZA.Replace("\", "/") & "/knjizenjaTMP.mdb", tmp.Replace("\", "/"))
         Dim main As frmMain = Forms.frmMain
         main.NoviToolStripMenuItem_Click(Nothing, Nothing)
         Return Forms.frmKnjizenje
@@ -64,14 +77,9 @@ Public Class ImportTests
         Return path
     End Function
 
-    ' The business unit's own goods database (poslovnejedinice.erkospath) and its import settings.
+    ' The business unit's own goods database (poslovnejedinice.erkospath).
     Private Shared Sub UnitGoodsDb(path As String)
-        POSLOVNA_GODINA_TEKUCA = Godina ' set by the start before the licence check
-        Dim db = New DAO.DBEngine().OpenDatabase(PATH_GLAVNA_BAZA)
-        db.Execute("update poslovnejedinice set erkospath = '" & path & "'")
-        Dim main As frmMain = Forms.frmMain
-        main.ComboBox3.Items.Add(PjJib & " - " & PjNaziv)
-        main.ComboBox3.SelectedIndex = 0
+        Call New DAO.DBEngine().OpenDatabase(PATH_GLAVNA_BAZA).Execute("update poslovnejedinice set erkospath = '" & path & "'")
     End Sub
 
     ' The regional settings the program is made for (its start runs RegionalBIH.exe): dates read as
@@ -130,7 +138,7 @@ Public Class ImportTests
     End Sub
 
     Private Shared Sub BankStatement()
-        NewData()
+        Company()
         Dim k = NewVoucher()
         k.ToolStripButton20.PerformClick()
         Dim f As frmKnjizenjeIzvoda = Forms.frmKnjizenjeIzvoda
@@ -168,7 +176,7 @@ Public Class ImportTests
     <Fact>
     Public Sub ErkosDocumentsOfThePeriodAreBookedIntoTheVoucher()
         Ui.Run(Sub()
-                   Dim app = NewData()
+                   Dim app = Company()
                    FIRMA_BAZA_WELNERIO = GoodsDb(app & "/rmk",
                        {"10", "K1", "10.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "vrrobepoulaznojfakturisapdv", 117, "vrrobepoulfakturibezpdv", 100,
                         "troskovinabavkebezpdv", 10, "prodajnavrijednostrobesapdv", 175.5, "prodajnavrijednostrobebezpdv", 150},
@@ -183,13 +191,16 @@ Public Class ImportTests
                    Assert.Equal({"4320 0.00 117.00", "2700 17.00 0.00", "1330 175.50 0.00", "1335 0.00 25.50", "1339 0.00 40.00",
                                  "2030 234.00 0.00", "4700 0.00 34.00", "1330 0.00 234.00", "5010 234.00 0.00", "6010 0.00 200.00"}, VoucherLines())
                    ' The posting form is opened again; its Load takes the description and the period.
-                   Assert.Equal({"ERKOS od 01.03 do 31.03", "01.03." & Godina, "31.03." & Godina}, {IMPORT_OPIS, IMPORT_DATUM_OD, IMPORT_DATUM_DO})
+                   Dim k2 As frmKnjizenje = Forms.frmKnjizenje
+                   Assert.True(k2.Visible)
+                   Assert.Equal("ERKOS od 01.03 do 31.03", k2.TextBox6.Text)
+                   Assert.Equal(New Date(CInt(Godina), 3, 31), k2.DateTimePicker2.Value.Date)
                End Sub)
     End Sub
     <Fact>
     Public Sub GoodsProgramSalesAreBookedIntoTheVoucherWithTheUnitsAccounts()
         Ui.Run(Sub()
-                   Dim app = NewData()
+                   Dim app = Company()
                    UnitGoodsDb(GoodsDb(app & "/rmk",
                        {"31", "R1", "12.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 117, "izlazvrijednostrobebezpdv", 100,
                         "izlaziznosporeza", 17, "izlazvrijednostrobesarabatom", 100}))
@@ -204,7 +215,8 @@ Public Class ImportTests
                    w.DateTimePicker2.Value = New Date(CInt(Godina), 3, 31)
                    w.Button1.PerformClick()
                    Assert.Equal({"2010 117.00 0.00", "4720 0.00 17.00", "1320 0.00 100.00", "5010 100.00 0.00", "6120 0.00 100.00"}, VoucherLines())
-                   Assert.StartsWith("Izlazi od 01.03 do 31.03 dok:R1 - R1", OPIS_NALOGA_WELNERIO)
+                   Dim k2 As frmKnjizenje = Forms.frmKnjizenje
+                   Assert.StartsWith("Izlazi od 01.03 do 31.03 dok:R1 - R1", k2.TextBox6.Text)
                End Sub)
     End Sub
     <Fact>
