@@ -83,7 +83,7 @@ Partial Module ModQUAVIRIA
 
             ' Formatting to yyyy-MM-dd and converting back drops the time part of the posting
             ' date. In the URL below, dt is written in the current culture's date format.
-            dt = CDate(Format(ad.Fields("datumknjizenja").Value, "yyyy-MM-dd"))
+            dt = CDate(Format(CDate(ad.Fields("datumknjizenja").Value), "yyyy-MM-dd"))
 
 
             Dim request As HttpWebRequest = WebRequest.Create(New Uri(WEB_URL + "/dodajstavke.php?idf=" & FIRMA_SIFRA & "&pg=" & POSLOVNA_GODINA & "&id=" & ad.Fields("id").Value & "&nal=" & BrojNaloga & "&dat=" & dt & "&opis=" & ad.Fields("nazivdok").Value & " br. " & ad.Fields("brojdok").Value & "&ps=" & ad.Fields("partnersifra").Value & "&pn=" & ad.Fields("partnernaziv").Value & "&pa=" & partnersifra & "&pm=" & ad.Fields("partnermjesto").Value & "&pjib=" & ad.Fields("partenrjib").Value & "&pt=" & parternatel & "&pe=" & parterenmail & "&konto=" & ad.Fields("konto").Value & "&kn=" & ad.Fields("nazivkonta").Value & "&dug=" & ad.Fields("duguje").Value & "&pot=" & ad.Fields("potrazuje").Value & "&sld=" & ad.Fields("saldo").Value & "&pj=" & ad.Fields("SIFRAPJ").Value))
