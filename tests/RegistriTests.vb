@@ -368,4 +368,235 @@ Public Class RegistriTests
                End Sub)
     End Sub
 
+    ' The business year chosen in the main window's year list.
+    Private Shared Function GlavniProzor() As frmMain
+        ' A fresh main window, so the year is chosen anew for this data.
+        CType(Forms.frmMain, frmMain).Dispose()
+        Dim main As frmMain = Forms.frmMain
+        main.ComboBox1.Items.Add(Godina)
+        main.ComboBox1.SelectedIndex = 0
+        Return main
+    End Function
+
+    <Fact>
+    Public Sub Godina_ZakljucajIOtkljucaj()
+        Ui.Run(Sub()
+                   NewData()
+                   Dim main = GlavniProzor()
+                   Dim stavka = main.ZakljucajGodinuZaDaljnjeIzmjeneToolStripMenuItem
+                   stavka.PerformClick()
+                   Assert.Equal("1", New IniFile(appPath & "\quaviria.ini").GetINISetting(Godina, "zakljucana"))
+                   Assert.Equal(1, GODINA_ZAKLJUCANA)
+                   Assert.Equal("Otključaj poslovnu godinu", stavka.Text)
+                   Assert.False(main.NalogToolStripMenuItem.Enabled)
+                   Assert.False(main.ZakljucnaKnjizenjaToolStripMenuItem.Enabled)
+                   stavka.PerformClick()
+                   Assert.Equal("0", New IniFile(appPath & "\quaviria.ini").GetINISetting(Godina, "zakljucana"))
+                   Assert.Equal("Zaključaj poslovnu godinu", stavka.Text)
+                   Assert.True(main.ZakljucnaKnjizenjaToolStripMenuItem.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FinansijskiIzvjestaj_PuniTabeleObrazaca()
+        Ui.Run(Sub()
+                   NewData()
+                   GodinaPoslovanja()
+                   Dim main = GlavniProzor()
+                   KreirajTabele(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
+                   main.FinansijskiIzvještajToolStripMenuItem.PerformClick()
+                   Dim f As frmFinansijski = Forms.frmFinansijski
+                   ' Each statement is on its own tab, as the user reaches it.
+                   For Each b In {f.Button3, f.Button4, f.Button5, f.Button1}
+                       f.TabControl1.SelectedTab = CType(b.Parent, TabPage)
+                       b.PerformClick()
+                   Next
+                   Dim tmp = appPath & "\" & FIRMA_SIFRA & "_" & Godina & "_knjizenjaTMP.mdb"
+                   Assert.Equal(Format(1070D, "#,0"), Q(tmp, "select neto from fiabsa where gruparacuna = '2'").Fields(0).Value)
+                   Assert.Equal(Format(1170D, "#,0"), Q(tmp, "select neto from fiabsa where gruparacuna = '201'").Fields(0).Value)
+                   Assert.Equal(Format(970D, "#,0"), Q(tmp, "select tekuca from fiabsp where gruparacuna = '4'").Fields(0).Value)
+                   Assert.Equal(Format(1000D, "#,0"), Q(tmp, "select tekuca from fiabu where gruparacuna = '6'").Fields(0).Value)
+                   Assert.Equal(Format(900D, "#,0"), Q(tmp, "select tekuca from fiabu where gruparacuna = '5'").Fields(0).Value)
+                   Assert.True(Q(tmp, "select * from fiaa1").RecordCount > 0)
+               End Sub)
+    End Sub
+
+    Private Shared Sub PartneriTri()
+        Partneri({"7", "Partner d.o.o.", "Doboj", "Republika Srpska", "0 - Registrovani PDV obveznik", "4400000000007", "400000000007"},
+                 {"9", "Sarajka d.o.o.", "Sarajevo", "Federacija BiH", "0 - Registrovani PDV obveznik", "4200000000009", "200000000009"},
+                 {"5", "Import GmbH", "Bec", "Ostalo", "5 - Strano lice", "0000000000005", ""})
+    End Sub
+
+    <Fact>
+    Public Sub Azuriranja_KontaPartneraPremaRegistru()
+        Ui.Run(Sub()
+                   NewData()
+                   PartneriTri()
+                   Proknjizi(Knjizenja, Godina, {"1", "2010", "9", 100D, 0D}, {"1", "2010", "7", 50D, 0D}, {"1", "4320", "5", 0D, 150D})
+                   Dim main = GlavniProzor()
+                   main.ProvjerritiIIspravitiKontaPartneraToolStripMenuItem.PerformClick()
+                   Assert.Equal("2020", Q(Knjizenja, "select konto from dnevnik where partnersifra = '9'").Fields(0).Value)
+                   Assert.Equal("2010", Q(Knjizenja, "select konto from dnevnik where partnersifra = '7'").Fields(0).Value)
+                   Assert.Equal("4350", Q(Knjizenja, "select konto from dnevnik where partnersifra = '5'").Fields(0).Value)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Azuriranja_PodaciOPartnerimaUDnevnik()
+        Ui.Run(Sub()
+                   NewData()
+                   PartneriTri()
+                   Proknjizi(Knjizenja, Godina, {"1", "2010", "9", 100D, 0D}, {"1", "6120", "", 0D, 100D})
+                   Dim main = GlavniProzor()
+                   main.AzuriratjPodatkeOPartnerimaUDnevnikuKnjizenjaToolStripMenuItem.PerformClick()
+                   Dim rs = Q(Knjizenja, "select * from dnevnik where partnersifra = '9'")
+                   Assert.Equal("Sarajka d.o.o.", rs("partnernaziv").Value)
+                   Assert.Equal("Federacija BiH", rs("partnerentitet").Value)
+                   Assert.Equal("4200000000009", rs("partenrjib").Value)
+                   Assert.True(IsDBNull(Q(Knjizenja, "select partnernaziv from dnevnik where konto = '6120'").Fields(0).Value))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Azuriranja_4700SaPartneromIOsnovicom()
+        Ui.Run(Sub()
+                   NewData()
+                   Proknjizi(Knjizenja, Godina, {"2", "2010", "7", 1170D, 0D}, {"2", "6120", "", 0D, 1000D}, {"2", "4700", "", 0D, 170D})
+                   Dim db = New DAO.DBEngine().OpenDatabase(Knjizenja)
+                   db.Execute("update dnevnik set partnernaziv = 'Partner d.o.o.', tipdokuino = '01', partnerentitet = 'Republika Srpska', partnermjesto = 'Doboj', partnertip = '0 - Registrovani PDV obveznik', partnerpdv = '400000000007', partenrjib = '4400000000007' where partnersifra = '7'")
+                   db.Close()
+                   Dim main = GlavniProzor()
+                   main.Azurirati4700SaPodacimaOPartnerimaIOsnovicomPDVaToolStripMenuItem.PerformClick()
+                   Dim rs = Q(Knjizenja, "select * from dnevnik where konto = '4700'")
+                   Assert.Equal("7", rs("partnersifra").Value)
+                   Assert.Equal("Partner d.o.o.", rs("partnernaziv").Value)
+                   Assert.Equal("4400000000007", rs("partenrjib").Value)
+                   Assert.Equal(1000D, CDec(rs("osnovicapdv").Value))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Azuriranja_KontaKupacaBezAnalitikePoJedinicama()
+        Ui.Run(Sub()
+                   NewData()
+                   Proknjizi(Knjizenja, Godina, {"1", "20102", "7", 100D, 0D}, {"1", "432", "7", 0D, 100D})
+                   Dim db = New DAO.DBEngine().OpenDatabase(KONTA_A)
+                   db.Execute("insert into kontniplan (konto, nazivkonta, partner) values ('20102', 'Kupci - Prodavnica 2', 1)")
+                   db.Close()
+                   Dim main = GlavniProzor()
+                   main.IspraviKontaKupacaDaBuduBezAnaltikePoPoslovnimJedinicamaToolStripMenuItem.PerformClick()
+                   Dim zip = IO.Directory.GetFiles(FIRMA_PATH, "quaviria_kopija_*.zip").Single()
+                   Using z = IO.Compression.ZipFile.OpenRead(zip)
+                       Assert.Contains(z.Entries, Function(x) x.FullName = "knjizenja.mdb")
+                   End Using
+                   Assert.Equal(2, Q(Knjizenja, "select * from dnevnik where konto = '2010' or konto = '4320'").RecordCount)
+                   Assert.Equal(0, Q(KONTA_A, "select * from kontniplan where konto = '20102'").RecordCount)
+                   Assert.Equal(1, Q(KONTA_A, "select * from kontniplan where konto = '2010'").RecordCount)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Azuriranja_ZamjenaKontaUPerioduIVracanje()
+        Ui.Run(Sub()
+                   NewData()
+                   Proknjizi(Knjizenja, Godina, {"1", "5500", "", 100D, 0D}, {"2", "5500", "", 200D, 0D})
+                   Dim db = New DAO.DBEngine().OpenDatabase(Knjizenja)
+                   db.Execute("update dnevnik set datumknjizenja = '15.07." & Godina & "' where brojnaloga = '2'")
+                   db.Close()
+                   Dim main = GlavniProzor()
+                   main.ZamjenaStarihKontaSaNovimToolStripMenuItem.PerformClick()
+                   Dim z As frmZamjenakonta = Forms.frmZamjenakonta
+                   Assert.True(z.Visible)
+                   z.TextBox1.Text = "5500" : z.TextBox2.Text = "5510"
+                   z.DateTimePicker1.Value = New Date(CInt(Godina), 6, 1) : z.DateTimePicker2.Value = New Date(CInt(Godina), 6, 30)
+                   z.Button2.PerformClick()
+                   Assert.Equal("5510", Q(Knjizenja, "select konto from dnevnik where brojnaloga = '1'").Fields(0).Value)
+                   Assert.Equal("5500", Q(Knjizenja, "select konto from dnevnik where brojnaloga = '2'").Fields(0).Value)
+                   z.Button3.PerformClick()
+                   Assert.Equal(2, Q(Knjizenja, "select * from dnevnik where konto = '5500'").RecordCount)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Azuriranja_DnevnikNaDvijeDecimale()
+        Ui.Run(Sub()
+                   NewData()
+                   Proknjizi(Knjizenja, Godina, {"1", "5500", "", 10.3333D, 0D}, {"1", "2430", "", 0D, 10.3333D})
+                   Dim main = GlavniProzor()
+                   main.SravniStanjeDnevnikaNaDvijeDecimaleToolStripMenuItem.PerformClick()
+                   Assert.Equal(10.33D, CDec(Q(Knjizenja, "select duguje from dnevnik where konto = '5500'").Fields(0).Value))
+                   Assert.Equal(10.33D, CDec(Q(Knjizenja, "select potrazuje from dnevnik where konto = '2430'").Fields(0).Value))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PopraviSifrePartnera_PoJIBu()
+        Ui.Run(Sub()
+                   NewData()
+                   PartneriTri()
+                   Proknjizi(Knjizenja, Godina, {"1", "2010", "7", 100D, 0D}, {"1", "2020", "9", 100D, 0D})
+                   Dim db = New DAO.DBEngine().OpenDatabase(Knjizenja)
+                   db.Execute("update dnevnik set partenrjib = '4400000000007' where partnersifra = '7'")
+                   db.Execute("update dnevnik set partenrjib = '4200000000009' where partnersifra = '9'")
+                   db.Close()
+                   Dim main = GlavniProzor()
+                   main.PopraviSifrePartenaraToolStripMenuItem.PerformClick()
+                   Assert.Equal("1", Q(PARTNERI_A, "select sifra from partneri where jib = '0000000000005'").Fields(0).Value)
+                   Assert.Equal("2", Q(PARTNERI_A, "select sifra from partneri where jib = '4200000000009'").Fields(0).Value)
+                   Assert.Equal("3", Q(PARTNERI_A, "select sifra from partneri where jib = '4400000000007'").Fields(0).Value)
+                   Assert.Equal("3", Q(Knjizenja, "select partnersifra from dnevnik where konto = '2010'").Fields(0).Value)
+                   Assert.Equal("2", Q(Knjizenja, "select partnersifra from dnevnik where konto = '2020'").Fields(0).Value)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RezervnaKopija_IzradaIVracanje()
+        StartTests.InProgramFolder(Sub()
+                                       NewData()
+                                       Dim kopije = IO.Path.Combine(appPath, "kopije")
+                                       IO.Directory.CreateDirectory(kopije)
+                                       Dim main As frmMain = Forms.frmMain
+                                       main.IzradaReyervneKopijeBazaPodatakaToolStripMenuItem.PerformClick()
+                                       Dim b As frmBackup = Forms.frmBackup
+                                       b.TextBox4.Text = kopije
+                                       b.Button1.PerformClick()
+                                       Dim zip = IO.Directory.GetFiles(kopije, "quaviria_kopija*.zip").Single()
+
+                                       Dim db = New DAO.DBEngine().OpenDatabase(KONTA_A)
+                                       db.Execute("delete from kontniplan")
+                                       db.Close()
+                                       main.VraćanjePodatakaIzRezervneKopijeToolStripMenuItem.PerformClick()
+                                       b = Forms.frmBackup
+                                       Assert.Equal("Vrati", b.Button1.Text)
+                                       b.TextBox5.Text = zip
+                                       b.Button1.PerformClick()
+                                       Assert.Equal(1, Q(KONTA_A, "select * from kontniplan where konto = '2010'").RecordCount)
+                                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Prikaz_TrakeIBrziPristup()
+        StartTests.InProgramFolder(Sub()
+                                       UVOZ_UTOKU = 0
+                                       Dim main As frmMain = Forms.frmMain
+                                       main.Show()
+                                       Application.DoEvents()
+                                       main.ToolBarToolStripMenuItem.PerformClick()
+                                       Assert.False(main.ToolStrip.Visible)
+                                       main.ToolBarToolStripMenuItem.PerformClick()
+                                       Assert.True(main.ToolStrip.Visible)
+                                       main.StatusBarToolStripMenuItem.PerformClick()
+                                       Assert.False(main.StatusStrip.Visible)
+                                       main.BrziPristupToolStripMenuItem.PerformClick()
+                                       Assert.False(main.GroupBox1.Visible)
+                                       main.BrziPristupToolStripMenuItem.PerformClick()
+                                       Assert.True(main.GroupBox1.Visible)
+                                       main.Label5_Click(Nothing, Nothing)
+                                       Assert.Equal(50, main.GroupBox1.Width)
+                                       Assert.Equal("", main.Button16.Text)
+                                       main.Label5_Click(Nothing, Nothing)
+                                       Assert.Equal("Kontni plan", main.Button16.Text)
+                                   End Sub)
+    End Sub
+
 End Class
