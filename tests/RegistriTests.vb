@@ -97,6 +97,8 @@ Public Class RegistriTests
     Public Sub KontniPlan_DodajUrediIzbrisi()
         Ui.Run(Sub()
                    NewData()
+                   ' Uredjivanje › Kontni plan opens it as the main window's child; here that window stays
+                   ' behind the licence check.
                    Dim f As New frmKontniPlan()
                    f.Show()
                    Dim svi = f.DataGridView1.Rows.Count
@@ -207,17 +209,6 @@ Public Class RegistriTests
                End Sub)
     End Sub
 
-    ' The program reads and writes dates as dd.MM.yyyy in the culture its RegionalBIH.exe gives Windows.
-    Private Shared Sub UBiH(body As Action)
-        Dim c = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("bs-Latn-BA")
-        Try
-            body()
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = c
-        End Try
-    End Sub
-
     Private Shared Function Saldo(baza As String, konto As String) As Decimal
         Dim rs = Q(baza, "select sum(duguje) - sum(potrazuje) from dnevnik where konto = '" & konto & "'")
         Return If(IsDBNull(rs.Fields(0).Value), 0D, CDec(rs.Fields(0).Value))
@@ -236,7 +227,7 @@ Public Class RegistriTests
 
     <Fact>
     Public Sub ZakljucnaKnjizenja_IzGlavnogProzora()
-        Ui.Run(Sub() UBiH(Sub()
+        Ui.Run(Sub()
                               NewData()
                               GodinaPoslovanja()
                               Dim main As frmMain = Forms.frmMain
@@ -250,7 +241,7 @@ Public Class RegistriTests
                               Assert.Equal("999", rs("tipdok").Value)
                               Assert.Equal("31.12." & Godina, rs("datumknjizenja").Value)
                               Assert.Equal(100D, CDec(rs("potrazuje").Value))
-                          End Sub))
+                          End Sub)
     End Sub
 
     ''' <summary>
@@ -260,7 +251,7 @@ Public Class RegistriTests
     ''' </summary>
     <Fact>
     Public Sub ZakljucnaKnjizenja_ZatvaraKlase5i6URezultat()
-        Ui.Run(Sub() UBiH(Sub()
+        Ui.Run(Sub()
                               NewData()
                               GodinaPoslovanja()
                               Proknjizi(Knjizenja, POSLOVNA_GODINA, {"5", "5500", "", 400D, 0D}, {"5", "2430", "", 0D, 400D})
@@ -276,7 +267,7 @@ Public Class RegistriTests
                               Assert.Equal(300D, Saldo(Knjizenja, "3410"))
                               Assert.Equal(1, Q(Knjizenja, "select * from nalozi where opisnaloga = 'Zakljucno knjizenje'").RecordCount)
                               Assert.Equal(0D, CDec(Q(Knjizenja, "select sum(duguje) - sum(potrazuje) from dnevnik").Fields(0).Value))
-                          End Sub))
+                          End Sub)
     End Sub
 
     Private Shared Sub Partneri(ParamArray p As String()())
@@ -551,7 +542,7 @@ Public Class RegistriTests
 
     <Fact>
     Public Sub RezervnaKopija_IzradaIVracanje()
-        StartTests.InProgramFolder(Sub()
+        InProgramFolder(Sub()
                                        NewData()
                                        Dim kopije = IO.Path.Combine(appPath, "kopije")
                                        IO.Directory.CreateDirectory(kopije)
@@ -576,7 +567,7 @@ Public Class RegistriTests
 
     <Fact>
     Public Sub Prikaz_TrakeIBrziPristup()
-        StartTests.InProgramFolder(Sub()
+        InProgramFolder(Sub()
                                        UVOZ_UTOKU = 0
                                        Dim main As frmMain = Forms.frmMain
                                        main.Show()
