@@ -132,6 +132,22 @@ Public Class ImportTests
         Return IO.File.ReadAllLines(f).Select(Function(l) String.Join(" ", l.Split(vbTab(0)).Take(2))).ToList()
     End Function
 
+    ' A program of the machine started for the test (ended by the test); waits until its port answers.
+    Private Shared Function Serve(file As String, args As String, port As Integer) As Process
+        Dim p = Process.Start(New ProcessStartInfo(file, args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        For i = 1 To 100
+            Try
+                Using c As New Net.Sockets.TcpClient("127.0.0.1", port)
+                End Using
+                Return p
+            Catch ex As Net.Sockets.SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        p.Kill()
+        Throw New Exception(file & " " & args & ": " & p.StandardError.ReadToEnd())
+    End Function
+
     ' A click on a row's header, as the user makes it.
     Private Shared Sub ClickRowHeader(g As DataGridView, row As Integer)
         g.CurrentCell = g.Rows(row).Cells(1)
@@ -307,5 +323,43 @@ Public Class ImportTests
                    k.Button3_Click(Nothing, Nothing)
                    Assert.Equal({"stavke " & Godina & "/1", "stavke " & Godina & "/2"}, WebRecords(site))
                End Sub))
+    End Sub
+    ' The unit's FTP server is Debian's pyftpdlib (ftp://localhost, port 21); the web server on the same
+    ' host, which the code reaches as https://localhost, is the server stand-in behind socat's TLS (port
+    ' 443) with a certificate made for the test and accepted by it.
+    <Fact>
+    Public Sub RemoteUnitsDatabasesAreDownloadedByFtpAndDeletedOnTheServer()
+        Dim root = IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-ftp-" & Guid.NewGuid().ToString("N"))
+        GoodsDb(root & "/unit")
+        IO.File.WriteAllText(root & "/unit/procitaj.txt", "")
+        Process.Start(New ProcessStartInfo("openssl", "req -x509 -newkey rsa:2048 -nodes -days 1 -subj /CN=localhost -addext subjectAltName=DNS:localhost -keyout " &
+                                           root & "/key.pem -out " & root & "/cert.pem") With {.UseShellExecute = False, .RedirectStandardError = True}).WaitForExit()
+        Dim cert = New Security.Cryptography.X509Certificates.X509Certificate2(root & "/cert.pem")
+        Dim port = StartServer(root)
+        Dim ftp = Serve("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 21 -u jedinica -P lozinka -d " & root, 21)
+        Dim tls = Serve("socat", "OPENSSL-LISTEN:443,bind=127.0.0.1,reuseaddr,fork,verify=0,cert=" & root & "/cert.pem,key=" & root & "/key.pem TCP:127.0.0.1:" & port, 443)
+        Net.ServicePointManager.ServerCertificateValidationCallback = Function(x, c, ch, e) c.GetCertHashString() = cert.GetCertHashString()
+        Try
+            Ui.Run(Sub()
+                       Dim app = Company()
+                       Call New DAO.DBEngine().OpenDatabase(PATH_GLAVNA_BAZA).Execute("update poslovnejedinice set udaljena = 1, websajt = 'ftp://localhost/unit', webdir = '', " &
+                                                                                    "ftpuser = 'jedinica', ftppasw = 'lozinka', downdir = '" & app & "/preuzeto', extens = 'mdb'")
+                       IO.Directory.CreateDirectory(app & "/preuzeto")
+                       Dim main As frmMain = Forms.frmMain
+                       main.ComboBox3_SelectedIndexChanged(Nothing, Nothing)
+                       Dim k = NewVoucher()
+                       Assert.True(k.ToolStripButton27.Visible)
+                       k.ToolStripButton27.PerformClick()
+                       Assert.True(IO.File.Exists(app & "/preuzeto/ks2015.mdb"))
+                       ' The goods import opens on the downloaded databases.
+                       Dim w As frmWelnerio = Forms.frmWelnerio
+                       Assert.True(w.Visible)
+                       Assert.Equal({"ks2015.mdb"}, w.ComboBox2.Items.Cast(Of String))
+                   End Sub)
+            Assert.Equal({"procitaj.txt"}, IO.Directory.GetFiles(root & "/unit").Select(Function(f) IO.Path.GetFileName(f)))
+        Finally
+            Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
+            ftp.Kill() : tls.Kill()
+        End Try
     End Sub
 End Class

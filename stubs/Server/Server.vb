@@ -25,6 +25,7 @@ Public Module Server
         version = If(args.Length > 2, args(2), "0")
         Dim listener As New Net.HttpListener
         listener.Prefixes.Add("http://127.0.0.1:" & args(0) & "/")
+        listener.Prefixes.Add("http://localhost:" & args(0) & "/") ' the same server reached by name (the unit's web server behind TLS)
         listener.Start()
         Console.WriteLine("listening on 127.0.0.1:" & args(0) & ", folder " & root)
         Do
