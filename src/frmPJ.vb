@@ -32,7 +32,7 @@ Public Class frmPJ
             TextBox6.Text = tabela("erkospath").Value & ""
             CheckBox1.Checked = (Val(tabela("udaljena").Value & "") = 1)
             TextBox7.Text = tabela("analitika").Value & ""
-            TextBox8.Text = Val(tabela("prmarza").Value & "")
+            TextBox8.Text = tabela("prmarza").Value & ""
             CheckBox2.Checked = (Val(tabela("praviruc").Value & "") = 1)
             TextBox9.Text = tabela("websajt").Value & ""
             TextBox10.Text = tabela("webdir").Value & ""
@@ -78,7 +78,7 @@ Public Class frmPJ
         tabela("erkospath").Value = TextBox6.Text
         tabela("udaljena").Value = If(CheckBox1.Checked, 1, 0)
         tabela("analitika").Value = TextBox7.Text
-        tabela("prmarza").Value = Val(TextBox8.Text)
+        tabela("prmarza").Value = If(IsNumeric(TextBox8.Text), CDec(TextBox8.Text), 0)
         tabela("praviruc").Value = If(CheckBox2.Checked, 1, 0)
         tabela("websajt").Value = TextBox9.Text
         tabela("webdir").Value = TextBox10.Text

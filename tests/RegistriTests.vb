@@ -63,7 +63,7 @@ Public Class RegistriTests
                                              Assert.Equal(FirmaJib, f.Label17.Text)
                                              f.TextBox1.Text = "4400000000003" : f.TextBox2.Text = "Prodavnica 2"
                                              f.TextBox4.Text = "Doboj" : f.ComboBox1.Text = "Republika Srpska" : f.ComboBox2.Text = "Maloprodaja"
-                                             f.TextBox7.Text = "02" : f.CheckBox1.Checked = True : f.TextBox9.Text = "ftp://127.0.0.1"
+                                             f.TextBox7.Text = "02" : f.TextBox8.Text = CStr(12.5D) : f.CheckBox1.Checked = True : f.TextBox9.Text = "ftp://127.0.0.1"
                                              f.Button1.PerformClick()
                                          End Sub)
                    firme.Button6.PerformClick()
@@ -73,19 +73,21 @@ Public Class RegistriTests
                    Assert.Equal("Maloprodaja", rs("TipPoslovneJedinica").Value)
                    Assert.Equal("02", rs("analitika").Value)
                    Assert.Equal(1, CInt(rs("udaljena").Value))
+                   Assert.Equal(12.5D, CDec(rs("prmarza").Value))
                    Assert.Equal("ftp://127.0.0.1", rs("websajt").Value)
 
                    frmFirme.JIBPJ = "4400000000003"
                    KadSeOtvori(Of frmPJ)(Sub(f)
                                              Assert.Equal("Prodavnica 2", f.TextBox2.Text)
                                              Assert.True(f.CheckBox1.Checked)
+                                             Assert.Equal(CStr(12.5D), f.TextBox8.Text)
                                              f.TextBox2.Text = "Skladiste"
                                              f.Button1.PerformClick()
                                          End Sub)
                    firme.Button5.PerformClick()
                    rs = Q(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jibfirme = '" & FirmaJib & "'")
                    Assert.Equal(2, rs.RecordCount)
-                   Assert.Equal(1, Q(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jib = '4400000000003' and naziv = 'Skladiste'").RecordCount)
+                   Assert.Equal(1, Q(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jib = '4400000000003' and naziv = 'Skladiste' and prmarza = 12.5").RecordCount)
 
                    firme.Button4.PerformClick()
                    Assert.Equal(0, Q(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jib = '4400000000003'").RecordCount)
@@ -409,6 +411,9 @@ Public Class RegistriTests
                    Assert.Equal(Format(1000D, "#,0"), Q(tmp, "select tekuca from fiabu where gruparacuna = '6'").Fields(0).Value)
                    Assert.Equal(Format(900D, "#,0"), Q(tmp, "select tekuca from fiabu where gruparacuna = '5'").Fields(0).Value)
                    Assert.True(Q(tmp, "select * from fiaa1").RecordCount > 0)
+                   ' Alati › Finansijski kalkulator opens the same window as the main window's child.
+                   main.FinasijskiKalkulatorToolStripMenuItem.PerformClick()
+                   Assert.Single(main.MdiChildren.OfType(Of frmBilansStanja)())
                End Sub)
     End Sub
 
