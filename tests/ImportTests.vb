@@ -220,26 +220,46 @@ Public Class ImportTests
                    Assert.Equal(New Date(CInt(Godina), 3, 31), k2.DateTimePicker2.Value.Date)
                End Sub)
     End Sub
+    ' The goods program's sales of March imported through frmWelnerio (Izlazi) from the unit's goods
+    ' database, with the unit's goods accounts in inport_konta.ini and its options in firma.ini.
+    Private Shared Sub SalesImport(obracunajPdv As Boolean, ParamArray docs As Object()())
+        Dim app = Company()
+        UnitGoodsDb(GoodsDb(app & "/rmk", docs))
+        IO.File.WriteAllText(FIRMA_PATH & "/inport_konta.ini", "[UVOZ_KONTA]" & vbCrLf & "INPORT_KONTO_SKLR_VP=1320" & vbCrLf &
+                             "INPORT_KONTO_TROSKOVI_VP=5010" & vbCrLf & "INPORT_KONTO_PRIHODI_VP=6120" & vbCrLf)
+        If obracunajPdv Then IO.File.WriteAllText(FIRMA_PATH & "/firma.ini", "[welnerio]" & vbCrLf & "ObracunajPdv=1" & vbCrLf)
+        NewVoucher().ToolStripButton23.PerformClick()
+        Dim w As frmWelnerio = Forms.frmWelnerio
+        w.DateTimePicker1.Value = New Date(CInt(Godina), 3, 1)
+        w.DateTimePicker2.Value = New Date(CInt(Godina), 3, 31)
+        w.Button1.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub GoodsProgramSalesAreBookedIntoTheVoucherWithTheUnitsAccounts()
         Ui.Run(Sub()
-                   Dim app = Company()
-                   UnitGoodsDb(GoodsDb(app & "/rmk",
-                       {"31", "R1", "12.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 117, "izlazvrijednostrobebezpdv", 100,
-                        "izlaziznosporeza", 17, "izlazvrijednostrobesarabatom", 100}))
-                   IO.File.WriteAllText(FIRMA_PATH & "/inport_konta.ini", "[UVOZ_KONTA]" & vbCrLf & "INPORT_KONTO_SKLR_VP=1320" & vbCrLf &
-                                        "INPORT_KONTO_TROSKOVI_VP=5010" & vbCrLf & "INPORT_KONTO_PRIHODI_VP=6120" & vbCrLf)
-                   IO.File.WriteAllText(FIRMA_PATH & "/firma.ini", "[welnerio]" & vbCrLf & "ObracunajPdv=1" & vbCrLf)
-                   Dim k = NewVoucher()
-                   k.ToolStripButton23.PerformClick()
-                   Dim w As frmWelnerio = Forms.frmWelnerio
-                   Assert.Equal(app & "/rmk/ks2015.mdb", w.TextBox1.Text)
-                   w.DateTimePicker1.Value = New Date(CInt(Godina), 3, 1)
-                   w.DateTimePicker2.Value = New Date(CInt(Godina), 3, 31)
-                   w.Button1.PerformClick()
+                   ' VAT computed from the price with VAT (ObracunajPdv): 117.00 * 14.5299 % = 17.00.
+                   SalesImport(True, {"31", "R1", "12.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 117,
+                                      "izlazvrijednostrobebezpdv", 100, "izlaziznosporeza", 16, "izlazvrijednostrobesarabatom", 100},
+                               {"31", "R2", "12.04." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 50})
                    Assert.Equal({"2010 117.00 0.00", "4720 0.00 17.00", "1320 0.00 100.00", "5010 100.00 0.00", "6120 0.00 100.00"}, VoucherLines())
-                   Dim k2 As frmKnjizenje = Forms.frmKnjizenje
-                   Assert.StartsWith("Izlazi od 01.03 do 31.03 dok:R1 - R1", k2.TextBox6.Text)
+                   Dim k As frmKnjizenje = Forms.frmKnjizenje
+                   Assert.StartsWith("Izlazi od 01.03 do 31.03 dok:R1 - R1", k.TextBox6.Text)
+               End Sub)
+    End Sub
+
+    ' frmWelnerio's sales: a retail day (30) or an invoice paid in cash (payment 0-2) goes to the cash
+    ' account, other invoices to the customer's; the VAT is the document's, and a retail day's is first
+    ' worked out again in the goods database from its price with VAT.
+    <Theory>
+    <InlineData("31", "4", "2010 117.00 0.00|4720 0.00 16.00|1320 0.00 100.00|5010 100.00 0.00|6120 0.00 101.00")>
+    <InlineData("31", "1", "2430 117.00 0.00|4720 0.00 16.00|1320 0.00 100.00|5010 100.00 0.00|6120 0.00 101.00")>
+    <InlineData("30", "4", "2430 117.00 0.00|4700 0.00 17.00|1320 0.00 100.00|5010 117.00 0.00|6120 0.00 100.00")>
+    Public Sub GoodsSalesGoToCashOrTheCustomerWithTheDocumentsVat(tipdok As String, placanje As String, linije As String)
+        Ui.Run(Sub()
+                   SalesImport(False, {tipdok, "R1", "12.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 117,
+                                       "izlazvrijednostrobebezpdv", 100, "izlaziznosporeza", 16, "izlazvrijednostrobesarabatom", 100, "nacinplacanja", placanje})
+                   Assert.Equal(linije.Split("|"c), VoucherLines())
                End Sub)
     End Sub
     <Fact>
@@ -361,5 +381,63 @@ Public Class ImportTests
             Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
             ftp.Kill() : tls.Kill()
         End Try
+    End Sub
+    ' The booking rules of the ERKOS import (modInoprtWelnerio): the supplier's and the customer's
+    ' account by the partner's entity, a foreign partner (type 5) on its own account and kind, and how
+    ' the amounts split into VAT, stock and margin.
+    <Theory>
+    <InlineData("Republika Srpska", "0 - Registrovani PDV obveznik", "4320 01", "2010 01 117.00")>
+    <InlineData("Federacija BIH", "0 - Registrovani PDV obveznik", "4330 01", "2020 01 117.00")>
+    <InlineData("Brcko Distrikt", "1 - Firma koja nije obveznik PDV", "4340 01", "2030 01 117.00")>
+    <InlineData("OSTALO", "5", "4350 04", "2040 04 100.00")>
+    Public Sub ErkosBookingTakesThePartnersAccountAndSplitsTheVat(entitet As String, tip As String, dobavljac As String, kupac As String)
+        Ui.Run(Sub()
+                   Dim app = NewData()
+                   FIRMA_BAZA_WELNERIO = GoodsDb(app & "/rmk",
+                       {"10", "K1", "10.03." & Godina, entitet, tip, "vrrobepoulaznojfakturisapdv", 117, "vrrobepoulfakturibezpdv", 100,
+                        "troskovinabavkebezpdv", 10, "prodajnavrijednostrobesapdv", 175.5, "prodajnavrijednostrobebezpdv", 150},
+                       {"31", "R1", "12.03." & Godina, entitet, tip, "izlazvrijednostrobesapdv", 117, "izlazvrijednostrobebezpdv", 100, "izlazvrijednostrobesarabatom", 90})
+                   PG_WELNERIO = Strings.Right(Godina, 2)
+                   KnjiziKalkulacije("K1", "P-K1")
+                   KnjiziIzlazniRacun("R1", "31", "", "")
+                   Dim l As New List(Of String)
+                   Dim rs = New DAO.DBEngine().OpenDatabase(appPath & "/" & FIRMA_SIFRA & "_" & Godina & "_knjizenjaTMP.mdb").OpenRecordset("select * from dnevnik order by id")
+                   While Not rs.EOF
+                       l.Add(String.Format(Globalization.CultureInfo.InvariantCulture, "{0} {1} {2} {3:0.00} {4:0.00}", rs.Fields("konto").Value, rs.Fields("tipdokuino").Value,
+                                           rs.Fields("brojdok").Value, CDec(rs.Fields("duguje").Value), CDec(rs.Fields("potrazuje").Value)))
+                       rs.MoveNext()
+                   End While
+                   ' The supplier gets the invoice with VAT; 2700 the VAT in it; stock is taken in at the selling
+                   ' price with VAT, less its VAT (1335) and the margin over cost (1339).
+                   Assert.Equal({dobavljac & " P-K1 0.00 117.00", "2700  P-K1 17.00 0.00", "1330  K1 175.50 0.00", "1335  K1 0.00 25.50", "1339 " & dobavljac.Split(" "c)(1) & " K1 0.00 40.00"}, l.Take(5))
+                   ' The customer owes the invoice; 4700 the VAT over the discounted price; 6010 that price.
+                   Dim k = kupac.Split(" "c)
+                   Assert.Equal({k(0) & " " & k(1) & " R1 " & k(2) & " 0.00", "4700  R1 0.00 27.00", "1330  R1 0.00 117.00", "5010  R1 117.00 0.00", "6010  R1 0.00 90.00"}, l.Skip(5))
+               End Sub)
+    End Sub
+    ' Posting a bank statement: a line on the customers' or the suppliers' account goes to the account
+    ' of the partner's entity, whatever the case the entity is written in.
+    <Theory>
+    <InlineData("Republika Srpska", "2010", "4320")>
+    <InlineData("Federacija BiH", "2020", "4330")>
+    <InlineData("BRCKO DISTRIKT", "2030", "4340")>
+    <InlineData("Ostalo", "2040", "4350")>
+    Public Sub BankStatementLinesTakeTheAccountOfThePartnersEntity(entitet As String, kupci As String, dobavljaci As String)
+        Ui.Run(Sub() Bosnian(Sub()
+                                 Company()
+                                 NewVoucher().ToolStripButton20.PerformClick()
+                                 Dim f As frmKnjizenjeIzvoda = Forms.frmKnjizenjeIzvoda
+                                 f.PodesavanjeToolStripMenuItem.PerformClick()
+                                 f.DataGridView2.Rows.Add("01", "Banka A", "2410", "", "", "")
+                                 f.Button1.PerformClick()
+                                 f.ComboBox1.SelectedIndex = 0
+                                 f.TextBox1.Text = "8"
+                                 f.DataGridView1.Rows.Add("", "", "Uplata", "2010", "", "1", "Kupac", "", entitet, "", "", "", 0, 100, 0, "", "")
+                                 f.DataGridView1.Rows.Add("", "", "Isplata", "4320", "", "2", "Dobavljac", "", entitet, "", "", "", 60, 0, 0, "", "")
+                                 f.TextBox2.Text = "60" : f.TextBox3.Text = "100"
+                                 f.SpremiToolStripMenuItem.PerformClick()
+                                 f.ProknjiziUFinansijskoKnjigovodstvoToolStripMenuItem.PerformClick()
+                                 Assert.Equal({"2410 60.00 100.00", kupci & " 100.00 0.00", dobavljaci & " 0.00 60.00"}, VoucherLines())
+                             End Sub))
     End Sub
 End Class
