@@ -111,8 +111,8 @@ Partial Public Class frmWelnerio
                 If rs.Fields("tipdok").Value <> "35" And rs.Fields("tipdok").Value <> "11" And rs.Fields("tipdok").Value <> "13" Then
                     ' Republika Srpska and any entity not listed keep KONTO_DOBAVLJACI. The other
                     ' three entities each get their own supplier account.
-                    konto_dobavljaci = KONTO_DOBAVLJACI
-                    If rs.Fields("partnerentitet").Value = "Republika Srpska" Then konto_dobavljaci = KONTO_DOBAVLJACI
+                    konto_dobavljaci = ModQUAVIRIA.KONTO_DOBAVLJACI
+                    If rs.Fields("partnerentitet").Value = "Republika Srpska" Then konto_dobavljaci = ModQUAVIRIA.KONTO_DOBAVLJACI
                     If rs.Fields("partnerentitet").Value = "Federacija BIH" Then konto_dobavljaci = KONTO_DOBAVLJACI_FBIH
                     If rs.Fields("partnerentitet").Value = "Brcko Distrikt" Then konto_dobavljaci = KONTO_DOBAVLJACI_BD
                     If rs.Fields("partnerentitet").Value = "OSTALO" Then konto_dobavljaci = KONTO_DOBAVLJACI_UVOZ

@@ -220,26 +220,27 @@ Public Class ImportTests
                    Assert.Equal(New Date(CInt(Godina), 3, 31), k2.DateTimePicker2.Value.Date)
                End Sub)
     End Sub
-    ' The goods program's sales of March imported through frmWelnerio (Izlazi) from the unit's goods
-    ' database, with the unit's goods accounts in inport_konta.ini and its options in firma.ini.
-    Private Shared Sub SalesImport(obracunajPdv As Boolean, ParamArray docs As Object()())
+    ' The goods program's sales (Izlazi) or purchases (Ulazi) of March imported through frmWelnerio from
+    ' the unit's goods database, with the unit's goods accounts in inport_konta.ini and its options in
+    ' firma.ini.
+    Private Shared Sub GoodsImport(izlazi As Boolean, obracunajPdv As Boolean, ParamArray docs As Object()())
         Dim app = Company()
         UnitGoodsDb(GoodsDb(app & "/rmk", docs))
         IO.File.WriteAllText(FIRMA_PATH & "/inport_konta.ini", "[UVOZ_KONTA]" & vbCrLf & "INPORT_KONTO_SKLR_VP=1320" & vbCrLf &
-                             "INPORT_KONTO_TROSKOVI_VP=5010" & vbCrLf & "INPORT_KONTO_PRIHODI_VP=6120" & vbCrLf)
+                             "INPORT_KONTO_TROSKOVI_VP=5010" & vbCrLf & "INPORT_KONTO_PRIHODI_VP=6120" & vbCrLf & "INPORT_KONTO_RUC_VP=1329" & vbCrLf)
         If obracunajPdv Then IO.File.WriteAllText(FIRMA_PATH & "/firma.ini", "[welnerio]" & vbCrLf & "ObracunajPdv=1" & vbCrLf)
         NewVoucher().ToolStripButton23.PerformClick()
         Dim w As frmWelnerio = Forms.frmWelnerio
         w.DateTimePicker1.Value = New Date(CInt(Godina), 3, 1)
         w.DateTimePicker2.Value = New Date(CInt(Godina), 3, 31)
-        w.Button1.PerformClick()
+        If izlazi Then w.Button1.PerformClick() Else w.Button3.PerformClick()
     End Sub
 
     <Fact>
     Public Sub GoodsProgramSalesAreBookedIntoTheVoucherWithTheUnitsAccounts()
         Ui.Run(Sub()
                    ' VAT computed from the price with VAT (ObracunajPdv): 117.00 * 14.5299 % = 17.00.
-                   SalesImport(True, {"31", "R1", "12.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 117,
+                   GoodsImport(True, True, {"31", "R1", "12.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 117,
                                       "izlazvrijednostrobebezpdv", 100, "izlaziznosporeza", 16, "izlazvrijednostrobesarabatom", 100},
                                {"31", "R2", "12.04." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 50})
                    Assert.Equal({"2010 117.00 0.00", "4720 0.00 17.00", "1320 0.00 100.00", "5010 100.00 0.00", "6120 0.00 100.00"}, VoucherLines())
@@ -257,7 +258,7 @@ Public Class ImportTests
     <InlineData("30", "4", "2430 117.00 0.00|4700 0.00 17.00|1320 0.00 100.00|5010 117.00 0.00|6120 0.00 100.00")>
     Public Sub GoodsSalesGoToCashOrTheCustomerWithTheDocumentsVat(tipdok As String, placanje As String, linije As String)
         Ui.Run(Sub()
-                   SalesImport(False, {tipdok, "R1", "12.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 117,
+                   GoodsImport(True, False, {tipdok, "R1", "12.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 117,
                                        "izlazvrijednostrobebezpdv", 100, "izlaziznosporeza", 16, "izlazvrijednostrobesarabatom", 100, "nacinplacanja", placanje})
                    Assert.Equal(linije.Split("|"c), VoucherLines())
                End Sub)
@@ -439,5 +440,17 @@ Public Class ImportTests
                                  f.ProknjiziUFinansijskoKnjigovodstvoToolStripMenuItem.PerformClick()
                                  Assert.Equal({"2410 60.00 100.00", kupci & " 100.00 0.00", dobavljaci & " 0.00 60.00"}, VoucherLines())
                              End Sub))
+    End Sub
+    ' frmWelnerio's purchases: the supplier is credited on the account of its entity.
+    <Theory>
+    <InlineData("Republika Srpska", "4320")>
+    <InlineData("Federacija BIH", "4330")>
+    <InlineData("OSTALO", "4350")>
+    Public Sub GoodsPurchasesAreOwedOnTheSuppliersAccountOfItsEntity(entitet As String, konto As String)
+        Ui.Run(Sub()
+                   GoodsImport(False, False, {"10", "K1", "10.03." & Godina, entitet, "0 - Registrovani PDV obveznik", "vrrobepoulaznojfakturisapdv", 117,
+                                              "vrrobepoulfakturibezpdv", 100, "iznosulaznogpdv", 17, "prodajnavrijednostrobesapdv", 175.5, "prodajnavrijednostrobebezpdv", 150})
+                   Assert.Equal({konto & " 0.00 117.00", "2700 17.00 0.00", "1320 150.00 0.00", "1329 0.00 50.00"}, VoucherLines())
+               End Sub)
     End Sub
 End Class
