@@ -302,16 +302,18 @@ Partial Public Class frmKnjizenje
 
 
         'dodatavanje redova u datagrid
-        DataGridView2.AllowUserToAddRows = True
+        ' The line is added to the bound table: Mono's grid doubles the new row of a bound grid
+        ' once that row becomes current.
+        CType(DataGridView2.DataSource, DataTable).Rows.Add()
 
 
         DataGridView2.Select()
-        DataGridView2.CurrentCell = DataGridView2(5, DataGridView2.NewRowIndex)
+        DataGridView2.CurrentCell = DataGridView2(5, DataGridView2.Rows.Count - 1)
 
         ' Amounts in 19-24 start as "0.00" and dates 15-17 come from the three date pickers.
-        DataGridView2.Rows(DataGridView2.NewRowIndex).Cells(5).Value = ""
+        DataGridView2.CurrentRow.Cells(5).Value = ""
         For i = 19 To 24
-            DataGridView2.Rows(DataGridView2.NewRowIndex).Cells(i).Value = Format(0, "0.00")
+            DataGridView2.CurrentRow.Cells(i).Value = Format(0, "0.00")
         Next
         For i = 27 To 32
             DataGridView2.CurrentRow.Cells(i).Value = ""
@@ -585,9 +587,10 @@ Partial Public Class frmKnjizenje
                 Next
 
                 DataGridView2.Select()
-                DataGridView2.CurrentCell = DataGridView2(5, DataGridView2.NewRowIndex)
+                CType(DataGridView2.DataSource, DataTable).Rows.Add()
+                DataGridView2.CurrentCell = DataGridView2(5, DataGridView2.Rows.Count - 1)
 
-                DataGridView2.Rows(DataGridView2.NewRowIndex).Cells(5).Value = ""
+                DataGridView2.CurrentRow.Cells(5).Value = ""
 
                 For i = 1 To 6
                     DataGridView2.CurrentRow.Cells(i).Value = Nalog1(i)

@@ -17,6 +17,7 @@ Public Class KnjizenjeTests
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("bs-Latn-BA")
         DECIMAL_SEPARATOR = Mid(CStr(1 / 2), 2, 1)
         TestData.NewData()
+        Uredjivanje_Stavke = 0
         Dim t = appPath & "/" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb"
         If Not IO.File.Exists(t) Then IO.File.Copy(DIR_TEMPLATE_BAZA & "/knjizenjaTMP.mdb", t)
         Dim main As frmMain = Forms.frmMain
@@ -58,7 +59,7 @@ Public Class KnjizenjeTests
             rs.AddNew()
             rs.Fields("brojnaloga").Value = broj : rs.Fields("sifrafirme").Value = FIRMA_SIFRA : rs.Fields("sifrapj").Value = PJ_SIFRA
             rs.Fields("poslovnagodina").Value = POSLOVNA_GODINA : rs.Fields("tipdok").Value = "01" : rs.Fields("brojdok").Value = "F-1"
-            rs.Fields("tipdokuino").Value = "0" : rs.Fields("partnersifra").Value = "0"
+            rs.Fields("tipdokuino").Value = "0"
             For Each d In {"datumknjizenja", "datumdokumenta", "datumprijema"}
                 rs.Fields(d).Value = "15.03." & POSLOVNA_GODINA
             Next
@@ -256,6 +257,231 @@ Public Class KnjizenjeTests
                    Pumpa()
                    Assert.Equal({"01 F-20 1330 100.00 0.00 0", "01 F-20 4320 0.00 100.00 Dobavljac d.o.o."},
                                 Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje, partnernaziv from dnevnik order by id"))
+               End Sub)
+    End Sub
+    <Fact>
+    Public Sub ManualPostingInTheGrid()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog()
+                   k.ToolStripButton2.Visible = True
+                   k.ToolStripButton2.PerformClick()
+                   Dim r = k.DataGridView2.CurrentRow
+                   r.Cells(5).Value = "01" : r.Cells(6).Value = "F-30" : r.Cells(18).Value = "1330" : r.Cells(19).Value = 100D
+                   Odgovor(False)
+                   k.ToolStripButton7.PerformClick()
+                   Pumpa()
+                   Assert.Contains(Ui.Seen, Function(x) x.Contains("privremeno spremljen"))
+                   Assert.Equal({"U PRIPREMI 01 F-30 1330 100.00 0.00"}, Redovi(Tmp(), "select brojnaloga, tipdok, brojdok, konto, duguje, potrazuje from dnevnik"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditALineInThePopUp()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"4320", 0D, 100D}, {"1330", 100D, 0D})
+                   k.ToolStripButton25.Visible = True
+                   k.ToolStripButton25.PerformClick()
+                   Dim p As frmKnjizenjPOPUP = Forms.frmKnjizenjPOPUP
+                   Assert.Equal("1330", p.Label23.Text)
+                   p.TextBox4.Text = "120"
+                   p.Button17.PerformClick()
+                   Pumpa()
+                   Assert.Equal({"4320 0.00 100.00", "1330 120.00 0.00"}, Redovi(Tmp(), "select konto, duguje, potrazuje from dnevnik order by id"))
+                   Assert.Equal("120,00", k.Label18.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UnlockTheGrid()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
+                   Assert.True(k.DataGridView2.Columns(18).ReadOnly)
+                   k.ToolStripButton26.Visible = True
+                   k.ToolStripButton26.PerformClick()
+                   Assert.False(k.DataGridView2.Columns(18).ReadOnly)
+                   Assert.True(k.Button15.Enabled)
+                   Assert.Contains(Ui.Seen, Function(x) x.Contains("otkljucana"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteSelectedLines()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
+                   k.DataGridView2.ClearSelection()
+                   k.DataGridView2.Rows(1).Selected = True
+                   k.ToolStripButton21.Visible = True
+                   k.ToolStripButton21.PerformClick()
+                   Pumpa()
+                   Assert.Equal({"1330", "4320"}, Redovi(Tmp(), "select konto from dnevnik order by id"))
+                   Assert.Equal(2, k.DataGridView2.Rows.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClearTheVoucher()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
+                   k.ToolStripButton6.PerformClick()
+                   Pumpa()
+                   Assert.Contains(Ui.Seen, Function(x) x.Contains("nije spremljen"))
+                   Assert.Empty(Redovi(Tmp(), "select konto from dnevnik"))
+                   Assert.Equal(0, k.DataGridView2.Rows.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RenumberAPostedVoucher()
+        Ui.Run(Sub()
+                   Firma()
+                   Linije(Knj(), "2", {"1330", 100D, 0D}, {"4320", 0D, 100D})
+                   Zaglavlje("2", "Ulaz robe", 100D)
+                   OtvoriNalog("2")
+                   Pumpa()
+                   Dim k As frmKnjizenje = Forms.frmKnjizenje
+                   Assert.True(k.ToolStripButton18.Visible)
+                   Ui.OnDialog = Sub(f)
+                                     Dim boxes = f.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c}))
+                                     boxes.OfType(Of TextBox).First().Text = "7"
+                                     f.DialogResult = DialogResult.OK
+                                 End Sub
+                   k.ToolStripButton18.PerformClick()
+                   Pumpa()
+                   Assert.Equal({"7", "7"}, Redovi(Knj(), "select brojnaloga from dnevnik"))
+                   Assert.Equal({"7 Ulaz robe"}, Redovi(Knj(), "select brojnaloga, opisnaloga from nalozi"))
+                   Assert.Equal("7", CType(Forms.frmKnjizenje, frmKnjizenje).Label3.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PickTheVoucherNumber()
+        Ui.Run(Sub()
+                   Firma()
+                   Zaglavlje("2", "Ulaz robe", 100D)
+                   Dim k = NoviNalog()
+                   Assert.Equal("2 - Ulaz robe", k.ComboBox5.Items(1))
+                   k.ComboBox5.SelectedIndex = 1
+                   Assert.Equal("2", k.Label3.Text)
+                   k.ComboBox5.SelectedIndex = 0
+                   Assert.Equal("U PRIPREMI", k.Label3.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FilterSearchAndSumLines()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
+                   k.ComboKolona.SelectedIndex = k.ComboKolona.Items.IndexOf("KONTO")
+                   Assert.Contains("2700", k.ComboVrijednost.Items.Cast(Of String))
+                   k.ComboVrijednost.Text = "2700"
+                   k.ButtonFilter.PerformClick()
+                   Assert.Equal(1, k.DataGridSelekt.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+                   Assert.Equal("17,00", k.Label50.Text)
+                   Assert.Contains("1", k.GroupBoxZbirSelekt.Text)
+                   k.ButtonFind.PerformClick()
+                   Assert.Equal(1, k.DataGridView2.CurrentCell.RowIndex)
+                   k.DataGridView2.ClearSelection()
+                   k.DataGridView2.Rows(0).Selected = True
+                   k.DataGridView2.Rows(1).Selected = True
+                   k.ToolStripButton24.PerformClick()
+                   Assert.Equal("117,00", k.Label18.Text)
+                   Assert.Equal("ZBIR IZABRANIH STAVKI", k.GroupBox3.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HideAndShowColumns()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"1330", 100D, 0D})
+                   GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k.DataGridView2,
+                       {New DataGridViewCellMouseEventArgs(18, -1, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))})
+                   Assert.Equal("KONTO", KolonaTrazenje)
+                   k.SakrijKolonuToolStripMenuItem.PerformClick()
+                   Assert.False(k.DataGridView2.Columns(18).Visible)
+                   k.PrikažiKoloneToolStripMenuItem.PerformClick()
+                   Assert.True(CType(Forms.frmKolone, Form).Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FindAndReplaceInTheLines()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
+                   k.ToolStripButton22.PerformClick()
+                   Dim f As frmFindReplace = Forms.frmFindReplace
+                   f.ComboBox1.SelectedIndex = f.ComboBox1.Items.IndexOf("KONTO")
+                   f.TextBox1.Text = "432" : f.TextBox2.Text = "433"
+                   f.Button1.PerformClick()
+                   Assert.Equal(1, k.DataGridView2.CurrentCell.RowIndex)
+                   f.Button3.PerformClick()
+                   Pumpa()
+                   Assert.Equal({"1330", "4330"}, Redovi(Tmp(), "select konto from dnevnik order by id"))
+                   k.ToolStripButton17.PerformClick()
+                   Dim r As frmReplaceStavke = Forms.frmReplaceStavke
+                   r.ComboBox1.SelectedIndex = r.ComboBox1.Items.IndexOf("KONTO")
+                   r.ComboBox2.Text = "1330" : r.TextBox1.Text = "1339"
+                   r.Button1.PerformClick()
+                   Pumpa()
+                   Assert.Equal({"1339 Ukalkulisana razlika u cijeni robe", "4330 "}, Redovi(Tmp(), "select konto, nazivkonta from dnevnik order by id"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PostingSettingsGoToTheIni()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog()
+                   k.ToolStripButton11.PerformClick()
+                   Dim s As frmPodesavanjeKnjizenja = Forms.frmPodesavanjeKnjizenja
+                   s.CheckBox13.Checked = True
+                   s.Button1.PerformClick()
+                   Assert.Equal("1", New IniFile(appPath & "\quaviria.ini").GetINISetting("NACINRADA", "ALAT_AUTOMATSKO"))
+                   s.Close()
+                   Assert.Equal(1, CInt(ALAT_AUTOMATSKO))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MonthlyVatReturn()
+        Ui.Run(Sub()
+                   Firma()
+                   Linije(Knj(), "2", {"2700", 17D, 0D}, {"4700", 0D, 34D})
+                   Dim k = NoviNalog()
+                   k.ToolStripButton15.Visible = True
+                   k.ToolStripButton15.PerformClick()
+                   Dim p As frmPrijavaPDV = Forms.frmPrijavaPDV
+                   p.ComboBox1.SelectedIndex = 3
+                   Assert.Equal("17,00", p.TextBox3.Text)
+                   p.Button1.PerformClick()
+                   Pumpa()
+                   Assert.Equal({"109 2700 0.00 17.00", "109 4700 34.00 0.00", "109 4790 0.00 17.00"}, Redovi(Tmp(), "select tipdok, konto, duguje, potrazuje from dnevnik order by id"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AddADocumentType()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog()
+                   k.ToolStripButton3.Visible = True
+                   k.ToolStripButton3.PerformClick()
+                   k.Button22.PerformClick()
+                   Dim d As frmDokumenti = Forms.frmDokumenti
+                   Assert.True(d.Visible)
+                   ' The type as frmDokumenti saves it; closing it reloads the posting form's lists.
+                   Dim db = New DAO.DBEngine().OpenDatabase(PUTANJA_SEME_KNIZENJA)
+                   db.Execute("insert into korisnik (idbroj, tipulazizlaz, naziv, opis) values ('151', 1, 'Izlazna faktura test', 'IFT')")
+                   db.Close()
+                   d.Close()
+                   Assert.Contains("Izlazna faktura test", k.Combo2.Items.Cast(Of String))
                End Sub)
     End Sub
 End Class
