@@ -236,6 +236,8 @@ Public Class frmPartneri
         TextBox6.Text = DataGridView1.CurrentRow.Cells(4).Value.ToString
         TextBox7.Text = DataGridView1.CurrentRow.Cells(5).Value.ToString
         ComboBox1.Text = DataGridView1.CurrentRow.Cells(6).Value.ToString
+        ' A country from drzave or from an import joins the drop-down list, so saving keeps it.
+        If ComboBox2.FindStringExact(DataGridView1.CurrentRow.Cells(7).Value.ToString) < 0 Then ComboBox2.Items.Add(DataGridView1.CurrentRow.Cells(7).Value.ToString)
         ComboBox2.Text = DataGridView1.CurrentRow.Cells(7).Value.ToString
         ComboBox3.Text = DataGridView1.CurrentRow.Cells(8).Value.ToString
         TextBox8.Text = DataGridView1.CurrentRow.Cells(9).Value.ToString
@@ -651,8 +653,9 @@ Public Class frmPartneri
         rsD.Update(1)
         dbD.Close()
         MsgBox("Država je uspješno dodata")
-        ' The new country is not added to ComboBox2's items here. That list is rebuilt from drzave
-        ' only in Button3_Click.
+        ' The list is a drop-down list, so the new country joins its items to be chosen. Button3_Click
+        ' rebuilds the list from drzave.
+        ComboBox2.Items.Add(countryName)
         ComboBox2.Text = countryName
     End Sub
 

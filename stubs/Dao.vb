@@ -989,6 +989,10 @@ Namespace Global.DAO
                 Replace(t, ls, re, "(ifnull(" & Joined(t, ls, a) & ",'') || ifnull(" & Joined(t, b, re) & ",''))")
                 amp = t.IndexOf("&")
             End While
+            ' Text cut by Left/Right/Mid compares without case, as Jet's text does.
+            For k As Integer = t.Count - 1 To 0 Step -1
+                If (t(k) = "JLEFT" OrElse t(k) = "JRIGHT" OrElse t(k) = "JMID") AndAlso NextTok(t, k) < t.Count AndAlso t(NextTok(t, k)) = "(" Then t.Insert(Match(t, NextTok(t, k)) + 1, " COLLATE NOCASE")
+            Next
             Return Joined(t, 0, t.Count - 1)
         End Function
 

@@ -201,4 +201,56 @@ Public Class RegistarTests
                             Assert.Equal({"Nova 2|Sarajevo"}, Rows(PATH_GLAVNA_BAZA, "select adresa, mjesto from firme where jib = '4400000000030'"))
                         End Sub)
     End Sub
+    <Fact>
+    Public Sub PartnerRegisterAddsEditsFiltersAndDeletesPartnersAndAddsACountry()
+        InProgramFolder(Sub()
+                            Dim folder = TestData.NewData()
+                            Dim main = ShownMain(folder)
+                            main.CutToolStripMenuItem.PerformClick()
+                            Dim p = main.MdiChildren.OfType(Of frmPartneri)().Single()
+                            For Each naziv In {"Alfa d.o.o.", "Beta d.o.o."}
+                                p.Button3.PerformClick()
+                                p.TextBox4.Text = naziv : p.TextBox7.Text = "Banja Luka" : p.ComboBox1.SelectedItem = "Republika Srpska"
+                                p.ComboBox2.SelectedItem = "Bosna i Hercegovina" : p.ComboBox3.SelectedIndex = 0 : p.TextBox8.Text = "440000000000" & p.TextBox3.Text
+                                p.Button6.PerformClick()
+                            Next
+                            Assert.Equal({"1|Alfa d.o.o.|Banja Luka|Republika Srpska|4400000000001", "2|Beta d.o.o.|Banja Luka|Republika Srpska|4400000000002"},
+                                         Rows(PARTNERI_A, "select sifra, naziv, mjesto, entitet, jib from partneri order by id"))
+                            WaitFor(Function() p.DataGridView1.Rows.Count = 2)
+
+                            p.TextBox2.Text = "bet"
+                            Assert.Equal({"Beta d.o.o."}, p.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(2).Value)))
+                            p.Button2.PerformClick()
+                            WaitFor(Function() p.DataGridView1.Rows.Count = 2)
+
+                            p.DataGridView1.CurrentCell = p.DataGridView1.Rows(0).Cells(2)
+                            p.Button4.PerformClick()
+                            Assert.Equal("Alfa d.o.o.", p.TextBox4.Text)
+                            p.TextBox5.Text = "Nova 5"
+                            ' A country not in the list is added and chosen for the partner.
+                            Ui.OnDialog = Sub(f)
+                                              f.Controls.OfType(Of TextBox).Single().Text = "Austrija"
+                                              f.AcceptButton.PerformClick()
+                                          End Sub
+                            p.Button14.PerformClick()
+                            Assert.Equal("Austrija", p.ComboBox2.Text)
+                            p.Button14.PerformClick()
+                            Assert.Contains(Ui.Seen, Function(s) s.Contains("postoji"))
+                            Assert.Equal({"Austrija"}, Rows(PARTNERI_A, "select naziv from drzave"))
+                            p.Button6.PerformClick()
+                            Assert.Equal({"1|Nova 5|Austrija", "2||Bosna i Hercegovina"}, Rows(PARTNERI_A, "select sifra, adresa, drzava from partneri order by id"))
+
+                            WaitFor(Function() p.DataGridView1.Rows.Count = 2)
+                            p.DataGridView1.CurrentCell = p.DataGridView1.Rows(1).Cells(2)
+                            p.Button5.PerformClick()
+                            Assert.Equal({"1"}, Rows(PARTNERI_A, "select sifra from partneri"))
+                            ' Saved again from a register opened anew, the partner keeps the country.
+                            main.CutToolStripMenuItem.PerformClick()
+                            p = main.MdiChildren.OfType(Of frmPartneri)().Single()
+                            p.DataGridView1.CurrentCell = p.DataGridView1.Rows(0).Cells(2)
+                            p.Button4.PerformClick()
+                            p.Button6.PerformClick()
+                            Assert.Equal({"1|Nova 5|Austrija"}, Rows(PARTNERI_A, "select sifra, adresa, drzava from partneri"))
+                        End Sub)
+    End Sub
 End Class
