@@ -603,7 +603,7 @@ Public Class frmPartneri
             rs.Fields(9).Value = DataGridView1.Rows(i).Cells(9).Value.ToString
             rs.Fields(10).Value = DataGridView1.Rows(i).Cells(10).Value.ToString
             rs.Fields(11).Value = DataGridView1.Rows(i).Cells(11).Value.ToString
-            rs.Fields(12).Value = DataGridView1.Rows(i).Cells(11).Value.ToString
+            rs.Fields(12).Value = DataGridView1.Rows(i).Cells(12).Value.ToString
             rs.Update(1)
         Next
 

@@ -253,4 +253,36 @@ Public Class RegistarTests
                             Assert.Equal({"1|Nova 5|Austrija"}, Rows(PARTNERI_A, "select sifra, adresa, drzava from partneri"))
                         End Sub)
     End Sub
+    <Fact>
+    Public Sub PartnersAreImportedFromAnAccessTableAndFromAnExcelSheet()
+        InProgramFolder(Sub()
+                            Dim folder = TestData.NewData()
+                            Dim main = ShownMain(folder)
+                            Execute(PARTNERI_A, "insert into partneri (sifra, naziv) values ('7', 'Stari d.o.o.')")
+                            main.CutToolStripMenuItem.PerformClick()
+                            Dim p = main.MdiChildren.OfType(Of frmPartneri)().Single()
+                            p.Button8.PerformClick()
+                            ' The samples the register offers (Primer ACCES baze, Primer excel datoteke); the file dialog is left
+                            ' unanswered, and the tables or sheets come from the file already named.
+                            p.RadioButton1.Checked = True
+                            p.TextBox12.Text = folder & "\DATA\Template\partneriprimer.mdb"
+                            p.Button11.PerformClick()
+                            p.ComboBox4.SelectedItem = "partneri"
+                            p.Button9.PerformClick()
+                            Dim primjer = "1|Primjer d.o.o.|Glavna 1|78000|Banja Luka|Republika Srpska|Bosna i Hercegovina|0 - Registrovani PDV obveznik|4400000000000|400000000000|info@primjer.ba|051000000"
+                            Dim fields = "select sifra, naziv, adresa, ptt, mjesto, entitet, drzava, tippartnera, jib, pdv, web, email from partneri"
+                            Assert.Equal(primjer, String.Join(vbLf, Rows(PARTNERI_A, fields)))
+
+                            Execute(PARTNERI_A, "insert into partneri (sifra, naziv) values ('7', 'Stari d.o.o.')")
+                            p.Button8.PerformClick()
+                            p.RadioButton2.Checked = True
+                            p.TextBox12.Text = folder & "\DATA\Template\partneriprimer.xls"
+                            p.Button11.PerformClick()
+                            Assert.Equal({"partneri$"}, p.ComboBox4.Items.Cast(Of String))
+                            p.ComboBox4.SelectedIndex = 0
+                            p.Button9.PerformClick()
+                            Assert.Equal(primjer, String.Join(vbLf, Rows(PARTNERI_A, fields)))
+                            Assert.Equal(2, Ui.Seen.Where(Function(s) s.Contains("Uvoz je gotov")).Count())
+                        End Sub)
+    End Sub
 End Class
