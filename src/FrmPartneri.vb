@@ -140,7 +140,7 @@ Public Class frmPartneri
         Next
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Protected Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
 
         DOKUMENT = "PARTNERI"
@@ -227,7 +227,7 @@ Public Class frmPartneri
         GroupBox1.Visible = False
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+    Protected Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         TextBox3.Enabled = False
         ' A current row must exist, because CurrentRow is Nothing when the grid is empty.
         TextBox3.Text = DataGridView1.CurrentRow.Cells(1).Value.ToString

@@ -285,4 +285,62 @@ Public Class RegistarTests
                             Assert.Equal(2, Ui.Seen.Where(Function(s) s.Contains("Uvoz je gotov")).Count())
                         End Sub)
     End Sub
+    <Fact>
+    Public Sub PostingsWithoutAPartnerAreGivenANewPartner()
+        InProgramFolder(Sub()
+                            Dim folder = TestData.NewData()
+                            Dim main = ShownMain(folder)
+                            Dim knj = FIRMA_PATH & "\" & TestData.Godina & "\knjizenja.mdb"
+                            For Each r In {"'2010', ''", "'4320', '0'", "'2010', '1'"}
+                                Execute(knj, "insert into dnevnik (brojnaloga, nazivdok, brojdok, konto, partnersifra, partnernaziv, duguje, potrazuje) values ('1', 'Faktura', 'F-1', " & r & ", '', 100, 0)")
+                            Next
+                            ' Choosing the company offers to mend the postings of customers and suppliers that have no partner.
+                            main.ComboBox2.SelectedIndex = -1
+                            main.ComboBox2.SelectedIndex = 0
+                            Assert.Contains(Ui.Seen, Function(s) s.Contains("nedefinisanih partnera"))
+                            Dim f = main.MdiChildren.OfType(Of frmNeispravniPartneri)().Single()
+                            Assert.Equal({"2010", "4320"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(9).Value)))
+
+                            ' Dodaj novog partnera: the partner is added in its own window, which closes on saving.
+                            f.ToolStripButton1.PerformClick()
+                            Dim d = Application.OpenForms.OfType(Of frmDodajPartnera)().Single()
+                            Assert.Equal("1", d.TextBox3.Text)
+                            d.TextBox4.Text = "Beta d.o.o." : d.TextBox7.Text = "Doboj" : d.ComboBox1.SelectedItem = "Republika Srpska"
+                            d.ComboBox3.SelectedIndex = 0 : d.TextBox8.Text = "4400000000005" : d.TextBox9.Text = "400000000005"
+                            d.Button6.PerformClick()
+                            WaitFor(Function() d.IsDisposed)
+
+                            ' The partner is looked up from the posting's partner cell and given to the posting.
+                            f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(5)
+                            Raise(f.DataGridView1, "OnCellClick", New DataGridViewCellEventArgs(5, 0))
+                            f.TextBox1.Text = "Bet"
+                            Assert.True(f.DataGridPart.Visible)
+                            Raise(f.DataGridPart, "OnCellContentClick", New DataGridViewCellEventArgs(2, 0))
+                            Assert.Equal({"1|Beta d.o.o.|Doboj|Republika Srpska|4400000000005|400000000005|0 - Registrovani PDV obveznik", "0||||||", "1||||||"},
+                                         Rows(knj, "select partnersifra, partnernaziv, partnermjesto, partnerentitet, partenrjib, partnerpdv, partnertip from dnevnik order by id"))
+                            Assert.Equal({"4320"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(9).Value)))
+                        End Sub)
+    End Sub
+    <Fact>
+    Public Sub PostingPopupEditsItsPartnerInTheAddPartnerWindow()
+        Ui.Run(Sub()
+                   TestData.NewData()
+                   For Each r In {"'1', 'Alfa d.o.o.'", "'2', 'Beta d.o.o.'"}
+                       Execute(PARTNERI_A, "insert into partneri (sifra, naziv, adresa, ptt, mjesto, entitet, drzava, tippartnera, jib, pdv, web, email) values (" & r & ", 'Stara 1', '74000', 'Doboj', 'Republika Srpska', 'Austrija', '5 - Firma stranac', '', '', '', '')")
+                   Next
+                   ' The posting popup as the posting form opens it; the partner is typed by its code.
+                   Dim pop As frmKnjizenjPOPUP = Forms.frmKnjizenjPOPUP
+                   pop.Show(Forms.frmMain)
+                   pop.TextBox2.Text = "2"
+                   Raise(pop.TextBox2, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                   Assert.Equal("2", pop.Label8.Text)
+                   pop.Button20.PerformClick()
+                   Dim d = Application.OpenForms.OfType(Of frmDodajPartnera)().Single()
+                   Assert.Equal({"2", "Beta d.o.o.", "Austrija"}, {d.TextBox3.Text, d.TextBox4.Text, d.ComboBox2.Text})
+                   d.TextBox5.Text = "Nova 9"
+                   d.Button6.PerformClick()
+                   WaitFor(Function() d.IsDisposed)
+                   Assert.Equal({"1|Stara 1|Austrija", "2|Nova 9|Austrija"}, Rows(PARTNERI_A, "select sifra, adresa, drzava from partneri order by id"))
+               End Sub)
+    End Sub
 End Class
