@@ -85,7 +85,8 @@ Public Class frmDokumenti
         If FILEEXIST(DIR_TEMPLATE_BAZA & "\semeBack.mdb", DIR_TEMPLATE_BAZA) = 0 Then
             System.IO.File.Copy(DIR_TEMPLATE_BAZA & "\seme.mdb", DIR_TEMPLATE_BAZA & "\semeBack.mdb", True)
         End If
-        Call ACCCompactDB(PUTANJA_SEME_KNIZENJA, FIRMA_PATH & "\" & POSLOVNA_GODINA & "\semeBack.mdb", FIRMA_PATH & "\" & POSLOVNA_GODINA)
+        ' The compacted copy is made beside the database, in the folder ACCCompactDB then waits on.
+        Call ACCCompactDB(PUTANJA_SEME_KNIZENJA, IO.Path.GetDirectoryName(PUTANJA_SEME_KNIZENJA) & "\semeBack.mdb", IO.Path.GetDirectoryName(PUTANJA_SEME_KNIZENJA))
 
         ' PRIPREMAM RECORDSET
         dbs = dbe.OpenDatabase(PUTANJA_SEME_KNIZENJA)
@@ -301,6 +302,8 @@ Public Class frmDokumenti
             .EndEdit()
             .NotifyCurrentCellDirty(False)
             .CurrentCell = DataGridOstD(1, .NewRowIndex)
+            ' Mono's grid does not commit the marked new row; the row is then added as one of its own.
+            If .Rows.Cast(Of DataGridViewRow).All(Function(r) r.IsNewRow OrElse CStr(r.Cells(0).Value) <> IDbr) Then .CurrentCell = DataGridOstD(1, .Rows.Add(IDbr))
             .AllowUserToAddRows = False
         End With
         DgO = Nothing
@@ -325,6 +328,8 @@ Public Class frmDokumenti
             .EndEdit()
             .NotifyCurrentCellDirty(False)
             .CurrentCell = DataGridIzlD(1, .NewRowIndex)
+            ' Mono's grid does not commit the marked new row; the row is then added as one of its own.
+            If .Rows.Cast(Of DataGridViewRow).All(Function(r) r.IsNewRow OrElse CStr(r.Cells(0).Value) <> IDbr) Then .CurrentCell = DataGridIzlD(1, .Rows.Add(IDbr))
             .AllowUserToAddRows = False
         End With
         DgO = Nothing
@@ -349,6 +354,8 @@ Public Class frmDokumenti
             .EndEdit()
             .NotifyCurrentCellDirty(False)
             .CurrentCell = DataGridULD(1, .NewRowIndex)
+            ' Mono's grid does not commit the marked new row; the row is then added as one of its own.
+            If .Rows.Cast(Of DataGridViewRow).All(Function(r) r.IsNewRow OrElse CStr(r.Cells(0).Value) <> IDbr) Then .CurrentCell = DataGridULD(1, .Rows.Add(IDbr))
             .AllowUserToAddRows = False
         End With
         DgO = Nothing

@@ -343,4 +343,63 @@ Public Class RegistarTests
                    Assert.Equal({"1|Stara 1|Austrija", "2|Nova 9|Austrija"}, Rows(PARTNERI_A, "select sifra, adresa, drzava from partneri order by id"))
                End Sub)
     End Sub
+    <Fact>
+    Public Sub DocumentTypesAndTheAccountOrderForManualPostingAreSaved()
+        Ui.Run(Sub()
+                   TestData.NewData()
+                   Dim main As frmMain = Forms.frmMain
+                   main.ProvjeraKontnogPlanaToolStripMenuItem.PerformClick()
+                   Dim f As frmDokumenti = Forms.frmDokumenti
+                   Assert.Equal({8, 7, 5}, {f.DataGridULD.Rows.Count, f.DataGridIzlD.Rows.Count, f.DataGridOstD.Rows.Count})
+                   ' A new outgoing document: its code follows the last one; it cannot be saved without its names.
+                   f.TabControl1.SelectedIndex = 1
+                   Raise(f.TabControl1, "OnClick", EventArgs.Empty)
+                   f.ToolNovi.PerformClick()
+                   Dim novi = f.DataGridIzlD.Rows(f.DataGridIzlD.Rows.Count - 1)
+                   Assert.Equal("018", novi.Cells(0).Value)
+                   f.Spremi.PerformClick()
+                   Assert.Contains(Ui.Seen, Function(s) s.Contains("Morate upisati sve podatke"))
+                   Assert.Equal(20, Rows(PUTANJA_SEME_KNIZENJA, "select idbroj from korisnik").Count)
+                   novi.Cells(1).Value = "Izlazna faktura izvoz" : novi.Cells(2).Value = "IFI"
+                   f.CheckBox1.Checked = True
+                   f.Spremi.PerformClick()
+                   For Each db In {PUTANJA_SEME_KNIZENJA, DIR_TEMPLATE_BAZA & "\seme.mdb"}
+                       Dim korisnik = Rows(db, "select idbroj, tipulazizlaz, naziv, opis from korisnik order by idbroj")
+                       Assert.Equal(21, korisnik.Count)
+                       Assert.Contains("018|1|Izlazna faktura izvoz|IFI", korisnik)
+                   Next
+
+                   ' The order of accounts offered for manual posting of the new document.
+                   ClickRowHeader(f.DataGridIzlD, f.DataGridIzlD.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = "018").Index)
+                   Assert.True(f.GroupBox1.Visible)
+                   For Each r In {New Object() {"2010", True, False}, New Object() {"4700", False, True}}
+                       Dim i = f.DataGridRedoslijed.Rows.Add(Nothing, r(0), r(1), r(2))
+                       f.DataGridRedoslijed.CurrentCell = f.DataGridRedoslijed.Rows(i).Cells(1)
+                       Raise(f.DataGridRedoslijed, "OnCellEndEdit", New DataGridViewCellEventArgs(1, i))
+                   Next
+                   f.Button3.PerformClick()
+                   Assert.Equal({"018|2010|True|False", "018|4700|False|True"}, Rows(PUTANJA_SEME_KNIZENJA, "select iddok, konto, duguje, potrazuje from redoslijed order by id"))
+               End Sub)
+    End Sub
+    <Fact>
+    Public Sub ProgramUserIsAddedWithAUserNameNotInUse()
+        Ui.Run(Sub()
+                   Dim folder = TestData.NewData()
+                   Execute(folder & "\quaviria.mdb", "insert into administratori (imeiprezime, korisnickoime, lozinka, nivo) values ('Ana Anić', 'ana', 'tajna', 1)")
+                   Dim main As frmMain = Forms.frmMain
+                   main.DodajKorisnikaToolStripMenuItem.PerformClick()
+                   Dim d As frmDodajKorisnika = Forms.frmDodajKorisnika
+                   d.TextBox1.Text = "Ivo Ivić" : d.TextBox2.Text = "ana" : d.TextBox3.Text = "lozinka"
+                   d.Button1.PerformClick()
+                   Assert.Contains(Ui.Seen, Function(s) s.Contains("nivo korisnika"))
+                   d.ComboBox1.SelectedIndex = 1
+                   ' Leaving the user name box tells that the name is in use.
+                   Raise(d.TextBox2, "OnLostFocus", EventArgs.Empty)
+                   Assert.Contains(Ui.Seen, Function(s) s.Contains("već koristi"))
+                   d.TextBox2.Text = "ivo"
+                   d.Button1.PerformClick()
+                   Assert.True(d.IsDisposed)
+                   Assert.Equal({"Ana Anić|ana|tajna|1", "Ivo Ivić|ivo|lozinka|2"}, Rows(folder & "\quaviria.mdb", "select imeiprezime, korisnickoime, lozinka, nivo from administratori order by id"))
+               End Sub)
+    End Sub
 End Class
