@@ -88,6 +88,13 @@ Partial Public Class frmDnevnikBlagajne
             ' while the entries are being written.
             Application.DoEvents()
 
+            ' A carry-over row (type "000") is the day's opening cash, not a transaction of the day,
+            ' so it gets no entry of its own (and has no document type for NazivDok).
+            If rs.Fields(1).Value = "000" Then
+                rs.MoveNext()
+                Continue While
+            End If
+
             ulaz = rs.Fields(10).Value
             izlaz = rs.Fields(11).Value
 

@@ -144,10 +144,10 @@ Partial Public Class frmDnevnikBlagajne
         SirineKolonaDG1()
 
         If DataGridView1.Rows.Count > 0 Then
-            ' The order number is taken from column 22 of the first row only. A value of "0" means
-            ' the entries are still being prepared, and the label text then sets the tab caption
-            ' below.
-            If DataGridView1.Rows(0).Cells(22).Value <> "0" Then
+            ' The order number is taken from column 22 of the first row only. A value of "0" (or
+            ' the empty one of a carry-over row) means the entries are still being prepared, and
+            ' the label text then sets the tab caption below.
+            If DataGridView1.Rows(0).Cells(22).Value <> "0" And DataGridView1.Rows(0).Cells(22).Value <> "" Then
                 Label3.Text = DataGridView1.Rows(0).Cells(22).Value
             Else : Label3.Text = "U PRIPREMI"
             End If

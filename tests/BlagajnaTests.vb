@@ -265,4 +265,161 @@ Public Class BlagajnaTests
                    Assert.Equal(77D, CDec(Saldo_Blagajne))
                End Sub)
     End Sub
+
+    ' Saves the day shown and starts the next one on the date given.
+    Private Shared Sub NextDay(f As frmDnevnikBlagajne, d As Date)
+        f.ToolStripButton7.PerformClick()
+        f.ToolStripButton8.PerformClick()
+        Pump()
+        f.DateTimePicker1.Value = d
+    End Sub
+
+    <Fact>
+    Public Sub YearsCashDocumentsAreRenumbered()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 10)
+                   Entry(f.ToolStripButton1, "001", "Kasniji dan", 10)
+                   NextDay(f, New Date(CInt(Godina), 3, 5))
+                   Entry(f.ToolStripButton1, "001", "Raniji dan", 20)
+                   Entry(f.ToolStripButton1, "102", "Isplata", 5, "77")
+                   f.ToolStripButton7.PerformClick()
+                   Assert.Equal({"Kasniji dan|1|", "Raniji dan|2|", "Isplata||1"}, Rows(Knj, "select opis, tem1, tem2 from dnevnikblagajne order by id"))
+                   f.ToolStripButton14.PerformClick()
+                   Assert.Equal({"Kasniji dan|2|", "Raniji dan|1|", "Isplata||1"}, Rows(Knj, "select opis, tem1, tem2 from dnevnikblagajne order by id"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BalanceCarriedForwardIsShown()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 1)
+                   Entry(f.ToolStripButton1, "001", "Pocetno stanje", 100)
+                   Entry(f.ToolStripButton1, "102", "Roba", 30, "77")
+                   NextDay(f, New Date(CInt(Godina), 3, 2))
+                   Entry(f.ToolStripButton1, "001", "Pazar", 50)
+                   NextDay(f, New Date(CInt(Godina), 3, 3))
+                   Entry(f.ToolStripButton1, "001", "Danas", 7)
+                   f.ToolStripButton7.PerformClick()
+                   f.ToolStripButton16.PerformClick()
+                   Dim d As frmDonosBlagajne = Forms.frmDonosBlagajne
+                   ' Po obrascu sum(Ulazi) - sum(Izlazi) + Pocetno stanje, of the days before the one shown.
+                   Assert.Equal({"01.03." & Godina, "100,00", "150,00", "30,00", "220,00"}, {d.Label3.Text, d.Label5.Text, d.Label7.Text, d.Label9.Text, d.Label11.Text})
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsAreSavedForTheCompany()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   f.ToolStripButton11.PerformClick()
+                   Dim s As frmDokumentiBL = Forms.frmDokumentiBL
+                   Assert.Equal({"001", "Uplatnica"}, {s.DataGridView1.Rows(0).Cells(0).Value, s.DataGridView1.Rows(0).Cells(1).Value})
+                   Assert.Equal("2433", s.TextBox8.Text)
+                   s.DataGridView1.Rows.Add("002", "Pazar karticom", "0", "2433", "", "1")
+                   s.TextBox8.Text = "2439"
+                   s.TextBox4.Text = "9"
+                   s.CheckBox2.Checked = False
+                   s.CheckBox3.Checked = True
+                   s.Button1.PerformClick()
+                   Dim ini As New IniFile(FIRMA_PATH & "\blagajna.ini")
+                   Assert.Equal({"2439", "9", "0", "1"}, {ini.GetINISetting("KONTA", "KONTOBL_KARTICE"), ini.GetINISetting("BLAGAJNA", "BLAGAJNA_SIFRA"),
+                                 ini.GetINISetting("BLAGAJNA", "BLAGAJNA_BROJ"), ini.GetINISetting("BLAGAJNA", "BLAGAJNA_DONOS_DA")})
+                   Assert.Equal({"001|Uplatnica|0", "002|Pazar karticom|0", "101|Polog pazara|1", "102|Isplata dobavljacu|1"},
+                                Rows(PUTANJA_SEME_KNIZENJA, "select tip, opis, grupa from dokumentiblagajne order by id"))
+                   Assert.Equal({"2439", "9"}, {KONTOBL_KARTICE, BLAGAJNA_SIFRA})
+                   Assert.Equal(0, BLAGAJNA_BROJ)
+               End Sub)
+    End Sub
+
+    ' Rules: the balances (the day's carry-over, the voucher's balance that posting needs).
+    <Fact>
+    Public Sub BalancesCarryIntoTheNextDayAndBindThePosting()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   Dim ini As New IniFile(FIRMA_PATH & "\blagajna.ini")
+                   ini.PutINISetting("BLAGAJNA", "BLAGAJNA_DONOS_DA", "1")
+                   ini.PutINISetting("BLAGAJNA", "BLAGAJNA_DONOS_FIK", "1")
+                   f.Close()
+                   CType(Forms.frmMain, frmMain).DnevnikBlagajneToolStripMenuItem.PerformClick()
+                   f = Forms.frmDnevnikBlagajne
+                   f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 1)
+                   Entry(f.ToolStripButton1, "001", "Pazar", 100)
+                   Entry(f.ToolStripButton1, "102", "Roba", 30, "77")
+                   NextDay(f, New Date(CInt(Godina), 3, 2))
+                   ' The first entry of an empty day brings the balance of the last saved day.
+                   Entry(f.ToolStripButton1, "001", "Pazar", 50)
+                   Assert.Equal({"1|Donos|70.00|000", "2|Pazar|50.00|001"}, Rows(Tmp, "select rbr, opis, ulaz, tipdok from dnevnikblagajne order by id"))
+                   Assert.Equal(120D, CDec(f.Label6.Text))
+                   ' Its voucher is still a proposal; without the cash desk as partner a deposit to the
+                   ' bank also books the supplier, the voucher is out of balance and is not posted.
+                   Entry(f.ToolStripButton1, "101", "Polog", 40)
+                   f.TabControl1.SelectedIndex = 1
+                   Pump()
+                   Assert.Equal("Predlog naloga za knjizenje u FIK", f.TabControl1.TabPages(1).Text)
+                   Assert.Equal(40D, CDec(f.Label39.Text))
+                   Assert.False(f.ToolStripButton13.Available)
+                   f.ToolStripButton13.PerformClick()
+                   Assert.Contains(Ui.Seen, Function(m) m.Contains("nema ravnoteze"))
+                   Assert.Empty(Rows(Knj, "select id from dnevnik"))
+                   f.TabControl1.SelectedIndex = 0
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(2).Cells(3)
+                   Entry(f.ToolStripButton2, "101", "Polog", 40, "1")
+                   f.TabControl1.SelectedIndex = 1
+                   Pump()
+                   Assert.Equal(0D, CDec(f.Label39.Text))
+                   Assert.True(f.ToolStripButton13.Available)
+               End Sub)
+    End Sub
+
+    ' Rules: the proposed voucher's accounts (supplier account by the partner's entity, none for the
+    ' cash desk itself, deposits to the bank through the transit account, card and transfer receipts).
+    <Fact>
+    Public Sub ProposedVoucherTakesItsAccountsFromTheEntriesAndSettings()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   Dim db = New DAO.DBEngine().OpenDatabase(PARTNERI_A)
+                   For Each p In {"78|Brcko Distrikt", "79|Republika Srpska", "80|OSTALO", "81|"}
+                       db.Execute("insert into partneri (sifra, naziv, mjesto, entitet, tippartnera, jib, pdv) values ('" & p.Split("|"c)(0) & "', 'P', 'M', '" & p.Split("|"c)(1) & "', '0', '', '')")
+                   Next
+                   db.Close()
+                   For Each p In {"77", "78", "79", "80", "81"}
+                       Entry(f.ToolStripButton1, "102", "Roba " & p, 1, p)
+                   Next
+                   Entry(f.ToolStripButton1, "101", "Polog", 2, "1")
+                   Dim r As frmStavkaBlagajne
+                   f.ToolStripButton1.PerformClick()
+                   r = Forms.frmStavkaBlagajne
+                   r.TextBox2.Text = "Pazar"
+                   r.DataGridView1.Rows(1).Cells(1).Value = "3,00"
+                   r.DataGridView1.Rows(2).Cells(1).Value = "4,00"
+                   r.Button1.PerformClick()
+                   Pump()
+                   f.TabControl1.SelectedIndex = 1
+                   Pump()
+                   Assert.Equal({"2430|0.00|1.00", "4330|1.00|0.00", "2430|0.00|1.00", "4340|1.00|0.00", "2430|0.00|1.00", "4320|1.00|0.00",
+                                 "2430|0.00|1.00", "4350|1.00|0.00", "2430|0.00|1.00", "4320|1.00|0.00", "2430|0.00|2.00", "2430|0.00|0.00",
+                                 "2433|3.00|0.00", "2434|4.00|0.00", "6010|0.00|7.00", "5010|7.00|0.00", "1340|0.00|7.00", "2490|2.00|0.00"}, Lines(Tmp, "dnevniktmpbl"))
+               End Sub)
+    End Sub
+
+    ' Rules: numbering (receipts in tem1 and payments in tem2, each continuing from the year's saved
+    ' days when the day is new, a typed number kept as its digits).
+    <Fact>
+    Public Sub ReceiptsAndPaymentsAreNumberedApart()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 1)
+                   Entry(f.ToolStripButton1, "001", "U1", 1)
+                   Entry(f.ToolStripButton1, "001", "U2", 1)
+                   Entry(f.ToolStripButton1, "102", "I1", 1, "77")
+                   NextDay(f, New Date(CInt(Godina), 3, 2))
+                   Entry(f.ToolStripButton1, "102", "I2", 1, "77")
+                   Entry(f.ToolStripButton1, "001", "U3", 1)
+                   Entry(f.ToolStripButton1, "001", "U15", 1, broj:="U-15")
+                   Entry(f.ToolStripButton1, "001", "U16", 1)
+                   Assert.Equal({"I2||2", "U3|3|", "U15|15|", "U16|16|"}, Rows(Tmp, "select opis, tem1, tem2 from dnevnikblagajne order by id"))
+               End Sub)
+    End Sub
 End Class
