@@ -299,51 +299,59 @@ Public Class ImportTests
     Public Sub JournalUnitsPartnersAccountsAndCompaniesAreExportedToTheWebApplication()
         Dim site = IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-web-" & Guid.NewGuid().ToString("N"))
         Dim port = StartServer(site)
-        Ui.Run(Sub() Bosnian(Sub()
-                   Company()
-                   WEB_URL = "http://127.0.0.1:" & port
-                   Dim db = New DAO.DBEngine().OpenDatabase(FIRMA_PATH & "/" & Godina & "/knjizenja.mdb")
-                   db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, nazivdok, brojdok, partnersifra, konto, nazivkonta, duguje, potrazuje, saldo, url) values ('2', '" & PjJib & "', '15.03." & Godina & "', 'UFR', '5', '7', '4320', 'Dobavljaci', 0, 117, -117, 0)")
-                   db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, nazivdok, brojdok, konto, nazivkonta, duguje, potrazuje, saldo, url) values ('1', '" & PjJib & "', '10.03." & Godina & "', 'UFR', '4', '1330', 'Roba', 117, 0, 117, 1)")
-                   Call New DAO.DBEngine().OpenDatabase(PARTNERI_A).Execute("insert into partneri (sifra, naziv, mjesto) values ('7', 'Dobavljac d.o.o.', 'Doboj')")
-                   Dim main As frmMain = Forms.frmMain
-                   main.ServisniAlatiToolStripMenuItem.PerformClick()
-                   Dim f As frmImportIzFikStarog = Forms.frmImportIzFikStarog
-                   f.TabControl1.SelectedTab = f.TabPage2 ' Export podataka
-                   For Each b In {f.Button5, f.Button6, f.Button7, f.Button8, f.Button9}
-                       b.PerformClick()
-                   Next
-                   ' Only the line not sent before goes, and it is marked as sent.
-                   Dim r = WebRecords(site)
-                   Assert.Equal({"stavke " & Godina & "/1"}, r.Where(Function(x) x.StartsWith("stavke")))
-                   Assert.Equal({"pj " & PjJib}, r.Where(Function(x) x.StartsWith("pj")))
-                   Assert.Equal({"part 7"}, r.Where(Function(x) x.StartsWith("part")))
-                   Assert.Contains("konta 4320", r)
-                   Assert.Contains("firme " & FirmaJib, r)
-                   Assert.Equal(0, db.OpenRecordset("select * from dnevnik where url = 0").RecordCount)
-               End Sub))
+        Try
+            Ui.Run(Sub() Bosnian(Sub()
+                       Company()
+                       WEB_URL = "http://127.0.0.1:" & port
+                       Dim db = New DAO.DBEngine().OpenDatabase(FIRMA_PATH & "/" & Godina & "/knjizenja.mdb")
+                       db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, nazivdok, brojdok, partnersifra, konto, nazivkonta, duguje, potrazuje, saldo, url) values ('2', '" & PjJib & "', '15.03." & Godina & "', 'UFR', '5', '7', '4320', 'Dobavljaci', 0, 117, -117, 0)")
+                       db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, nazivdok, brojdok, konto, nazivkonta, duguje, potrazuje, saldo, url) values ('1', '" & PjJib & "', '10.03." & Godina & "', 'UFR', '4', '1330', 'Roba', 117, 0, 117, 1)")
+                       Call New DAO.DBEngine().OpenDatabase(PARTNERI_A).Execute("insert into partneri (sifra, naziv, mjesto) values ('7', 'Dobavljac d.o.o.', 'Doboj')")
+                       Dim main As frmMain = Forms.frmMain
+                       main.ServisniAlatiToolStripMenuItem.PerformClick()
+                       Dim f As frmImportIzFikStarog = Forms.frmImportIzFikStarog
+                       f.TabControl1.SelectedTab = f.TabPage2 ' Export podataka
+                       For Each b In {f.Button5, f.Button6, f.Button7, f.Button8, f.Button9}
+                           b.PerformClick()
+                       Next
+                       ' Only the line not sent before goes, and it is marked as sent.
+                       Dim r = WebRecords(site)
+                       Assert.Equal({"stavke " & Godina & "/1"}, r.Where(Function(x) x.StartsWith("stavke")))
+                       Assert.Equal({"pj " & PjJib}, r.Where(Function(x) x.StartsWith("pj")))
+                       Assert.Equal({"part 7"}, r.Where(Function(x) x.StartsWith("part")))
+                       Assert.Contains("konta 4320", r)
+                       Assert.Contains("firme " & FirmaJib, r)
+                       Assert.Equal(0, db.OpenRecordset("select * from dnevnik where url = 0").RecordCount)
+                   End Sub))
+        Finally
+            WEB_URL = "" : WEB_SLANJE = 0 ' the company's web settings are not left to the tests after
+        End Try
     End Sub
 
     <Fact>
     Public Sub PostedVoucherIsSentToTheWebApplicationWhenTheCompanyHasItOn()
         Dim site = IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-web-" & Guid.NewGuid().ToString("N"))
         Dim port = StartServer(site)
-        Ui.Run(Sub() Bosnian(Sub()
-                   Company()
-                   WEB_URL = "http://127.0.0.1:" & port : WEB_SLANJE = 1
-                   Dim k = NewVoucher()
-                   Dim db = New DAO.DBEngine().OpenDatabase(appPath & "/" & FIRMA_SIFRA & "_" & Godina & "_knjizenjaTMP.mdb")
-                   db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, datumdokumenta, datumprijema, nazivdok, brojdok, konto, duguje, potrazuje, saldo, url) values ('U PRIPREMI', '" & PjJib & "', '15.03." & Godina & "', '15.03." & Godina & "', '15.03." & Godina & "', 'UFR', '5', '1330', 117, 0, 117, 0)")
-                   db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, datumdokumenta, datumprijema, nazivdok, brojdok, konto, duguje, potrazuje, saldo, url) values ('U PRIPREMI', '" & PjJib & "', '15.03." & Godina & "', '15.03." & Godina & "', '15.03." & Godina & "', 'UFR', '5', '4320', 0, 117, -117, 0)")
-                   k.Timer1.Enabled = True
-                   Dim t = Now.AddMilliseconds(800)
-                   While Now < t
-                       Application.DoEvents()
-                   End While
-                   k.TextBox6.Text = "Ulazne fakture"
-                   k.Button3_Click(Nothing, Nothing)
-                   Assert.Equal({"stavke " & Godina & "/1", "stavke " & Godina & "/2"}, WebRecords(site))
-               End Sub))
+        Try
+            Ui.Run(Sub() Bosnian(Sub()
+                       Company()
+                       WEB_URL = "http://127.0.0.1:" & port : WEB_SLANJE = 1
+                       Dim k = NewVoucher()
+                       Dim db = New DAO.DBEngine().OpenDatabase(appPath & "/" & FIRMA_SIFRA & "_" & Godina & "_knjizenjaTMP.mdb")
+                       db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, datumdokumenta, datumprijema, nazivdok, brojdok, konto, duguje, potrazuje, saldo, url) values ('U PRIPREMI', '" & PjJib & "', '15.03." & Godina & "', '15.03." & Godina & "', '15.03." & Godina & "', 'UFR', '5', '1330', 117, 0, 117, 0)")
+                       db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, datumdokumenta, datumprijema, nazivdok, brojdok, konto, duguje, potrazuje, saldo, url) values ('U PRIPREMI', '" & PjJib & "', '15.03." & Godina & "', '15.03." & Godina & "', '15.03." & Godina & "', 'UFR', '5', '4320', 0, 117, -117, 0)")
+                       k.Timer1.Enabled = True
+                       Dim t = Now.AddMilliseconds(800)
+                       While Now < t
+                           Application.DoEvents()
+                       End While
+                       k.TextBox6.Text = "Ulazne fakture"
+                       k.Button3_Click(Nothing, Nothing)
+                       Assert.Equal({"stavke " & Godina & "/1", "stavke " & Godina & "/2"}, WebRecords(site))
+                   End Sub))
+        Finally
+            WEB_URL = "" : WEB_SLANJE = 0 ' the company's web settings are not left to the tests after
+        End Try
     End Sub
     ' The unit's FTP server is Debian's pyftpdlib (ftp://localhost, port 21); the web server on the same
     ' host, which the code reaches as https://localhost, is the server stand-in behind socat's TLS (port
