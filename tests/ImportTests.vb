@@ -196,6 +196,31 @@ Public Class ImportTests
         Assert.Equal({"2410 2.00 117.00", "2010 117.00 0.00", "5530 0.00 2.00"}, VoucherLines())
     End Sub
 
+    ' Without the program's own template of the bank statements' database, it is fetched from the
+    ' update site.
+    <Fact>
+    Public Sub BankStatementsTemplateIsFetchedFromTheUpdateSiteWhenMissing()
+        Dim site = IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-site-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(site & "/template")
+        Dim port = StartServer(site)
+        Dim u = URLUpdate
+        Try
+            Ui.Run(Sub()
+                       Company()
+                       IO.File.Move(appPath & "/template/izvodi.mdb", site & "/template/izvodi.mdb")
+                       URLUpdate = "127.0.0.1:" & port
+                       NewVoucher().ToolStripButton20.PerformClick()
+                       Dim f As frmKnjizenjeIzvoda = Forms.frmKnjizenjeIzvoda
+                       Assert.True(f.Visible)
+                       For Each db In {appPath & "/template/izvodi.mdb", appPath & "/" & FIRMA_SIFRA & "_izvoditmp.mdb", FIRMA_PATH & "/izvodi.mdb"}
+                           Assert.Equal(0, New DAO.DBEngine().OpenDatabase(db).OpenRecordset("select * from banke").RecordCount)
+                       Next
+                   End Sub)
+        Finally
+            URLUpdate = u
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ErkosDocumentsOfThePeriodAreBookedIntoTheVoucher()
         Ui.Run(Sub()
