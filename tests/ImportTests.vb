@@ -271,6 +271,10 @@ Public Class ImportTests
                    Assert.Equal({"2010 117.00 0.00", "4720 0.00 17.00", "1320 0.00 100.00", "5010 100.00 0.00", "6120 0.00 100.00"}, VoucherLines())
                    Dim k As frmKnjizenje = Forms.frmKnjizenje
                    Assert.StartsWith("Izlazi od 01.03 do 31.03 dok:R1 - R1", k.TextBox6.Text)
+                   ' The window keeps its accounts, options and period when it closes.
+                   Assert.Equal("6120", New IniFile(FIRMA_PATH & "\inport_konta.ini").GetINISetting("UVOZ_KONTA", "INPORT_KONTO_PRIHODI_VP"))
+                   Dim ini As New IniFile(FIRMA_PATH & "\firma.ini")
+                   Assert.Equal({"1", "01.03." & Godina}, {ini.GetINISetting("welnerio", "ObracunajPdv"), Strings.Left(ini.GetINISetting("Uvoz", "Dat1"), 10)})
                End Sub)
     End Sub
 
