@@ -82,18 +82,6 @@ Public Class ImportTests
         Call New DAO.DBEngine().OpenDatabase(PATH_GLAVNA_BAZA).Execute("update poslovnejedinice set erkospath = '" & path & "'")
     End Sub
 
-    ' The regional settings the program is made for (its start runs RegionalBIH.exe): dates read as
-    ' dd.MM.yyyy. Set on the UI thread for the body only.
-    Private Shared Sub Bosnian(body As Action)
-        Dim c = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("bs-Latn-BA")
-        Try
-            body()
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = c
-        End Try
-    End Sub
-
     ' The old program's fik9000.mdb (an SQLite file): its chart of accounts laid out as the
     ' program's own, its companies, units, journal and vouchers; and its separate partneri.mdb.
     Private Shared Function OldProgramDb(folder As String) As String
@@ -134,7 +122,7 @@ Public Class ImportTests
 
     ' A program of the machine started for the test (ended by the test); waits until its port answers.
     Private Shared Function Serve(file As String, args As String, port As Integer) As Process
-        Dim p = Process.Start(New ProcessStartInfo(file, args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Dim p = Process.Start(New ProcessStartInfo(file, args) With {.UseShellExecute = False})
         For i = 1 To 100
             Try
                 Using c As New Net.Sockets.TcpClient("127.0.0.1", port)
@@ -145,7 +133,7 @@ Public Class ImportTests
             End Try
         Next
         p.Kill()
-        Throw New Exception(file & " " & args & ": " & p.StandardError.ReadToEnd())
+        Throw New Exception(file & " " & args & " does not answer")
     End Function
 
     ' A click on a row's header, as the user makes it.
@@ -157,7 +145,7 @@ Public Class ImportTests
 
     <Fact>
     Public Sub BankStatementIsSavedOpenedAndPostedIntoTheVoucher()
-        Ui.Run(Sub() Bosnian(AddressOf BankStatement))
+        Ui.Run(AddressOf BankStatement)
     End Sub
 
     Private Shared Sub BankStatement()
@@ -245,6 +233,7 @@ Public Class ImportTests
                    Assert.Equal(New Date(CInt(Godina), 3, 31), k2.DateTimePicker2.Value.Date)
                End Sub)
     End Sub
+
     ' The goods program's sales (Izlazi) or purchases (Ulazi) of March imported through frmWelnerio from
     ' the unit's goods database, with the unit's goods accounts in inport_konta.ini and its options in
     ' firma.ini.
@@ -266,8 +255,8 @@ Public Class ImportTests
         Ui.Run(Sub()
                    ' VAT computed from the price with VAT (ObracunajPdv): 117.00 * 14.5299 % = 17.00.
                    GoodsImport(True, True, {"31", "R1", "12.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 117,
-                                      "izlazvrijednostrobebezpdv", 100, "izlaziznosporeza", 16, "izlazvrijednostrobesarabatom", 100},
-                               {"31", "R2", "12.04." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 50})
+                                            "izlazvrijednostrobebezpdv", 100, "izlaziznosporeza", 16, "izlazvrijednostrobesarabatom", 100},
+                                           {"31", "R2", "12.04." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 50})
                    Assert.Equal({"2010 117.00 0.00", "4720 0.00 17.00", "1320 0.00 100.00", "5010 100.00 0.00", "6120 0.00 100.00"}, VoucherLines())
                    Dim k As frmKnjizenje = Forms.frmKnjizenje
                    Assert.StartsWith("Izlazi od 01.03 do 31.03 dok:R1 - R1", k.TextBox6.Text)
@@ -288,30 +277,31 @@ Public Class ImportTests
     Public Sub GoodsSalesGoToCashOrTheCustomerWithTheDocumentsVat(tipdok As String, placanje As String, linije As String)
         Ui.Run(Sub()
                    GoodsImport(True, False, {tipdok, "R1", "12.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "izlazvrijednostrobesapdv", 117,
-                                       "izlazvrijednostrobebezpdv", 100, "izlaziznosporeza", 16, "izlazvrijednostrobesarabatom", 100, "nacinplacanja", placanje})
+                                             "izlazvrijednostrobebezpdv", 100, "izlaziznosporeza", 16, "izlazvrijednostrobesarabatom", 100, "nacinplacanja", placanje})
                    Assert.Equal(linije.Split("|"c), VoucherLines())
                End Sub)
     End Sub
+
     <Fact>
     Public Sub OldProgramsJournalVouchersPartnersAndAccountsAreImported()
-        Ui.Run(Sub() Bosnian(Sub()
-                                 Dim app = NewData()
-                                 Dim fik = OldProgramDb(app & "/stari")
-                                 Dim main As frmMain = Forms.frmMain
-                                 main.ServisniAlatiToolStripMenuItem.PerformClick()
-                                 Dim f As frmImportIzFikStarog = Forms.frmImportIzFikStarog
-                                 ' "..." picks fik9000.mdb (the dialog is left: the path stays as typed).
-                                 f.TextBox1.Text = fik
-                                 f.Button1.PerformClick()
-                                 f.ComboBox2.SelectedIndex = 0
-                                 f.ComboBox1.SelectedIndex = 0
-                                 f.ComboBox4.SelectedIndex = 0 ' the current year, first in the list
-                                 f.DataGridView1.Rows(0).Cells(2).Value = PjJib
-                                 f.TextBox2.Text = app & "/stari/partneri.mdb"
-                                 f.CheckBox1.Checked = True : f.CheckBox2.Checked = True : f.CheckBox3.Checked = True
-                                 f.Button2.PerformClick()
-                                 Assert.Contains(Ui.Seen, Function(x) x.Contains("Uvoz je uspjesno zavrsen"))
-                             End Sub))
+        Ui.Run(Sub()
+                   Dim app = NewData()
+                   Dim fik = OldProgramDb(app & "/stari")
+                   Dim main As frmMain = Forms.frmMain
+                   main.ServisniAlatiToolStripMenuItem.PerformClick()
+                   Dim f As frmImportIzFikStarog = Forms.frmImportIzFikStarog
+                   ' "..." picks fik9000.mdb (the dialog is left: the path stays as typed).
+                   f.TextBox1.Text = fik
+                   f.Button1.PerformClick()
+                   f.ComboBox2.SelectedIndex = 0
+                   f.ComboBox1.SelectedIndex = 0
+                   f.ComboBox4.SelectedIndex = 0 ' the current year, first in the list
+                   f.DataGridView1.Rows(0).Cells(2).Value = PjJib
+                   f.TextBox2.Text = app & "/stari/partneri.mdb"
+                   f.CheckBox1.Checked = True : f.CheckBox2.Checked = True : f.CheckBox3.Checked = True
+                   f.Button2.PerformClick()
+                   Assert.Contains(Ui.Seen, Function(x) x.Contains("Uvoz je uspjesno zavrsen"))
+               End Sub)
         Dim y = FIRMA_PATH & "/" & Godina
         Dim rs = New DAO.DBEngine().OpenDatabase(y & "/knjizenja.mdb").OpenRecordset("select * from dnevnik order by id")
         Assert.Equal(2, rs.RecordCount)
@@ -324,12 +314,13 @@ Public Class ImportTests
         rs = New DAO.DBEngine().OpenDatabase(y & "/kontniplan.mdb").OpenRecordset("select * from kontniplan where konto = '2021'")
         Assert.Equal("Kupci iz starog programa", rs.Fields("nazivkonta").Value)
     End Sub
+
     <Fact>
     Public Sub JournalUnitsPartnersAccountsAndCompaniesAreExportedToTheWebApplication()
         Dim site = IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-web-" & Guid.NewGuid().ToString("N"))
         Dim port = StartServer(site)
         Try
-            Ui.Run(Sub() Bosnian(Sub()
+            Ui.Run(Sub()
                        Company()
                        WEB_URL = "http://127.0.0.1:" & port
                        Dim db = New DAO.DBEngine().OpenDatabase(FIRMA_PATH & "/" & Godina & "/knjizenja.mdb")
@@ -351,7 +342,7 @@ Public Class ImportTests
                        Assert.Contains("konta 4320", r)
                        Assert.Contains("firme " & FirmaJib, r)
                        Assert.Equal(0, db.OpenRecordset("select * from dnevnik where url = 0").RecordCount)
-                   End Sub))
+                   End Sub)
         Finally
             WEB_URL = "" : WEB_SLANJE = 0 ' the company's web settings are not left to the tests after
         End Try
@@ -362,7 +353,7 @@ Public Class ImportTests
         Dim site = IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-web-" & Guid.NewGuid().ToString("N"))
         Dim port = StartServer(site)
         Try
-            Ui.Run(Sub() Bosnian(Sub()
+            Ui.Run(Sub()
                        Company()
                        WEB_URL = "http://127.0.0.1:" & port : WEB_SLANJE = 1
                        Dim k = NewVoucher()
@@ -377,11 +368,12 @@ Public Class ImportTests
                        k.TextBox6.Text = "Ulazne fakture"
                        k.Button3_Click(Nothing, Nothing)
                        Assert.Equal({"stavke " & Godina & "/1", "stavke " & Godina & "/2"}, WebRecords(site))
-                   End Sub))
+                   End Sub)
         Finally
             WEB_URL = "" : WEB_SLANJE = 0 ' the company's web settings are not left to the tests after
         End Try
     End Sub
+
     ' The unit's FTP server is Debian's pyftpdlib (ftp://localhost, port 21); the web server on the same
     ' host, which the code reaches as https://localhost, is the server stand-in behind socat's TLS (port
     ' 443) with a certificate made for the test and accepted by it.
@@ -391,7 +383,7 @@ Public Class ImportTests
         GoodsDb(root & "/unit")
         IO.File.WriteAllText(root & "/unit/procitaj.txt", "")
         Process.Start(New ProcessStartInfo("openssl", "req -x509 -newkey rsa:2048 -nodes -days 1 -subj /CN=localhost -addext subjectAltName=DNS:localhost -keyout " &
-                                           root & "/key.pem -out " & root & "/cert.pem") With {.UseShellExecute = False, .RedirectStandardError = True}).WaitForExit()
+                                           root & "/key.pem -out " & root & "/cert.pem") With {.UseShellExecute = False}).WaitForExit()
         Dim cert = New Security.Cryptography.X509Certificates.X509Certificate2(root & "/cert.pem")
         Dim port = StartServer(root)
         Dim ftp = Serve("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 21 -u jedinica -P lozinka -d " & root, 21)
@@ -420,6 +412,7 @@ Public Class ImportTests
             ftp.Kill() : tls.Kill()
         End Try
     End Sub
+
     ' The booking rules of the ERKOS import (modInoprtWelnerio): the supplier's and the customer's
     ' account by the partner's entity, a foreign partner (type 5) on its own account and kind, and how
     ' the amounts split into VAT, stock and margin.
@@ -453,6 +446,7 @@ Public Class ImportTests
                    Assert.Equal({k(0) & " " & k(1) & " R1 " & k(2) & " 0.00", "4700  R1 0.00 27.00", "1330  R1 0.00 117.00", "5010  R1 117.00 0.00", "6010  R1 0.00 90.00"}, l.Skip(5))
                End Sub)
     End Sub
+
     ' Posting a bank statement: a line on the customers' or the suppliers' account goes to the account
     ' of the partner's entity, whatever the case the entity is written in.
     <Theory>
@@ -461,7 +455,7 @@ Public Class ImportTests
     <InlineData("BRCKO DISTRIKT", "2030", "4340")>
     <InlineData("Ostalo", "2040", "4350")>
     Public Sub BankStatementLinesTakeTheAccountOfThePartnersEntity(entitet As String, kupci As String, dobavljaci As String)
-        Ui.Run(Sub() Bosnian(Sub()
+        Ui.Run(Sub()
                                  Company()
                                  NewVoucher().ToolStripButton20.PerformClick()
                                  Dim f As frmKnjizenjeIzvoda = Forms.frmKnjizenjeIzvoda
@@ -476,8 +470,9 @@ Public Class ImportTests
                                  f.SpremiToolStripMenuItem.PerformClick()
                                  f.ProknjiziUFinansijskoKnjigovodstvoToolStripMenuItem.PerformClick()
                                  Assert.Equal({"2410 60.00 100.00", kupci & " 100.00 0.00", dobavljaci & " 0.00 60.00"}, VoucherLines())
-                             End Sub))
+                             End Sub)
     End Sub
+
     ' frmWelnerio's purchases: the supplier is credited on the account of its entity.
     <Theory>
     <InlineData("Republika Srpska", "4320")>
