@@ -203,7 +203,7 @@ Partial Class frmStavkaBlagajne
         Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column1, Me.Column2, Me.Column3, Me.Column4, Me.Column5, Me.Column6, Me.Column7})
         Me.DataGridView1.Location = New System.Drawing.Point(12, 276)
         Me.DataGridView1.Name = "DataGridView1"
-        Me.DataGridView1.Size = New System.Drawing.Size(640, 120)
+        Me.DataGridView1.Size = New System.Drawing.Size(684, 120)
         Me.DataGridView1.TabIndex = 9
         Me.Column1.HeaderText = "Plaćanje"
         Me.Column1.Name = "Column1"
@@ -265,7 +265,7 @@ Partial Class frmStavkaBlagajne
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(666, 455)
+        Me.ClientSize = New System.Drawing.Size(710, 455)
         Me.Controls.Add(Me.Label9)
         Me.Controls.Add(Me.Label8)
         Me.Controls.Add(Me.Label6)
