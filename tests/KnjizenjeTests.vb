@@ -17,9 +17,9 @@ Public Class KnjizenjeTests
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("bs-Latn-BA")
         DECIMAL_SEPARATOR = Mid(CStr(1 / 2), 2, 1)
         TestData.NewData()
-        Uredjivanje_Stavke = 0
-        Dim t = appPath & "/" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb"
-        If Not IO.File.Exists(t) Then IO.File.Copy(DIR_TEMPLATE_BAZA & "/knjizenjaTMP.mdb", t)
+        Uredjivanje_Stavke = 0 : POSLOVNA_GODINA_TEKUCA = TestData.Godina
+        ' The year's work file and tables, as choosing the year makes them.
+        KreirajTabele(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
         Dim main As frmMain = Forms.frmMain
         RemoveHandler main.Load, AddressOf main.frmMain_Load
         main.Show()
@@ -482,6 +482,78 @@ Public Class KnjizenjeTests
                    db.Close()
                    d.Close()
                    Assert.Contains("Izlazna faktura test", k.Combo2.Items.Cast(Of String))
+               End Sub)
+    End Sub
+    ' Rules the posting rests on: a voucher is posted only in balance and with a description; the
+    ' first voucher of a year is number 2 (1 is kept for the opening balance), the next one the
+    ' highest number plus one, and a reopened voucher is posted again under its own number.
+    <Fact>
+    Public Sub BalanceAndNumberingRules()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 90D})
+                   k.TextBox6.Text = "Ulaz"
+                   k.Button3_Click(Nothing, Nothing)
+                   Assert.Contains(Ui.Seen, Function(x) x.Contains("nema ravnoteze"))
+                   Assert.Empty(Redovi(Knj(), "select konto from dnevnik"))
+
+                   k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
+                   k.TextBox6.Text = ""
+                   k.Button3_Click(Nothing, Nothing)
+                   Assert.Contains(Ui.Seen, Function(x) x.Contains("Unesite opis naloga"))
+                   Assert.Empty(Redovi(Knj(), "select konto from dnevnik"))
+
+                   Zaglavlje("5", "Raniji nalog", 10D)
+                   k.TextBox6.Text = "Ulaz"
+                   k.Button3_Click(Nothing, Nothing)
+                   Pumpa()
+                   Assert.Equal({"6", "6"}, Redovi(Knj(), "select brojnaloga from dnevnik"))
+
+                   OtvoriNalog("6")
+                   Pumpa()
+                   k = Forms.frmKnjizenje
+                   Assert.Equal("6", k.Label3.Text)
+                   k.Button3_Click(Nothing, Nothing)
+                   Pumpa()
+                   Assert.Equal({"6", "6"}, Redovi(Knj(), "select brojnaloga from dnevnik"))
+                   Assert.Equal({"5", "6"}, Redovi(Knj(), "select brojnaloga from nalozi order by brojnaloga"))
+               End Sub)
+    End Sub
+
+    ' The closing-year block: choosing an earlier year while the current year holds its opening
+    ' balance (PS) makes a new voucher first ask to delete it, with the chosen year's closing entries
+    ' (999); No keeps both, Yes deletes both.
+    <Fact>
+    Public Sub ClosedYearBlocksNewVouchers()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim tekuca = POSLOVNA_GODINA
+                   Dim prosla = CStr(Val(tekuca) - 1)
+                   IO.Directory.CreateDirectory(FIRMA_PATH & "/" & prosla)
+                   For Each b In {"knjizenja", "partneri", "kontniplan"}
+                       IO.File.Copy(DIR_TEMPLATE_BAZA & "/" & b & ".mdb", FIRMA_PATH & "/" & prosla & "/" & b & ".mdb")
+                   Next
+                   Linije(Knj(), "1", {"1330", 50D, 0D})
+                   Knj().Execute("update dnevnik set nazivdok = 'PS'")
+                   Dim stara = New DAO.DBEngine().OpenDatabase(FIRMA_PATH & "\" & prosla & "\knjizenja.mdb")
+                   Linije(stara, "9", {"7100", 50D, 0D})
+                   stara = New DAO.DBEngine().OpenDatabase(FIRMA_PATH & "\" & prosla & "\knjizenja.mdb")
+                   stara.Execute("update dnevnik set tipdok = '999'")
+                   stara.Close()
+                   Dim main As frmMain = Forms.frmMain
+                   DodajGodine(prosla)
+                   main.ComboBox1.SelectedIndex = 1
+                   Assert.Equal(prosla, POSLOVNA_GODINA)
+                   Assert.Equal(1, ZABRANA)
+                   Dim ostaje = Function() Redovi(New DAO.DBEngine().OpenDatabase(FIRMA_PATH & "\" & prosla & "\knjizenja.mdb"), "select tipdok from dnevnik").Count +
+                                           Redovi(New DAO.DBEngine().OpenDatabase(FIRMA_PATH & "\" & tekuca & "\knjizenja.mdb"), "select nazivdok from dnevnik").Count
+                   Odgovor(False)
+                   main.NoviToolStripMenuItem_Click(Nothing, Nothing)
+                   Assert.Contains(Ui.Seen, Function(x) x.Contains("Prenijeli ste pocetno stanje u tekucu godinu"))
+                   Assert.Equal(2, ostaje())
+                   Odgovor(True)
+                   main.NoviToolStripMenuItem_Click(Nothing, Nothing)
+                   Assert.Equal(0, ostaje())
                End Sub)
     End Sub
 End Class
