@@ -9,12 +9,23 @@ Public Class KnjizenjeTests
         End Get
     End Property
 
+    ' A test on the UI thread in the Bosnian regional settings the program runs in (RegionalBIH at its
+    ' start): dd.MM.yyyy dates, decimal comma. The thread's own settings come back after.
+    Private Shared Sub Radi(body As Action)
+        Ui.Run(Sub()
+                   Dim c = Threading.Thread.CurrentThread.CurrentCulture, d = DECIMAL_SEPARATOR
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("bs-Latn-BA")
+                   Try
+                       body()
+                   Finally
+                       Threading.Thread.CurrentThread.CurrentCulture = c : DECIMAL_SEPARATOR = d
+                   End Try
+               End Sub)
+    End Sub
+
     ' The test company with the year's work file as the main window makes it, and the main window shown
     ' without its start (Load), so that the posting form opens in it.
     Private Shared Sub Firma()
-        ' The program runs in the Bosnian regional settings (RegionalBIH at its start): dd.MM.yyyy dates,
-        ' decimal comma; DECIMAL_SEPARATOR as the start (LOADPROGRAM) computes it.
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("bs-Latn-BA")
         DECIMAL_SEPARATOR = Mid(CStr(1 / 2), 2, 1)
         TestData.NewData()
         Uredjivanje_Stavke = 0 : POSLOVNA_GODINA_TEKUCA = TestData.Godina
@@ -139,7 +150,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub NoviNalogPrazniNalogUPripremi()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Linije(Tmp(), "U PRIPREMI", {"1330", 100D, 0D}, {"4320", 0D, 100D})
                    Dim k = NoviNalog()
@@ -152,7 +163,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub ZakljucenjeNalogaUpisujeGaUKnjigu()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
                    Assert.Equal(3, k.DataGridView2.Rows.Count)
@@ -170,7 +181,7 @@ Public Class KnjizenjeTests
     End Sub
     <Fact>
     Public Sub ReopenVoucherInPreparation()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Linije(Tmp(), "U PRIPREMI", {"1330", 100D, 0D}, {"4320", 0D, 100D})
                    Dim main As frmMain = Forms.frmMain
@@ -185,7 +196,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub OpenPostedVoucher()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Linije(Knj(), "2", {"1330", 100D, 0D}, {"4320", 0D, 100D})
                    Zaglavlje("2", "Ulaz robe", 100D)
@@ -204,7 +215,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub SchemeBasedPosting()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Partner()
                    Dim db = New DAO.DBEngine().OpenDatabase(PUTANJA_SEME_KNIZENJA)
@@ -235,7 +246,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub SemiAutomaticPostingThroughTheTable()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Partner()
                    Dim k = NoviNalog()
@@ -261,7 +272,7 @@ Public Class KnjizenjeTests
     End Sub
     <Fact>
     Public Sub ManualPostingInTheGrid()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim k = NoviNalog()
                    k.ToolStripButton2.Visible = True
@@ -278,7 +289,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub EditALineInThePopUp()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim k = NoviNalog({"4320", 0D, 100D}, {"1330", 100D, 0D})
                    k.ToolStripButton25.Visible = True
@@ -295,7 +306,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub UnlockTheGrid()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
                    Assert.True(k.DataGridView2.Columns(18).ReadOnly)
@@ -309,7 +320,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub DeleteSelectedLines()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
                    k.DataGridView2.ClearSelection()
@@ -324,7 +335,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub ClearTheVoucher()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
                    k.ToolStripButton6.PerformClick()
@@ -337,7 +348,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub RenumberAPostedVoucher()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Linije(Knj(), "2", {"1330", 100D, 0D}, {"4320", 0D, 100D})
                    Zaglavlje("2", "Ulaz robe", 100D)
@@ -360,7 +371,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub PickTheVoucherNumber()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Zaglavlje("2", "Ulaz robe", 100D)
                    Dim k = NoviNalog()
@@ -374,7 +385,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub FilterSearchAndSumLines()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
                    k.ComboKolona.SelectedIndex = k.ComboKolona.Items.IndexOf("KONTO")
@@ -397,7 +408,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub HideAndShowColumns()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D})
                    GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k.DataGridView2,
@@ -412,7 +423,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub FindAndReplaceInTheLines()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
                    k.ToolStripButton22.PerformClick()
@@ -436,7 +447,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub PostingSettingsGoToTheIni()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim k = NoviNalog()
                    k.ToolStripButton11.PerformClick()
@@ -446,12 +457,13 @@ Public Class KnjizenjeTests
                    Assert.Equal("1", New IniFile(appPath & "\quaviria.ini").GetINISetting("NACINRADA", "ALAT_AUTOMATSKO"))
                    s.Close()
                    Assert.Equal(1, CInt(ALAT_AUTOMATSKO))
+                   ALAT_AUTOMATSKO = 0
                End Sub)
     End Sub
 
     <Fact>
     Public Sub MonthlyVatReturn()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Linije(Knj(), "2", {"2700", 17D, 0D}, {"4700", 0D, 34D})
                    Dim k = NoviNalog()
@@ -468,7 +480,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub AddADocumentType()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim k = NoviNalog()
                    k.ToolStripButton3.Visible = True
@@ -489,7 +501,7 @@ Public Class KnjizenjeTests
     ' highest number plus one, and a reopened voucher is posted again under its own number.
     <Fact>
     Public Sub BalanceAndNumberingRules()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 90D})
                    k.TextBox6.Text = "Ulaz"
@@ -525,7 +537,7 @@ Public Class KnjizenjeTests
     ' (999); No keeps both, Yes deletes both.
     <Fact>
     Public Sub ClosedYearBlocksNewVouchers()
-        Ui.Run(Sub()
+        Radi(Sub()
                    Firma()
                    Dim tekuca = POSLOVNA_GODINA
                    Dim prosla = CStr(Val(tekuca) - 1)
