@@ -568,4 +568,31 @@ Public Class KnjizenjeTests
                    Assert.Equal(0, ostaje())
                End Sub)
     End Sub
+    <Fact>
+    Public Sub AddOrEditAPartnerWhilePosting()
+        Radi(Sub()
+                   Firma()
+                   Partner()
+                   Dim k = NoviNalog()
+                   k.ToolStripButton3.Visible = True
+                   k.ToolStripButton3.PerformClick()
+                   k.Button21.PerformClick()
+                   Dim d As frmDodajPartnera = Forms.frmDodajPartnera
+                   Assert.Equal(0, UREDJIVANJE_PART)
+                   d.TextBox4.Text = "Kupac d.o.o." : d.TextBox7.Text = "Bijeljina"
+                   d.Button6.PerformClick()
+                   Pumpa()
+                   Assert.Contains("Kupac d.o.o. Bijeljina", Redovi(New DAO.DBEngine().OpenDatabase(PARTNERI_A), "select naziv, mjesto from partneri"))
+                   k.DataGridView4.CurrentCell = k.DataGridView4.Rows(0).Cells(0)
+                   k.TextBox15.Text = "100"
+                   Tipka(k.TextBox15, Keys.Enter)
+                   k.Button20.PerformClick()
+                   d = Forms.frmDodajPartnera
+                   Assert.Equal("100", d.TextBox3.Text)
+                   d.TextBox4.Text = "Dobavljac novi"
+                   d.Button6.PerformClick()
+                   Pumpa()
+                   Assert.Contains("100 Dobavljac novi", Redovi(New DAO.DBEngine().OpenDatabase(PARTNERI_A), "select sifra, naziv from partneri"))
+               End Sub)
+    End Sub
 End Class
