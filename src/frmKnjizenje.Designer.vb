@@ -1433,25 +1433,25 @@ Partial Class frmKnjizenje
         '
         'CheckBox1
         '
-        Me.CheckBox1.Location = New System.Drawing.Point(280, 19)
+        Me.CheckBox1.Location = New System.Drawing.Point(276, 19)
         Me.CheckBox1.Name = "CheckBox1"
-        Me.CheckBox1.Size = New System.Drawing.Size(145, 20)
+        Me.CheckBox1.Size = New System.Drawing.Size(152, 20)
         Me.CheckBox1.TabIndex = 95
         Me.CheckBox1.Text = "Obračunaj PDV"
         '
         'CheckBox6
         '
-        Me.CheckBox6.Location = New System.Drawing.Point(280, 44)
+        Me.CheckBox6.Location = New System.Drawing.Point(276, 44)
         Me.CheckBox6.Name = "CheckBox6"
-        Me.CheckBox6.Size = New System.Drawing.Size(145, 20)
+        Me.CheckBox6.Size = New System.Drawing.Size(152, 20)
         Me.CheckBox6.TabIndex = 96
         Me.CheckBox6.Text = "Iznos u EUR (po kursu)"
         '
         'CheckBox2
         '
-        Me.CheckBox2.Location = New System.Drawing.Point(280, 69)
+        Me.CheckBox2.Location = New System.Drawing.Point(276, 69)
         Me.CheckBox2.Name = "CheckBox2"
-        Me.CheckBox2.Size = New System.Drawing.Size(145, 20)
+        Me.CheckBox2.Size = New System.Drawing.Size(152, 20)
         Me.CheckBox2.TabIndex = 97
         Me.CheckBox2.Text = "Republika Srpska"
         '
@@ -1743,7 +1743,7 @@ Partial Class frmKnjizenje
         '
         Me.CheckPomoc.Location = New System.Drawing.Point(780, 28)
         Me.CheckPomoc.Name = "CheckPomoc"
-        Me.CheckPomoc.Size = New System.Drawing.Size(100, 20)
+        Me.CheckPomoc.Size = New System.Drawing.Size(115, 20)
         Me.CheckPomoc.TabIndex = 128
         Me.CheckPomoc.Text = "Kontiraj tabelu"
         '
@@ -1751,9 +1751,9 @@ Partial Class frmKnjizenje
         '
         Me.Label56.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.Label56.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.Label56.Location = New System.Drawing.Point(885, 28)
+        Me.Label56.Location = New System.Drawing.Point(900, 28)
         Me.Label56.Name = "Label56"
-        Me.Label56.Size = New System.Drawing.Size(105, 22)
+        Me.Label56.Size = New System.Drawing.Size(90, 22)
         Me.Label56.TabIndex = 129
         Me.Label56.Text = "0.00"
         '
