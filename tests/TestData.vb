@@ -66,7 +66,7 @@ Public Module TestData
 
         appPath = root
         LOADSETTINGS()
-        DECIMAL_SEPARATOR = Mid(CStr(1 / 2), 2, 1) ' as LOADPROGRAM sets it before the licence check
+        DECIMAL_SEPARATOR = Mid(CStr(1 / 2), 2, 1) : POSLOVNA_GODINA_TEKUCA = Format(Now, "yyyy") ' as LOADPROGRAM sets them before the licence check
 
         ' The company, unit and year as the main window's ComboBox2, ComboBox3 and ComboBox1 set them.
         FIRMA_SIFRA = FirmaJib : FIRMA_AKTIVNA_SIFRA = FirmaJib : FIRMA_JIB = FirmaJib : FIRMA_NAZIV = FirmaNaziv
