@@ -399,7 +399,7 @@ Partial Public Class frmWelnerio
     ''' </summary>
     Private Sub Odrediperiod()
         Dim OPTTMP As Integer
-        Dim ff As New IniFile(appPath & "\quaviria.ini")
+        Dim ff As New IniFile(FIRMA_PATH & "\firma.ini")
         If ff.GetINISetting("Uvoz", "Opt") <> "" Then
             OPTTMP = ff.GetINISetting("Uvoz", "Opt")
         Else

@@ -267,6 +267,18 @@ Public Class ImportTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub GoodsImportKeepsThePeriodOptionChosen()
+        Ui.Run(Sub()
+                   UnitGoodsDb(GoodsDb(Company() & "/rmk"))
+                   NewVoucher().ToolStripButton23.PerformClick()
+                   Dim w As frmWelnerio = Forms.frmWelnerio
+                   w.RadioButton3.Checked = True
+                   w.TabControl1.SelectedIndex = 1 : w.TabControl1.SelectedIndex = 0
+                   Assert.True(w.RadioButton3.Checked)
+               End Sub)
+    End Sub
+
     ' frmWelnerio's sales: a retail day (30) or an invoice paid in cash (payment 0-2) goes to the cash
     ' account, other invoices to the customer's; the VAT is the document's, and a retail day's is first
     ' worked out again in the goods database from its price with VAT.
