@@ -356,10 +356,10 @@ Public Class KnjizenjeTests
                    Pumpa()
                    Dim k As frmKnjizenje = Forms.frmKnjizenje
                    Assert.True(k.ToolStripButton18.Visible)
+                   ' The input box gets the new number, and is accepted once it shows it.
                    Ui.OnDialog = Sub(f)
-                                     Dim boxes = f.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c}))
-                                     boxes.OfType(Of TextBox).First().Text = "7"
-                                     f.DialogResult = DialogResult.OK
+                                     Dim box = f.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c})).OfType(Of TextBox).First()
+                                     If box.Text = "7" Then f.DialogResult = DialogResult.OK Else box.Text = "7"
                                  End Sub
                    k.ToolStripButton18.PerformClick()
                    Pumpa()
