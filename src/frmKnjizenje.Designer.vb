@@ -1017,7 +1017,6 @@ Partial Class frmKnjizenje
         'DataGridView2
         '
         Me.DataGridView2.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.DataGridView2.ContextMenuStrip = Nothing
         Me.DataGridView2.AllowUserToAddRows = False
         Me.DataGridView2.Location = New System.Drawing.Point(5, 195)
         Me.DataGridView2.Name = "DataGridView2"
@@ -2074,7 +2073,6 @@ Partial Class frmKnjizenje
         'PrintPreviewDialog1
         '
         Me.PrintPreviewDialog1.Name = "PrintPreviewDialog1"
-        Me.PrintPreviewDialog1.Visible = False
         '
         'frmKnjizenje
         '
