@@ -291,10 +291,16 @@ Partial Public Class frmKnjizenje
             End If
         End While
 
-        ' mRow and newpage are fields that persist across PrintPage calls. Resetting mRow lets a
-        ' later preview or print start from the first row.
-        mRow = 0
+        ' mRow and newpage are fields that persist across PrintPage calls. Resetting both lets a
+        ' later preview or print start from the first row, with the headings.
+        mRow = 0 : newpage = True
         gridview = Nothing
+    End Sub
+
+    Private Sub PrintDocument1_EndPrint(sender As Object, e As PrintEventArgs) Handles PrintDocument1.EndPrint
+        ' Mono's print preview leaves its own print controller on the document, so the preview's Print
+        ' button would only draw the preview again: the document prints through the standard one.
+        PrintDocument1.PrintController = New StandardPrintController()
     End Sub
 
     Private Sub Button16_Click_1(sender As Object, e As EventArgs) Handles Button16.Click
