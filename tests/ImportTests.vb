@@ -13,7 +13,6 @@ Public Class ImportTests
     ' so that the posting form opens in it; the year's work file as the main window makes it.
     Private Shared Function Company() As String
         Dim app = NewData()
-        POSLOVNA_GODINA_TEKUCA = Godina ' set by the start before the licence check
         Dim t = appPath & "/" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb"
         If Not IO.File.Exists(t) Then IO.File.Copy(DIR_TEMPLATE_BAZA & "/knjizenjaTMP.mdb", t)
         Dim main As frmMain = Forms.frmMain

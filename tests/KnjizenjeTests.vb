@@ -9,26 +9,11 @@ Public Class KnjizenjeTests
         End Get
     End Property
 
-    ' A test on the UI thread in the Bosnian regional settings the program runs in (RegionalBIH at its
-    ' start): dd.MM.yyyy dates, decimal comma. The thread's own settings come back after.
-    Private Shared Sub Radi(body As Action)
-        Ui.Run(Sub()
-                   Dim c = Threading.Thread.CurrentThread.CurrentCulture, d = DECIMAL_SEPARATOR
-                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("bs-Latn-BA")
-                   Try
-                       body()
-                   Finally
-                       Threading.Thread.CurrentThread.CurrentCulture = c : DECIMAL_SEPARATOR = d
-                   End Try
-               End Sub)
-    End Sub
-
     ' The test company with the year's work file as the main window makes it, and the main window shown
     ' without its start (Load), so that the posting form opens in it.
     Private Shared Sub Firma()
-        DECIMAL_SEPARATOR = Mid(CStr(1 / 2), 2, 1)
         TestData.NewData()
-        Uredjivanje_Stavke = 0 : POSLOVNA_GODINA_TEKUCA = TestData.Godina
+        Uredjivanje_Stavke = 0
         ' The year's work file and tables, as choosing the year makes them.
         KreirajTabele(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
         Dim main As frmMain = Forms.frmMain
@@ -150,7 +135,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub NoviNalogPrazniNalogUPripremi()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Linije(Tmp(), "U PRIPREMI", {"1330", 100D, 0D}, {"4320", 0D, 100D})
                    Dim k = NoviNalog()
@@ -163,7 +148,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub ZakljucenjeNalogaUpisujeGaUKnjigu()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
                    Assert.Equal(3, k.DataGridView2.Rows.Count)
@@ -181,7 +166,7 @@ Public Class KnjizenjeTests
     End Sub
     <Fact>
     Public Sub ReopenVoucherInPreparation()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Linije(Tmp(), "U PRIPREMI", {"1330", 100D, 0D}, {"4320", 0D, 100D})
                    Dim main As frmMain = Forms.frmMain
@@ -196,7 +181,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub OpenPostedVoucher()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Linije(Knj(), "2", {"1330", 100D, 0D}, {"4320", 0D, 100D})
                    Zaglavlje("2", "Ulaz robe", 100D)
@@ -215,7 +200,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub SchemeBasedPosting()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Partner()
                    Dim db = New DAO.DBEngine().OpenDatabase(PUTANJA_SEME_KNIZENJA)
@@ -246,7 +231,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub SemiAutomaticPostingThroughTheTable()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Partner()
                    Dim k = NoviNalog()
@@ -272,7 +257,7 @@ Public Class KnjizenjeTests
     End Sub
     <Fact>
     Public Sub ManualPostingInTheGrid()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog()
                    k.ToolStripButton2.Visible = True
@@ -289,7 +274,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub EditALineInThePopUp()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog({"4320", 0D, 100D}, {"1330", 100D, 0D})
                    k.ToolStripButton25.Visible = True
@@ -306,7 +291,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub UnlockTheGrid()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
                    Assert.True(k.DataGridView2.Columns(18).ReadOnly)
@@ -320,7 +305,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub DeleteSelectedLines()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
                    k.DataGridView2.ClearSelection()
@@ -335,7 +320,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub ClearTheVoucher()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
                    k.ToolStripButton6.PerformClick()
@@ -348,7 +333,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub RenumberAPostedVoucher()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Linije(Knj(), "2", {"1330", 100D, 0D}, {"4320", 0D, 100D})
                    Zaglavlje("2", "Ulaz robe", 100D)
@@ -371,7 +356,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub PickTheVoucherNumber()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Zaglavlje("2", "Ulaz robe", 100D)
                    Dim k = NoviNalog()
@@ -385,7 +370,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub FilterSearchAndSumLines()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
                    k.ComboKolona.SelectedIndex = k.ComboKolona.Items.IndexOf("KONTO")
@@ -408,7 +393,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub HideAndShowColumns()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D})
                    GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k.DataGridView2,
@@ -423,7 +408,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub FindAndReplaceInTheLines()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
                    k.ToolStripButton22.PerformClick()
@@ -447,7 +432,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub PostingSettingsGoToTheIni()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog()
                    k.ToolStripButton11.PerformClick()
@@ -463,7 +448,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub MonthlyVatReturn()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Linije(Knj(), "2", {"2700", 17D, 0D}, {"4700", 0D, 34D})
                    Dim k = NoviNalog()
@@ -480,7 +465,7 @@ Public Class KnjizenjeTests
 
     <Fact>
     Public Sub AddADocumentType()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog()
                    k.ToolStripButton3.Visible = True
@@ -501,7 +486,7 @@ Public Class KnjizenjeTests
     ' highest number plus one, and a reopened voucher is posted again under its own number.
     <Fact>
     Public Sub BalanceAndNumberingRules()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 90D})
                    k.TextBox6.Text = "Ulaz"
@@ -537,7 +522,7 @@ Public Class KnjizenjeTests
     ' (999); No keeps both, Yes deletes both.
     <Fact>
     Public Sub ClosedYearBlocksNewVouchers()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Dim tekuca = POSLOVNA_GODINA
                    Dim prosla = CStr(Val(tekuca) - 1)
@@ -570,7 +555,7 @@ Public Class KnjizenjeTests
     End Sub
     <Fact>
     Public Sub AddOrEditAPartnerWhilePosting()
-        Radi(Sub()
+        Ui.Run(Sub()
                    Firma()
                    Partner()
                    Dim k = NoviNalog()
