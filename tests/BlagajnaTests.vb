@@ -74,10 +74,7 @@ Public Class BlagajnaTests
         db = New DAO.DBEngine().OpenDatabase(PARTNERI_A)
         db.Execute("insert into partneri (sifra, naziv, mjesto, entitet, tippartnera, jib, pdv) values ('77', 'Dobavljac FB', 'Sarajevo', 'Federacija BIH', '0 - Registrovani PDV obveznik', '4200000000007', '200000000007')")
         db.Close()
-        Dim main As frmMain = Forms.frmMain
-        RemoveHandler main.Load, AddressOf main.frmMain_Load
-        main.Show()
-        main.DnevnikBlagajneToolStripMenuItem.PerformClick()
+        TestData.MainWindow().DnevnikBlagajneToolStripMenuItem.PerformClick()
         Pump()
         Return Forms.frmDnevnikBlagajne
     End Function

@@ -15,9 +15,7 @@ Public Class ImportTests
         Dim app = NewData()
         Dim t = appPath & "/" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb"
         If Not IO.File.Exists(t) Then IO.File.Copy(DIR_TEMPLATE_BAZA & "/knjizenjaTMP.mdb", t)
-        Dim main As frmMain = Forms.frmMain
-        RemoveHandler main.Load, AddressOf main.frmMain_Load
-        main.Show()
+        Dim main = TestData.MainWindow()
         main.ComboBox3.Items.Add(PjJib & " - " & PjNaziv)
         main.ComboBox3.SelectedIndex = 0
         Return app

@@ -16,9 +16,7 @@ Public Class KnjizenjeTests
         Uredjivanje_Stavke = 0
         ' The year's work file and tables, as choosing the year makes them.
         KreirajTabele(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
-        Dim main As frmMain = Forms.frmMain
-        RemoveHandler main.Load, AddressOf main.frmMain_Load
-        main.Show()
+        Dim main = TestData.MainWindow()
         main.ComboBox3.Items.Add(TestData.PjJib & " - " & TestData.PjNaziv)
         main.ComboBox3.SelectedIndex = 0
     End Sub

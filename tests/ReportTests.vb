@@ -12,9 +12,7 @@ Public Class ReportTests
     Private Shared Sub Company()
         TestData.NewData()
         KreirajTabele(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
-        Dim main As frmMain = Global.quaviria.My.MyProject.Forms.frmMain
-        RemoveHandler main.Load, AddressOf main.frmMain_Load
-        main.Show()
+        TestData.MainWindow()
         ' An error in a window's event handler is noted instead of Mono's error dialog, whose Quit ends the
         ' test host (frmMain's FormClosing calls Application.Exit again).
         If Not Hooked Then AddHandler Application.ThreadException, Sub(o, e) Ui.Seen.Add(e.Exception.Message)

@@ -118,4 +118,12 @@ Public Module TestData
             Next
         End Try
     End Sub
+
+    ''' <summary>The main window shown without its start (Load), so that the program's windows open in it.</summary>
+    Public Function MainWindow() As frmMain
+        Dim main As frmMain = Global.quaviria.My.MyProject.Forms.frmMain
+        RemoveHandler main.Load, AddressOf main.frmMain_Load
+        main.Show()
+        Return main
+    End Function
 End Module
