@@ -407,7 +407,7 @@ Public Class ImportTests
                        Dim main As frmMain = Forms.frmMain
                        main.ComboBox3_SelectedIndexChanged(Nothing, Nothing)
                        Dim k = NewVoucher()
-                       Assert.True(k.ToolStripButton27.Visible)
+                       Assert.True(k.ToolStripButton27.Available)
                        k.ToolStripButton27.PerformClick()
                        Assert.True(IO.File.Exists(app & "/preuzeto/ks2015.mdb"))
                        ' The goods import opens on the downloaded databases.

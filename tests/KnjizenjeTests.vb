@@ -338,7 +338,7 @@ Public Class KnjizenjeTests
                    OtvoriNalog("2")
                    Pumpa()
                    Dim k As frmKnjizenje = Forms.frmKnjizenje
-                   Assert.True(k.ToolStripButton18.Visible)
+                   Assert.True(k.ToolStripButton18.Available) ' shown on the toolbar, even while a narrow window puts it in the overflow
                    ' The input box gets the new number, and is accepted once it shows it.
                    Ui.OnDialog = Sub(f)
                                      Dim box = f.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c})).OfType(Of TextBox).First()

@@ -1,4 +1,4 @@
-''' <summary>
+﻿''' <summary>
 ''' The shared test fixture: a fresh data folder built from the shipped templates, with one company,
 ''' one business unit and the current year, its quaviria.ini read through the program's LOADSETTINGS
 ''' (the part of the start behind the licence check), and the company, unit and year chosen as the main
@@ -100,13 +100,13 @@ Public Module TestData
 
     ' The program's folder is Application.StartupPath, under the test host the host's own folder: the
     ' start routine finds the shipped quaviria.ini and quaviria.mdb laid there (taken away after) and
-    ' the update site that ini names.
+    ' the update site that ini names. What an earlier run left there is laid over.
     Public Sub InProgramFolder(body As Action)
         Dim laid As New List(Of String)
         For Each name In {"quaviria.ini", "quaviria.mdb", "version.txt"}
             Dim target = IO.Path.Combine(Application.StartupPath, name)
-            If Not IO.File.Exists(target) Then laid.Add(target)
-            If Not IO.File.Exists(target) And name <> "version.txt" Then IO.File.Copy(IO.Path.Combine(Shipped, name), target)
+            laid.Add(target)
+            If name <> "version.txt" Then IO.File.Copy(IO.Path.Combine(Shipped, name), target, True) Else IO.File.Delete(target)
         Next
         Dim url = New IniFile(IO.Path.Combine(Shipped, "quaviria.ini")).GetINISetting("PGM", "URLUpdate")
         StartServer(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-site-" & Guid.NewGuid().ToString("N"))).FullName, CInt(url.Split(":"c)(1)))
