@@ -11,31 +11,4 @@ Public Class RepSve
         MyBase.New
         DodajTabelu("svekartice", "red")
     End Sub
-
-    Public Overrides Property ResourceName() As String
-        Get
-            Return "RepSve.rpt"
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property NewGenerator() As Boolean
-        Get
-            Return true
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property FullResourceName() As String
-        Get
-            Return "quaviria.RepSve.rpt"
-        End Get
-        Set
-            'do nothing
-        End Set
-    End Property
 End Class

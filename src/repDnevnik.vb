@@ -13,31 +13,4 @@ Public Class repDnevnik
         DodajNatpis(0, "Naslov", "DNEVNIK KNJIŽENJA")
         DodajTekst(1, "Text8", "Text9", "Text10", "Text11", "Text12", "Text13")
     End Sub
-
-    Public Overrides Property ResourceName() As String
-        Get
-            Return "repDnevnik.rpt"
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property NewGenerator() As Boolean
-        Get
-            Return true
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property FullResourceName() As String
-        Get
-            Return "quaviria.repDnevnik.rpt"
-        End Get
-        Set
-            'do nothing
-        End Set
-    End Property
 End Class

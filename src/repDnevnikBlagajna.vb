@@ -14,31 +14,4 @@ Public Class repDnevnikBlagajna
         DodajTekst(1, "Text8", "Text30", "Text31")
         DodajTekst(4, "Text21", "Text13", "Text27")
     End Sub
-
-    Public Overrides Property ResourceName() As String
-        Get
-            Return "repDnevnikBlagajna.rpt"
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property NewGenerator() As Boolean
-        Get
-            Return true
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property FullResourceName() As String
-        Get
-            Return "quaviria.repDnevnikBlagajna.rpt"
-        End Get
-        Set
-            'do nothing
-        End Set
-    End Property
 End Class

@@ -12,31 +12,4 @@ Public Class repIzvodi2
         DodajTabelu("zaglavlje", "firma", "adresa", "pj", "pdv", "nazivdokumenta", "perioddo", "partner", "vrsta")
         DodajNatpis(0, "Naslov", "IZVOD OTVORENIH STAVKI")
     End Sub
-
-    Public Overrides Property ResourceName() As String
-        Get
-            Return "repIzvodi2.rpt"
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property NewGenerator() As Boolean
-        Get
-            Return true
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property FullResourceName() As String
-        Get
-            Return "quaviria.repIzvodi2.rpt"
-        End Get
-        Set
-            'do nothing
-        End Set
-    End Property
 End Class

@@ -12,31 +12,4 @@ Public Class repKUFKIF
         DodajTabelu("kufkif")
         DodajTekst(1, "Text15", "Text12", "Text13", "Text17", "Text11", "Text20", "Text19")
     End Sub
-
-    Public Overrides Property ResourceName() As String
-        Get
-            Return "repKUFKIF.rpt"
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property NewGenerator() As Boolean
-        Get
-            Return true
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property FullResourceName() As String
-        Get
-            Return "quaviria.repKUFKIF.rpt"
-        End Get
-        Set
-            'do nothing
-        End Set
-    End Property
 End Class

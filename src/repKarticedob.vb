@@ -14,31 +14,4 @@ Public Class repKarticedob
         DodajTekst(2, "Text19", "Text21", "Text4")
         DodajTekst(4, "Text16")
     End Sub
-
-    Public Overrides Property ResourceName() As String
-        Get
-            Return "repKarticedob.rpt"
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property NewGenerator() As Boolean
-        Get
-            Return true
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property FullResourceName() As String
-        Get
-            Return "quaviria.repKarticedob.rpt"
-        End Get
-        Set
-            'do nothing
-        End Set
-    End Property
 End Class

@@ -13,31 +13,4 @@ Public Class repNalog
         DodajNatpis(0, "Naslov", "NALOG ZA KNJIŽENJE")
         DodajTekst(1, "Text8", "Text9", "Text10", "Text11", "Text12", "Text13")
     End Sub
-
-    Public Overrides Property ResourceName() As String
-        Get
-            Return "repNalog.rpt"
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property NewGenerator() As Boolean
-        Get
-            Return true
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property FullResourceName() As String
-        Get
-            Return "quaviria.repNalog.rpt"
-        End Get
-        Set
-            'do nothing
-        End Set
-    End Property
 End Class

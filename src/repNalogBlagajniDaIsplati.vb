@@ -13,31 +13,4 @@ Public Class repNalogBlagajniDaIsplati
         DodajNatpis(0, "Naslov", "NALOG BLAGAJNI DA ISPLATI")
         DodajTekst(1, "Text23", "Text24", "Text25")
     End Sub
-
-    Public Overrides Property ResourceName() As String
-        Get
-            Return "repNalogBlagajniDaIsplati.rpt"
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property NewGenerator() As Boolean
-        Get
-            Return true
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property FullResourceName() As String
-        Get
-            Return "quaviria.repNalogBlagajniDaIsplati.rpt"
-        End Get
-        Set
-            'do nothing
-        End Set
-    End Property
 End Class

@@ -13,31 +13,4 @@ Public Class repPeriodicniBlagajna
         DodajTekst(1, "Text23", "Text24", "Text25", "Text11", "Text12", "Text13", "Text15")
         DodajTekst(4, "Text5")
     End Sub
-
-    Public Overrides Property ResourceName() As String
-        Get
-            Return "repPeriodicniBlagajna.rpt"
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property NewGenerator() As Boolean
-        Get
-            Return true
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property FullResourceName() As String
-        Get
-            Return "quaviria.repPeriodicniBlagajna.rpt"
-        End Get
-        Set
-            'do nothing
-        End Set
-    End Property
 End Class

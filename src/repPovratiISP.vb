@@ -12,31 +12,4 @@ Public Class repPovratiISP
         DodajTabelu("povratipdvisplate")
         DodajTekst(1, "Text23", "Text25", "Text11", "Text16", "Text13", "Text15")
     End Sub
-
-    Public Overrides Property ResourceName() As String
-        Get
-            Return "repPovratiISP.rpt"
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property NewGenerator() As Boolean
-        Get
-            Return true
-        End Get
-        Set
-            'Do nothing
-        End Set
-    End Property
-
-    Public Overrides Property FullResourceName() As String
-        Get
-            Return "quaviria.repPovratiISP.rpt"
-        End Get
-        Set
-            'do nothing
-        End Set
-    End Property
 End Class
