@@ -18,24 +18,6 @@ Public Class BlagajnaTests
         Return FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb"
     End Function
 
-    ' Rows of a query as "a|b|c" lines, amounts as 0.00.
-    Private Shared Function Rows(db As String, sql As String) As List(Of String)
-        Dim l As New List(Of String)
-        Dim d = New DAO.DBEngine().OpenDatabase(db)
-        Dim rs = d.OpenRecordset(sql)
-        While Not rs.EOF
-            Dim s As New List(Of String)
-            For i = 0 To rs.Fields.Count - 1
-                Dim v = rs.Fields(i).Value
-                s.Add(If(TypeOf v Is Decimal OrElse TypeOf v Is Double, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v & ""))
-            Next
-            l.Add(String.Join("|", s))
-            rs.MoveNext()
-        End While
-        d.Close()
-        Return l
-    End Function
-
     ' konto, duguje, potrazuje of voucher lines.
     Private Shared Function Lines(db As String, table As String, Optional where As String = "") As List(Of String)
         Return Rows(db, "select konto, duguje, potrazuje from " & table & " " & where & " order by id")

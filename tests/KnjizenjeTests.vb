@@ -31,19 +31,7 @@ Public Class KnjizenjeTests
 
     ' The rows of a query, each as its fields joined by spaces (amounts with two decimals).
     Private Shared Function Redovi(db As DAO.Database, sql As String) As List(Of String)
-        Dim l As New List(Of String)
-        Dim rs = db.OpenRecordset(sql)
-        While Not rs.EOF
-            Dim f As New List(Of String)
-            For i = 0 To rs.Fields.Count - 1
-                Dim v = rs.Fields(i).Value
-                f.Add(If(TypeOf v Is Decimal OrElse TypeOf v Is Double, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v & ""))
-            Next
-            l.Add(String.Join(" ", f))
-            rs.MoveNext()
-        End While
-        db.Close()
-        Return l
+        Return Rows(db, sql, " ")
     End Function
 
     ' Lines of a voucher (konto, duguje, potrazuje) written into a dnevnik as the posting jobs write them.

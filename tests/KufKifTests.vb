@@ -49,10 +49,6 @@ Public Class KufKifTests
         Post(Stavka("2010", 234D, 0D, 0D, "I-1", Mj(3)), Stavka("4700", 0D, 34D, 200D, "I-1", Mj(3)), Stavka("6120", 0D, 200D, 0D, "I-1", Mj(3)))
     End Sub
 
-    Private Shared Function Query(file As String, sql As String) As DAO.Recordset
-        Return New DAO.DBEngine().OpenDatabase(file).OpenRecordset(sql)
-    End Function
-
     Private Shared Function Ledger(sql As String) As Object
         Return Query(FIRMA_PATH & "\" & Godina & "\knjizenja.mdb", sql).Fields(0).Value
     End Function

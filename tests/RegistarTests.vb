@@ -10,19 +10,6 @@ Public Class RegistarTests
         End Get
     End Property
 
-    ' The rows of a query on a database of the data folder, each row's fields joined with "|".
-    Private Shared Function Rows(path As String, sql As String) As List(Of String)
-        Dim l As New List(Of String)
-        Dim db = New DAO.DBEngine().OpenDatabase(path)
-        Dim rs = db.OpenRecordset(sql)
-        While Not rs.EOF
-            l.Add(String.Join("|", Enumerable.Range(0, rs.Fields.Count).Select(Function(i) CStr(If(IsDBNull(rs.Fields(i).Value), "", rs.Fields(i).Value)))))
-            rs.MoveNext()
-        End While
-        db.Close()
-        Return l
-    End Function
-
     Private Shared Sub Execute(path As String, sql As String)
         Dim db = New DAO.DBEngine().OpenDatabase(path)
         db.Execute(sql)

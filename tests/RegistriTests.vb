@@ -12,10 +12,6 @@ Public Class RegistriTests
         End Get
     End Property
 
-    Private Shared Function Q(file As String, sql As String) As DAO.Recordset
-        Return New DAO.DBEngine().OpenDatabase(file).OpenRecordset(sql)
-    End Function
-
     Private Shared ReadOnly Property Knjizenja As String
         Get
             Return FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb"
@@ -67,7 +63,7 @@ Public Class RegistriTests
                                              f.Button1.PerformClick()
                                          End Sub)
                    firme.Button6.PerformClick()
-                   Dim rs = Q(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jibfirme = '" & FirmaJib & "' and jib = '4400000000003'")
+                   Dim rs = Query(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jibfirme = '" & FirmaJib & "' and jib = '4400000000003'")
                    Assert.Equal(1, rs.RecordCount)
                    Assert.Equal("Prodavnica 2", rs("naziv").Value)
                    Assert.Equal("Maloprodaja", rs("TipPoslovneJedinica").Value)
@@ -85,13 +81,13 @@ Public Class RegistriTests
                                              f.Button1.PerformClick()
                                          End Sub)
                    firme.Button5.PerformClick()
-                   rs = Q(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jibfirme = '" & FirmaJib & "'")
+                   rs = Query(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jibfirme = '" & FirmaJib & "'")
                    Assert.Equal(2, rs.RecordCount)
-                   Assert.Equal(1, Q(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jib = '4400000000003' and naziv = 'Skladiste' and prmarza = 12.5").RecordCount)
+                   Assert.Equal(1, Query(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jib = '4400000000003' and naziv = 'Skladiste' and prmarza = 12.5").RecordCount)
 
                    firme.Button4.PerformClick()
-                   Assert.Equal(0, Q(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jib = '4400000000003'").RecordCount)
-                   Assert.Equal(1, Q(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jib = '" & PjJib & "'").RecordCount)
+                   Assert.Equal(0, Query(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jib = '4400000000003'").RecordCount)
+                   Assert.Equal(1, Query(PATH_GLAVNA_BAZA, "select * from poslovnejedinice where jib = '" & PjJib & "'").RecordCount)
                End Sub)
     End Sub
 
@@ -109,7 +105,7 @@ Public Class RegistriTests
                    f.Button1.PerformClick()
                    f.TextBox2.Text = "5999" : f.TextBox3.Text = "Ostali rashodi" : f.CheckBox1.Checked = True
                    f.Button4.PerformClick()
-                   Dim rs = Q(KONTA_A, "select * from kontniplan where konto = '5999'")
+                   Dim rs = Query(KONTA_A, "select * from kontniplan where konto = '5999'")
                    Assert.Equal("Ostali rashodi", rs("nazivkonta").Value)
                    Assert.Equal(1, CInt(rs("partner").Value))
 
@@ -118,13 +114,13 @@ Public Class RegistriTests
                    f.Button2.PerformClick()
                    f.TextBox3.Text = "Rashodi iz ranijih godina" : f.CheckBox1.Checked = False
                    f.Button4.PerformClick()
-                   rs = Q(KONTA_A, "select * from kontniplan where konto = '5999'")
+                   rs = Query(KONTA_A, "select * from kontniplan where konto = '5999'")
                    Assert.Equal(1, rs.RecordCount)
                    Assert.Equal("Rashodi iz ranijih godina", rs("nazivkonta").Value)
                    Assert.Equal(0, CInt(rs("partner").Value))
 
                    f.Button3.PerformClick()
-                   Assert.Equal(0, Q(KONTA_A, "select * from kontniplan where konto = '5999'").RecordCount)
+                   Assert.Equal(0, Query(KONTA_A, "select * from kontniplan where konto = '5999'").RecordCount)
                    f.TextBox1.Text = ""
                    Assert.Equal(svi, f.DataGridView1.Rows.Count)
                End Sub)
@@ -149,7 +145,7 @@ Public Class RegistriTests
                    Dim s As frmSema = Forms.frmSema
                    s.Show()
                    NovaSema(s)
-                   Dim rs = Q(PUTANJA_SEME_KNIZENJA, "select * from sema order by id")
+                   Dim rs = Query(PUTANJA_SEME_KNIZENJA, "select * from sema order by id")
                    Assert.Equal(2, rs.RecordCount)
                    Assert.Equal("01 ", rs("dokument").Value)
                    Assert.Equal("Veleprodaja", rs("vrstapj").Value)
@@ -168,11 +164,11 @@ Public Class RegistriTests
 
                    s.DataGridView1.Rows(1).Cells(0).Value = "4321"
                    s.SpremiToolStripMenuItem.PerformClick()
-                   Assert.Equal(1, Q(PUTANJA_SEME_KNIZENJA, "select * from sema where konto = '4321'").RecordCount)
-                   Assert.Equal(2, Q(PUTANJA_SEME_KNIZENJA, "select * from sema").RecordCount)
+                   Assert.Equal(1, Query(PUTANJA_SEME_KNIZENJA, "select * from sema where konto = '4321'").RecordCount)
+                   Assert.Equal(2, Query(PUTANJA_SEME_KNIZENJA, "select * from sema").RecordCount)
 
                    s.IzbrisiOvuSemuToolStripMenuItem.PerformClick()
-                   Assert.Equal(0, Q(PUTANJA_SEME_KNIZENJA, "select * from sema").RecordCount)
+                   Assert.Equal(0, Query(PUTANJA_SEME_KNIZENJA, "select * from sema").RecordCount)
                End Sub)
     End Sub
 
@@ -196,7 +192,7 @@ Public Class RegistriTests
                    Assert.Equal(1, i.ComboBox1.Items.Count)
                    i.ComboBox1.SelectedIndex = 0
                    i.Button2.PerformClick()
-                   Assert.Equal(2, Q(IO.Path.Combine(druga, "seme.mdb"), "select * from sema where vrstapj = 'Veleprodaja'").RecordCount)
+                   Assert.Equal(2, Query(IO.Path.Combine(druga, "seme.mdb"), "select * from sema where vrstapj = 'Veleprodaja'").RecordCount)
 
                    db = New DAO.DBEngine().OpenDatabase(IO.Path.Combine(druga, "seme.mdb"))
                    db.Execute("update sema set konto = '1320' where konto = '1330'")
@@ -207,12 +203,12 @@ Public Class RegistriTests
                    i = Forms.frmInportseme
                    i.ComboBox1.SelectedIndex = 0
                    i.Button2.PerformClick()
-                   Assert.Equal(1, Q(PUTANJA_SEME_KNIZENJA, "select * from sema where konto = '1320'").RecordCount)
+                   Assert.Equal(1, Query(PUTANJA_SEME_KNIZENJA, "select * from sema where konto = '1320'").RecordCount)
                End Sub)
     End Sub
 
     Private Shared Function Saldo(baza As String, konto As String) As Decimal
-        Dim rs = Q(baza, "select sum(duguje) - sum(potrazuje) from dnevnik where konto = '" & konto & "'")
+        Dim rs = Query(baza, "select sum(duguje) - sum(potrazuje) from dnevnik where konto = '" & konto & "'")
         Return If(IsDBNull(rs.Fields(0).Value), 0D, CDec(rs.Fields(0).Value))
     End Function
 
@@ -237,9 +233,9 @@ Public Class RegistriTests
                               Dim z As frmZakljucnaKnjizenjaPro = Forms.frmZakljucnaKnjizenjaPro
                               Assert.Equal(New Date(CInt(Godina), 12, 31), z.DateTimePicker1.Value.Date)
                               z.Button1.PerformClick()
-                              Dim rs = Q(Knjizenja, "select * from nalozi where opisnaloga = 'Zakljucno knjizenje'")
+                              Dim rs = Query(Knjizenja, "select * from nalozi where opisnaloga = 'Zakljucno knjizenje'")
                               Assert.Equal("4", rs("brojnaloga").Value)
-                              rs = Q(Knjizenja, "select * from dnevnik where konto = '3410'")
+                              rs = Query(Knjizenja, "select * from dnevnik where konto = '3410'")
                               Assert.Equal("999", rs("tipdok").Value)
                               Assert.Equal("31.12." & Godina, rs("datumknjizenja").Value)
                               Assert.Equal(100D, CDec(rs("potrazuje").Value))
@@ -267,8 +263,8 @@ Public Class RegistriTests
                               Next
                               ' Revenue 1000 against expenses 1300.
                               Assert.Equal(300D, Saldo(Knjizenja, "3410"))
-                              Assert.Equal(1, Q(Knjizenja, "select * from nalozi where opisnaloga = 'Zakljucno knjizenje'").RecordCount)
-                              Assert.Equal(0D, CDec(Q(Knjizenja, "select sum(duguje) - sum(potrazuje) from dnevnik").Fields(0).Value))
+                              Assert.Equal(1, Query(Knjizenja, "select * from nalozi where opisnaloga = 'Zakljucno knjizenje'").RecordCount)
+                              Assert.Equal(0D, CDec(Query(Knjizenja, "select sum(duguje) - sum(potrazuje) from dnevnik").Fields(0).Value))
                           End Sub)
     End Sub
 
@@ -307,7 +303,7 @@ Public Class RegistriTests
                    Assert.Equal(NovaGodina, p.TextBox2.Text)
                    p.Button1.PerformClick()
                    Assert.True(IO.File.Exists(FIRMA_PATH & "/" & NovaGodina & "/kontniplan.mdb"))
-                   Dim rs = Q(KnjizenjaNova, "select * from nalozi where brojnaloga = '1'")
+                   Dim rs = Query(KnjizenjaNova, "select * from nalozi where brojnaloga = '1'")
                    Assert.Equal("Pocetno stanje", rs("opisnaloga").Value)
                    Assert.Equal(CDec(rs("duguje").Value), CDec(rs("potrazuje").Value))
                    Assert.Equal(1170D, Saldo(KnjizenjaNova, "2010"))
@@ -338,7 +334,7 @@ Public Class RegistriTests
                        p.Button1.PerformClick()
                    Next
 
-                   Dim rs = Q(KnjizenjaNova, "select * from dnevnik where nazivdok like 'PS Partner%' order by konto")
+                   Dim rs = Query(KnjizenjaNova, "select * from dnevnik where nazivdok like 'PS Partner%' order by konto")
                    Assert.Equal(2, rs.RecordCount)
                    Assert.Equal("2010", rs("konto").Value)
                    Assert.Equal("PS Partner: 7", rs("nazivdok").Value)
@@ -352,7 +348,7 @@ Public Class RegistriTests
                    Assert.Equal(0D, CDec(rs("duguje").Value))
                    Assert.Equal(600D, CDec(rs("potrazuje").Value))
 
-                   rs = Q(KnjizenjaNova, "select * from dnevnik where nazivdok = 'PS' order by konto")
+                   rs = Query(KnjizenjaNova, "select * from dnevnik where nazivdok = 'PS' order by konto")
                    Assert.Equal(3, rs.RecordCount)
                    Assert.Equal("2430", rs("konto").Value)
                    Assert.Equal(600D, CDec(rs("duguje").Value))
@@ -405,12 +401,12 @@ Public Class RegistriTests
                        b.PerformClick()
                    Next
                    Dim tmp = appPath & "\" & FIRMA_SIFRA & "_" & Godina & "_knjizenjaTMP.mdb"
-                   Assert.Equal(Format(1070D, "#,0"), Q(tmp, "select neto from fiabsa where gruparacuna = '2'").Fields(0).Value)
-                   Assert.Equal(Format(1170D, "#,0"), Q(tmp, "select neto from fiabsa where gruparacuna = '201'").Fields(0).Value)
-                   Assert.Equal(Format(970D, "#,0"), Q(tmp, "select tekuca from fiabsp where gruparacuna = '4'").Fields(0).Value)
-                   Assert.Equal(Format(1000D, "#,0"), Q(tmp, "select tekuca from fiabu where gruparacuna = '6'").Fields(0).Value)
-                   Assert.Equal(Format(900D, "#,0"), Q(tmp, "select tekuca from fiabu where gruparacuna = '5'").Fields(0).Value)
-                   Assert.True(Q(tmp, "select * from fiaa1").RecordCount > 0)
+                   Assert.Equal(Format(1070D, "#,0"), Query(tmp, "select neto from fiabsa where gruparacuna = '2'").Fields(0).Value)
+                   Assert.Equal(Format(1170D, "#,0"), Query(tmp, "select neto from fiabsa where gruparacuna = '201'").Fields(0).Value)
+                   Assert.Equal(Format(970D, "#,0"), Query(tmp, "select tekuca from fiabsp where gruparacuna = '4'").Fields(0).Value)
+                   Assert.Equal(Format(1000D, "#,0"), Query(tmp, "select tekuca from fiabu where gruparacuna = '6'").Fields(0).Value)
+                   Assert.Equal(Format(900D, "#,0"), Query(tmp, "select tekuca from fiabu where gruparacuna = '5'").Fields(0).Value)
+                   Assert.True(Query(tmp, "select * from fiaa1").RecordCount > 0)
                    ' Alati › Finansijski kalkulator opens the same window as the main window's child.
                    main.FinasijskiKalkulatorToolStripMenuItem.PerformClick()
                    Assert.Single(main.MdiChildren.OfType(Of frmBilansStanja)())
@@ -431,9 +427,9 @@ Public Class RegistriTests
                    Proknjizi(Knjizenja, Godina, {"1", "2010", "9", 100D, 0D}, {"1", "2010", "7", 50D, 0D}, {"1", "4320", "5", 0D, 150D})
                    Dim main = GlavniProzor()
                    main.ProvjerritiIIspravitiKontaPartneraToolStripMenuItem.PerformClick()
-                   Assert.Equal("2020", Q(Knjizenja, "select konto from dnevnik where partnersifra = '9'").Fields(0).Value)
-                   Assert.Equal("2010", Q(Knjizenja, "select konto from dnevnik where partnersifra = '7'").Fields(0).Value)
-                   Assert.Equal("4350", Q(Knjizenja, "select konto from dnevnik where partnersifra = '5'").Fields(0).Value)
+                   Assert.Equal("2020", Query(Knjizenja, "select konto from dnevnik where partnersifra = '9'").Fields(0).Value)
+                   Assert.Equal("2010", Query(Knjizenja, "select konto from dnevnik where partnersifra = '7'").Fields(0).Value)
+                   Assert.Equal("4350", Query(Knjizenja, "select konto from dnevnik where partnersifra = '5'").Fields(0).Value)
                End Sub)
     End Sub
 
@@ -445,11 +441,11 @@ Public Class RegistriTests
                    Proknjizi(Knjizenja, Godina, {"1", "2010", "9", 100D, 0D}, {"1", "6120", "", 0D, 100D})
                    Dim main = GlavniProzor()
                    main.AzuriratjPodatkeOPartnerimaUDnevnikuKnjizenjaToolStripMenuItem.PerformClick()
-                   Dim rs = Q(Knjizenja, "select * from dnevnik where partnersifra = '9'")
+                   Dim rs = Query(Knjizenja, "select * from dnevnik where partnersifra = '9'")
                    Assert.Equal("Sarajka d.o.o.", rs("partnernaziv").Value)
                    Assert.Equal("Federacija BiH", rs("partnerentitet").Value)
                    Assert.Equal("4200000000009", rs("partenrjib").Value)
-                   Assert.True(IsDBNull(Q(Knjizenja, "select partnernaziv from dnevnik where konto = '6120'").Fields(0).Value))
+                   Assert.True(IsDBNull(Query(Knjizenja, "select partnernaziv from dnevnik where konto = '6120'").Fields(0).Value))
                End Sub)
     End Sub
 
@@ -463,7 +459,7 @@ Public Class RegistriTests
                    db.Close()
                    Dim main = GlavniProzor()
                    main.Azurirati4700SaPodacimaOPartnerimaIOsnovicomPDVaToolStripMenuItem.PerformClick()
-                   Dim rs = Q(Knjizenja, "select * from dnevnik where konto = '4700'")
+                   Dim rs = Query(Knjizenja, "select * from dnevnik where konto = '4700'")
                    Assert.Equal("7", rs("partnersifra").Value)
                    Assert.Equal("Partner d.o.o.", rs("partnernaziv").Value)
                    Assert.Equal("4400000000007", rs("partenrjib").Value)
@@ -485,9 +481,9 @@ Public Class RegistriTests
                    Using z = IO.Compression.ZipFile.OpenRead(zip)
                        Assert.Contains(z.Entries, Function(x) x.FullName = "knjizenja.mdb")
                    End Using
-                   Assert.Equal(2, Q(Knjizenja, "select * from dnevnik where konto = '2010' or konto = '4320'").RecordCount)
-                   Assert.Equal(0, Q(KONTA_A, "select * from kontniplan where konto = '20102'").RecordCount)
-                   Assert.Equal(1, Q(KONTA_A, "select * from kontniplan where konto = '2010'").RecordCount)
+                   Assert.Equal(2, Query(Knjizenja, "select * from dnevnik where konto = '2010' or konto = '4320'").RecordCount)
+                   Assert.Equal(0, Query(KONTA_A, "select * from kontniplan where konto = '20102'").RecordCount)
+                   Assert.Equal(1, Query(KONTA_A, "select * from kontniplan where konto = '2010'").RecordCount)
                End Sub)
     End Sub
 
@@ -506,10 +502,10 @@ Public Class RegistriTests
                    z.TextBox1.Text = "5500" : z.TextBox2.Text = "5510"
                    z.DateTimePicker1.Value = New Date(CInt(Godina), 6, 1) : z.DateTimePicker2.Value = New Date(CInt(Godina), 6, 30)
                    z.Button2.PerformClick()
-                   Assert.Equal("5510", Q(Knjizenja, "select konto from dnevnik where brojnaloga = '1'").Fields(0).Value)
-                   Assert.Equal("5500", Q(Knjizenja, "select konto from dnevnik where brojnaloga = '2'").Fields(0).Value)
+                   Assert.Equal("5510", Query(Knjizenja, "select konto from dnevnik where brojnaloga = '1'").Fields(0).Value)
+                   Assert.Equal("5500", Query(Knjizenja, "select konto from dnevnik where brojnaloga = '2'").Fields(0).Value)
                    z.Button3.PerformClick()
-                   Assert.Equal(2, Q(Knjizenja, "select * from dnevnik where konto = '5500'").RecordCount)
+                   Assert.Equal(2, Query(Knjizenja, "select * from dnevnik where konto = '5500'").RecordCount)
                End Sub)
     End Sub
 
@@ -520,8 +516,8 @@ Public Class RegistriTests
                    Proknjizi(Knjizenja, Godina, {"1", "5500", "", 10.3333D, 0D}, {"1", "2430", "", 0D, 10.3333D})
                    Dim main = GlavniProzor()
                    main.SravniStanjeDnevnikaNaDvijeDecimaleToolStripMenuItem.PerformClick()
-                   Assert.Equal(10.33D, CDec(Q(Knjizenja, "select duguje from dnevnik where konto = '5500'").Fields(0).Value))
-                   Assert.Equal(10.33D, CDec(Q(Knjizenja, "select potrazuje from dnevnik where konto = '2430'").Fields(0).Value))
+                   Assert.Equal(10.33D, CDec(Query(Knjizenja, "select duguje from dnevnik where konto = '5500'").Fields(0).Value))
+                   Assert.Equal(10.33D, CDec(Query(Knjizenja, "select potrazuje from dnevnik where konto = '2430'").Fields(0).Value))
                End Sub)
     End Sub
 
@@ -537,11 +533,11 @@ Public Class RegistriTests
                    db.Close()
                    Dim main = GlavniProzor()
                    main.PopraviSifrePartenaraToolStripMenuItem.PerformClick()
-                   Assert.Equal("1", Q(PARTNERI_A, "select sifra from partneri where jib = '0000000000005'").Fields(0).Value)
-                   Assert.Equal("2", Q(PARTNERI_A, "select sifra from partneri where jib = '4200000000009'").Fields(0).Value)
-                   Assert.Equal("3", Q(PARTNERI_A, "select sifra from partneri where jib = '4400000000007'").Fields(0).Value)
-                   Assert.Equal("3", Q(Knjizenja, "select partnersifra from dnevnik where konto = '2010'").Fields(0).Value)
-                   Assert.Equal("2", Q(Knjizenja, "select partnersifra from dnevnik where konto = '2020'").Fields(0).Value)
+                   Assert.Equal("1", Query(PARTNERI_A, "select sifra from partneri where jib = '0000000000005'").Fields(0).Value)
+                   Assert.Equal("2", Query(PARTNERI_A, "select sifra from partneri where jib = '4200000000009'").Fields(0).Value)
+                   Assert.Equal("3", Query(PARTNERI_A, "select sifra from partneri where jib = '4400000000007'").Fields(0).Value)
+                   Assert.Equal("3", Query(Knjizenja, "select partnersifra from dnevnik where konto = '2010'").Fields(0).Value)
+                   Assert.Equal("2", Query(Knjizenja, "select partnersifra from dnevnik where konto = '2020'").Fields(0).Value)
                End Sub)
     End Sub
 
@@ -566,7 +562,7 @@ Public Class RegistriTests
                                        Assert.Equal("Vrati", b.Button1.Text)
                                        b.TextBox5.Text = zip
                                        b.Button1.PerformClick()
-                                       Assert.Equal(1, Q(KONTA_A, "select * from kontniplan where konto = '2010'").RecordCount)
+                                       Assert.Equal(1, Query(KONTA_A, "select * from kontniplan where konto = '2010'").RecordCount)
                                    End Sub)
     End Sub
 

@@ -126,4 +126,29 @@ Public Module TestData
         main.Show()
         Return main
     End Function
+
+    ' The rows of a query, each row's fields joined with sep (amounts with two decimals, null as "").
+    Public Function Rows(db As DAO.Database, sql As String, Optional sep As String = "|") As List(Of String)
+        Dim l As New List(Of String)
+        Dim rs = db.OpenRecordset(sql)
+        While Not rs.EOF
+            Dim f As New List(Of String)
+            For i = 0 To rs.Fields.Count - 1
+                Dim v = rs.Fields(i).Value
+                f.Add(If(TypeOf v Is Decimal OrElse TypeOf v Is Double, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v & ""))
+            Next
+            l.Add(String.Join(sep, f))
+            rs.MoveNext()
+        End While
+        db.Close()
+        Return l
+    End Function
+
+    Public Function Rows(path As String, sql As String) As List(Of String)
+        Return Rows(New DAO.DBEngine().OpenDatabase(path), sql)
+    End Function
+
+    Public Function Query(file As String, sql As String) As DAO.Recordset
+        Return New DAO.DBEngine().OpenDatabase(file).OpenRecordset(sql)
+    End Function
 End Module
