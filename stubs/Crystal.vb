@@ -160,12 +160,6 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
             End Get
         End Property
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _lista.Count
-            End Get
-        End Property
-
         Friend Sub Add(ByVal o As ReportObject)
             _lista.Add(o)
         End Sub
@@ -217,12 +211,6 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
         Default Public ReadOnly Property Item(ByVal index As Integer) As Table
             Get
                 Return _lista(index)
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _lista.Count
             End Get
         End Property
 
@@ -450,9 +438,6 @@ Namespace Global.CrystalDecisions.Shared
 
     Public Class ConnectionInfo
         Public Property ServerName As String = ""
-        Public Property DatabaseName As String = ""
-        Public Property UserID As String = ""
-        Public Property Password As String = ""
     End Class
 
     Public Class TableLogOnInfo

@@ -492,12 +492,6 @@ Namespace Global.DAO
             End Get
         End Property
 
-        Public ReadOnly Property BOF As Boolean
-            Get
-                Return rows.Count = 0 OrElse pos < 0
-            End Get
-        End Property
-
         Public ReadOnly Property RecordCount As Integer
             Get
                 Return rows.Count
