@@ -4,12 +4,6 @@
 ''' carried forward and the settings; then the rules they rest on.
 ''' </summary>
 Public Class BlagajnaTests
-    Private Shared ReadOnly Property Forms As Object
-        Get
-            Return Global.quaviria.My.MyProject.Forms
-        End Get
-    End Property
-
     Private Shared Function Tmp() As String
         Return appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb"
     End Function

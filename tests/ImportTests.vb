@@ -3,12 +3,6 @@
 ''' unit's databases by FTP, the old program's data, the company's web application.
 ''' </summary>
 Public Class ImportTests
-    Private Shared ReadOnly Property Forms As Object
-        Get
-            Return Global.quaviria.My.MyProject.Forms
-        End Get
-    End Property
-
     ' The test company, its unit chosen in the main window, which is shown without its start (Load)
     ' so that the posting form opens in it; the year's work file as the main window makes it.
     Private Shared Function Company() As String

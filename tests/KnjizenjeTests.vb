@@ -3,12 +3,6 @@
 ''' the test company (TestData), then the rules the posting rests on.
 ''' </summary>
 Public Class KnjizenjeTests
-    Private Shared ReadOnly Property Forms As Object
-        Get
-            Return Global.quaviria.My.MyProject.Forms
-        End Get
-    End Property
-
     ' The test company with the year's work file as the main window makes it, and the main window shown
     ' without its start (Load), so that the posting form opens in it.
     Private Shared Sub Firma()

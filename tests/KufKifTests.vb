@@ -3,12 +3,6 @@
 ''' the ePDV records, and the VAT refunds to foreign citizens (frmPovratPDV), on posted vouchers.
 ''' </summary>
 Public Class KufKifTests
-    Private Shared ReadOnly Property Forms As Object
-        Get
-            Return Global.quaviria.My.MyProject.Forms
-        End Get
-    End Property
-
     ' "MM-yy" of a month of the business year, as the books' month list holds it.
     Private Shared Function Mj(m As Integer) As String
         Return Format(m, "00") & "-" & Right(Godina, 2)

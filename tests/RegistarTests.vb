@@ -4,12 +4,6 @@
 ''' program users.
 ''' </summary>
 Public Class RegistarTests
-    Private Shared ReadOnly Property Forms As Object
-        Get
-            Return Global.quaviria.My.MyProject.Forms
-        End Get
-    End Property
-
     Private Shared Sub Execute(path As String, sql As String)
         Dim db = New DAO.DBEngine().OpenDatabase(path)
         db.Execute(sql)

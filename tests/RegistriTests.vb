@@ -6,12 +6,6 @@
 ''' </summary>
 Public Class RegistriTests
     ' The program's default form instances (frmFirme, frmMain …), as its own code reaches them.
-    Private Shared ReadOnly Property Forms As Object
-        Get
-            Return Global.quaviria.My.MyProject.Forms
-        End Get
-    End Property
-
     Private Shared ReadOnly Property Knjizenja As String
         Get
             Return FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb"

@@ -4,12 +4,6 @@
 ''' </summary>
 Public Class StartTests
     ' The program's default form instances, which are kept per thread: read on the UI thread.
-    Private Shared ReadOnly Property Forms As Object
-        Get
-            Return Global.quaviria.My.MyProject.Forms
-        End Get
-    End Property
-
     Private Shared Function NewFolder() As String
         Dim f = IO.Path.Combine(IO.Path.GetTempPath(), "quaviria-start-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(f)

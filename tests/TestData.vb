@@ -11,6 +11,13 @@ Public Module TestData
     Public Const PjNaziv As String = "Prodavnica 1"
     Public ReadOnly Godina As String = Format(Now, "yyyy")
 
+    ' The program's default form instances (My.Forms), reached late-bound.
+    Public ReadOnly Property Forms As Object
+        Get
+            Return Global.quaviria.My.MyProject.Forms
+        End Get
+    End Property
+
     ' Where the build lays the program's shipped files next to the tests.
     Private ReadOnly Shipped As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
 
