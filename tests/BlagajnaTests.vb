@@ -17,14 +17,6 @@ Public Class BlagajnaTests
         Return Rows(db, "select konto, duguje, potrazuje from " & table & " " & where & " order by id")
     End Function
 
-    ' Lets the form's timers (grid refresh, totals) run.
-    Private Shared Sub Pump()
-        For i = 1 To 8
-            Application.DoEvents()
-            Threading.Thread.Sleep(60)
-        Next
-    End Sub
-
     ' A company at the start (its tables made as the start makes them), with the cash book's
     ' settings (blagajna.ini), a receipt type and two payment types (a deposit to the bank, a
     ' supplier payment), a supplier from the Federation, and the cash book opened from Dokumenti ›

@@ -364,10 +364,7 @@ Public Class ImportTests
                        db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, datumdokumenta, datumprijema, nazivdok, brojdok, konto, duguje, potrazuje, saldo, url) values ('U PRIPREMI', '" & PjJib & "', '15.03." & Godina & "', '15.03." & Godina & "', '15.03." & Godina & "', 'UFR', '5', '1330', 117, 0, 117, 0)")
                        db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, datumdokumenta, datumprijema, nazivdok, brojdok, konto, duguje, potrazuje, saldo, url) values ('U PRIPREMI', '" & PjJib & "', '15.03." & Godina & "', '15.03." & Godina & "', '15.03." & Godina & "', 'UFR', '5', '4320', 0, 117, -117, 0)")
                        k.Timer1.Enabled = True
-                       Dim t = Now.AddMilliseconds(800)
-                       While Now < t
-                           Application.DoEvents()
-                       End While
+                       Pump()
                        k.TextBox6.Text = "Ulazne fakture"
                        k.Button3_Click(Nothing, Nothing)
                        Assert.Equal({"stavke " & Godina & "/1", "stavke " & Godina & "/2"}, WebRecords(site))

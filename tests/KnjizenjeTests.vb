@@ -46,14 +46,6 @@ Public Class KnjizenjeTests
         db.Close()
     End Sub
 
-    Private Shared Sub Pumpa(Optional ms As Integer = 800)
-        Dim t = Now.AddMilliseconds(ms)
-        While Now < t
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
-
     ' A new voucher from the main window, the form then showing the lines put into its work file.
     Private Shared Function NoviNalog(ParamArray l()() As Object) As frmKnjizenje
         Dim main As frmMain = Forms.frmMain
@@ -63,7 +55,7 @@ Public Class KnjizenjeTests
             Linije(Tmp(), "U PRIPREMI", l)
             k.Timer1.Enabled = True
         End If
-        Pumpa()
+        Pump()
         Return k
     End Function
 
@@ -136,7 +128,7 @@ Public Class KnjizenjeTests
                    k.TextBox6.Text = "Ulazne fakture"
                    Odgovor(True)
                    k.Button3_Click(Nothing, Nothing)
-                   Pumpa()
+                   Pump()
                    Assert.Equal({"2 1330 100.00 0.00", "2 2700 17.00 0.00", "2 4320 0.00 117.00"}, Redovi(Knj(), "select brojnaloga, konto, duguje, potrazuje from dnevnik order by id"))
                    Assert.Equal({"2 Ulazne fakture 117.00 117.00 0.00"}, Redovi(Knj(), "select brojnaloga, opisnaloga, duguje, potrazuje, saldo from nalozi"))
                    Assert.Contains(Ui.Seen, Function(s) s.Contains("MessageBox"))
@@ -151,7 +143,7 @@ Public Class KnjizenjeTests
                    Linije(Tmp(), "U PRIPREMI", {"1330", 100D, 0D}, {"4320", 0D, 100D})
                    Dim main As frmMain = Forms.frmMain
                    main.ToolStripButton1_Click(Nothing, Nothing)
-                   Pumpa()
+                   Pump()
                    Dim k As frmKnjizenje = Forms.frmKnjizenje
                    Assert.Equal(2, k.DataGridView2.Rows.Count)
                    Assert.Equal("100,00", k.Label18.Text)
@@ -170,7 +162,7 @@ Public Class KnjizenjeTests
                    Dim o As frmOtvaranjeNaloga = Forms.frmOtvaranjeNaloga
                    Assert.Equal("Ulaz robe", o.DataGridView1.Rows(0).Cells(1).Value)
                    o.Button1.PerformClick()
-                   Pumpa()
+                   Pump()
                    k = Forms.frmKnjizenje
                    Assert.Equal("NALOG JE ZAKLJUČEN", k.LabelStatus.Text)
                    Assert.Equal("2", k.Label3.Text)
@@ -202,7 +194,7 @@ Public Class KnjizenjeTests
                    Napusti(k.TextBox1)
                    Assert.Equal("117,00", k.TextBox3.Text)
                    k.Button4.PerformClick()
-                   Pumpa()
+                   Pump()
                    Assert.Equal({"01 F-15 1330 100.00 0.00 100", "01 F-15 2700 17.00 0.00 100", "01 F-15 4320 0.00 117.00 100"},
                                 Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje, partnersifra from dnevnik order by id"))
                    Assert.Equal(3, k.DataGridView2.Rows.Count)
@@ -230,7 +222,7 @@ Public Class KnjizenjeTests
                    k.DataGridView4.Rows.Add("1330", "100", "0", "0", "0", "0", "0", "0", "UFR", "F-20", "Roba")
                    k.DataGridView4.Rows.Add("4320", "0", "100", "0", "0", "0", "100", "01", "UFR", "F-20", "Dobavljaci")
                    k.Button17.PerformClick()
-                   Pumpa()
+                   Pump()
                    Assert.Equal({"01 F-20 1330 100.00 0.00 0", "01 F-20 4320 0.00 100.00 Dobavljac d.o.o."},
                                 Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje, partnernaziv from dnevnik order by id"))
                End Sub)
@@ -246,7 +238,7 @@ Public Class KnjizenjeTests
                    r.Cells(5).Value = "01" : r.Cells(6).Value = "F-30" : r.Cells(18).Value = "1330" : r.Cells(19).Value = 100D
                    Odgovor(False)
                    k.ToolStripButton7.PerformClick()
-                   Pumpa()
+                   Pump()
                    Assert.Contains(Ui.Seen, Function(x) x.Contains("privremeno spremljen"))
                    Assert.Equal({"U PRIPREMI 01 F-30 1330 100.00 0.00"}, Redovi(Tmp(), "select brojnaloga, tipdok, brojdok, konto, duguje, potrazuje from dnevnik"))
                End Sub)
@@ -263,7 +255,7 @@ Public Class KnjizenjeTests
                    Assert.Equal("1330", p.Label23.Text)
                    p.TextBox4.Text = "120"
                    p.Button17.PerformClick()
-                   Pumpa()
+                   Pump()
                    Assert.Equal({"4320 0.00 100.00", "1330 120.00 0.00"}, Redovi(Tmp(), "select konto, duguje, potrazuje from dnevnik order by id"))
                    Assert.Equal("120,00", k.Label18.Text)
                End Sub)
@@ -292,7 +284,7 @@ Public Class KnjizenjeTests
                    k.DataGridView2.Rows(1).Selected = True
                    k.ToolStripButton21.Visible = True
                    k.ToolStripButton21.PerformClick()
-                   Pumpa()
+                   Pump()
                    Assert.Equal({"1330", "4320"}, Redovi(Tmp(), "select konto from dnevnik order by id"))
                    Assert.Equal(2, k.DataGridView2.Rows.Count)
                End Sub)
@@ -304,7 +296,7 @@ Public Class KnjizenjeTests
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
                    k.ToolStripButton6.PerformClick()
-                   Pumpa()
+                   Pump()
                    Assert.Contains(Ui.Seen, Function(x) x.Contains("nije spremljen"))
                    Assert.Empty(Redovi(Tmp(), "select konto from dnevnik"))
                    Assert.Equal(0, k.DataGridView2.Rows.Count)
@@ -318,7 +310,7 @@ Public Class KnjizenjeTests
                    Linije(Knj(), "2", {"1330", 100D, 0D}, {"4320", 0D, 100D})
                    Zaglavlje("2", "Ulaz robe", 100D)
                    OtvoriNalog("2")
-                   Pumpa()
+                   Pump()
                    Dim k As frmKnjizenje = Forms.frmKnjizenje
                    Assert.True(k.ToolStripButton18.Available) ' shown on the toolbar, even while a narrow window puts it in the overflow
                    ' The input box gets the new number, and is accepted once it shows it.
@@ -327,7 +319,7 @@ Public Class KnjizenjeTests
                                      If box.Text = "7" Then f.DialogResult = DialogResult.OK Else box.Text = "7"
                                  End Sub
                    k.ToolStripButton18.PerformClick()
-                   Pumpa()
+                   Pump()
                    Assert.Equal({"7", "7"}, Redovi(Knj(), "select brojnaloga from dnevnik"))
                    Assert.Equal({"7 Ulaz robe"}, Redovi(Knj(), "select brojnaloga, opisnaloga from nalozi"))
                    Assert.Equal("7", CType(Forms.frmKnjizenje, frmKnjizenje).Label3.Text)
@@ -398,14 +390,14 @@ Public Class KnjizenjeTests
                    f.Button1.PerformClick()
                    Assert.Equal(1, k.DataGridView2.CurrentCell.RowIndex)
                    f.Button3.PerformClick()
-                   Pumpa()
+                   Pump()
                    Assert.Equal({"1330", "4330"}, Redovi(Tmp(), "select konto from dnevnik order by id"))
                    k.ToolStripButton17.PerformClick()
                    Dim r As frmReplaceStavke = Forms.frmReplaceStavke
                    r.ComboBox1.SelectedIndex = r.ComboBox1.Items.IndexOf("KONTO")
                    r.ComboBox2.Text = "1330" : r.TextBox1.Text = "1339"
                    r.Button1.PerformClick()
-                   Pumpa()
+                   Pump()
                    Assert.Equal({"1339 Ukalkulisana razlika u cijeni robe", "4330 "}, Redovi(Tmp(), "select konto, nazivkonta from dnevnik order by id"))
                End Sub)
     End Sub
@@ -438,7 +430,7 @@ Public Class KnjizenjeTests
                    p.ComboBox1.SelectedIndex = 3
                    Assert.Equal("17,00", p.TextBox3.Text)
                    p.Button1.PerformClick()
-                   Pumpa()
+                   Pump()
                    Assert.Equal({"109 2700 0.00 17.00", "109 4700 34.00 0.00", "109 4790 0.00 17.00"}, Redovi(Tmp(), "select tipdok, konto, duguje, potrazuje from dnevnik order by id"))
                End Sub)
     End Sub
@@ -483,15 +475,15 @@ Public Class KnjizenjeTests
                    Zaglavlje("5", "Raniji nalog", 10D)
                    k.TextBox6.Text = "Ulaz"
                    k.Button3_Click(Nothing, Nothing)
-                   Pumpa()
+                   Pump()
                    Assert.Equal({"6", "6"}, Redovi(Knj(), "select brojnaloga from dnevnik"))
 
                    OtvoriNalog("6")
-                   Pumpa()
+                   Pump()
                    k = Forms.frmKnjizenje
                    Assert.Equal("6", k.Label3.Text)
                    k.Button3_Click(Nothing, Nothing)
-                   Pumpa()
+                   Pump()
                    Assert.Equal({"6", "6"}, Redovi(Knj(), "select brojnaloga from dnevnik"))
                    Assert.Equal({"5", "6"}, Redovi(Knj(), "select brojnaloga from nalozi order by brojnaloga"))
                End Sub)
@@ -546,7 +538,7 @@ Public Class KnjizenjeTests
                    Assert.Equal(0, UREDJIVANJE_PART)
                    d.TextBox4.Text = "Kupac d.o.o." : d.TextBox7.Text = "Bijeljina"
                    d.Button6.PerformClick()
-                   Pumpa()
+                   Pump()
                    Assert.Contains("Kupac d.o.o. Bijeljina", Redovi(New DAO.DBEngine().OpenDatabase(PARTNERI_A), "select naziv, mjesto from partneri"))
                    k.DataGridView4.CurrentCell = k.DataGridView4.Rows(0).Cells(0)
                    k.TextBox15.Text = "100"
@@ -556,7 +548,7 @@ Public Class KnjizenjeTests
                    Assert.Equal("100", d.TextBox3.Text)
                    d.TextBox4.Text = "Dobavljac novi"
                    d.Button6.PerformClick()
-                   Pumpa()
+                   Pump()
                    Assert.Contains("100 Dobavljac novi", Redovi(New DAO.DBEngine().OpenDatabase(PARTNERI_A), "select sifra, naziv from partneri"))
                End Sub)
     End Sub

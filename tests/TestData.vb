@@ -126,6 +126,15 @@ Public Module TestData
         End Try
     End Sub
 
+    ' Lets the forms' timers (grid refresh, totals) run for a while.
+    Public Sub Pump(Optional ms As Integer = 800)
+        Dim t = Now.AddMilliseconds(ms)
+        While Now < t
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
     ''' <summary>The main window shown without its start (Load), so that the program's windows open in it.</summary>
     Public Function MainWindow() As frmMain
         Dim main As frmMain = Global.quaviria.My.MyProject.Forms.frmMain
