@@ -295,7 +295,7 @@ Public Class frmDokumentiBL
 
         DataGridView1.Focus()
         If DataGridView1.Rows.Count > 0 Then
-            ComboBox1.SelectedIndex = DataGridView1.CurrentRow.Cells(5).Value
+            ComboBox1.SelectedIndex = DataGridView1.Rows(0).Cells(5).Value
         Else
             ComboBox1.SelectedIndex = 0
         End If

@@ -21,7 +21,7 @@ Public Class BlagajnaTests
     ' settings (blagajna.ini), a receipt type and two payment types (a deposit to the bank, a
     ' supplier payment), a supplier from the Federation, and the cash book opened from Dokumenti ›
     ' Dnevnik blagajne in the main window.
-    Private Shared Function CashBook() As frmDnevnikBlagajne
+    Private Shared Function CashBook(Optional tipovi As Boolean = True) As frmDnevnikBlagajne
         NewData()
         KreirajTabele(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
         AzurirajBaze(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
@@ -35,9 +35,11 @@ Public Class BlagajnaTests
         ini.PutINISetting("BLAGAJNA", "BLAGAJNA_PDV", "0")
         ini.PutINISetting("BLAGAJNA", "BLAGAJNA_DONOS_DA", "0")
         Dim db = New DAO.DBEngine().OpenDatabase(PUTANJA_SEME_KNIZENJA)
-        db.Execute("insert into dokumentiblagajne (tip, opis, grupa, kontod, kontop, artikl) values ('001', 'Uplatnica', 0, '2430', '', 1)")
-        db.Execute("insert into dokumentiblagajne (tip, opis, grupa, kontod, kontop, artikl) values ('101', 'Polog pazara', 1, '', '2430', 0)")
-        db.Execute("insert into dokumentiblagajne (tip, opis, grupa, kontod, kontop, artikl) values ('102', 'Isplata dobavljacu', 1, '', '2430', 0)")
+        If tipovi Then
+            db.Execute("insert into dokumentiblagajne (tip, opis, grupa, kontod, kontop, artikl) values ('001', 'Uplatnica', 0, '2430', '', 1)")
+            db.Execute("insert into dokumentiblagajne (tip, opis, grupa, kontod, kontop, artikl) values ('101', 'Polog pazara', 1, '', '2430', 0)")
+            db.Execute("insert into dokumentiblagajne (tip, opis, grupa, kontod, kontop, artikl) values ('102', 'Isplata dobavljacu', 1, '', '2430', 0)")
+        End If
         db.Close()
         db = New DAO.DBEngine().OpenDatabase(PARTNERI_A)
         db.Execute("insert into partneri (sifra, naziv, mjesto, entitet, tippartnera, jib, pdv) values ('77', 'Dobavljac FB', 'Sarajevo', 'Federacija BIH', '0 - Registrovani PDV obveznik', '4200000000007', '200000000007')")
@@ -295,6 +297,49 @@ Public Class BlagajnaTests
                                 Rows(PUTANJA_SEME_KNIZENJA, "select tip, opis, grupa from dokumentiblagajne order by id"))
                    Assert.Equal({"2439", "9"}, {KONTOBL_KARTICE, BLAGAJNA_SIFRA})
                    Assert.Equal(0, BLAGAJNA_BROJ)
+               End Sub)
+    End Sub
+
+    ' Types into a cell and leaves it, as the user does.
+    Private Shared Sub Typed(g As DataGridView, row As Integer, col As Integer, text As String)
+        g.CurrentCell = g.Rows(row).Cells(col)
+        g.BeginEdit(True)
+        g.EditingControl.Text = text
+        g.EndEdit()
+    End Sub
+
+    <Fact>
+    Public Sub NewCompanyGetsItsFirstDocumentTypes()
+        Ui.Run(Sub()
+                   Dim f = CashBook(tipovi:=False)
+                   f.ToolStripButton11.PerformClick()
+                   Pump()
+                   Dim s As frmDokumentiBL = Forms.frmDokumentiBL
+                   For Each t In {"Uplatnica|2430|1", "Pazar karticom|2433|3"}
+                       Dim r = s.DataGridView1.NewRowIndex
+                       Typed(s.DataGridView1, r, 1, t.Split("|"c)(0))
+                       Typed(s.DataGridView1, r, 3, t.Split("|"c)(1))
+                       s.ComboBox1.SelectedIndex = CInt(t.Split("|"c)(2))
+                   Next
+                   s.DataGridView1.CurrentCell = s.DataGridView1.Rows(s.DataGridView1.NewRowIndex).Cells(1)
+                   s.TabControl1.SelectedIndex = 1
+                   Pump()
+                   For Each t In {"Polog pazara|8", "Isplata dobavljacu|1"}
+                       Dim r = s.DataGridView2.NewRowIndex
+                       Typed(s.DataGridView2, r, 1, t.Split("|"c)(0))
+                       Typed(s.DataGridView2, r, 4, "2430")
+                       s.ComboBox1.SelectedIndex = CInt(t.Split("|"c)(1))
+                   Next
+                   s.DataGridView2.CurrentCell = s.DataGridView2.Rows(s.DataGridView2.NewRowIndex).Cells(1)
+                   s.Button1.PerformClick()
+                   s.Close()
+                   Assert.Equal({"001|Uplatnica|0|2430||1", "002|Pazar karticom|0|2433||3", "101|Polog pazara|1||2430|8", "102|Isplata dobavljacu|1||2430|1"},
+                                Rows(PUTANJA_SEME_KNIZENJA, "select tip, opis, grupa, kontod, kontop, artikl from dokumentiblagajne order by id"))
+                   f.ToolStripButton11.PerformClick()
+                   Pump()
+                   s = Forms.frmDokumentiBL
+                   Assert.Equal({"Uplatnica", "Pazar karticom", Nothing}, s.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
+                   Assert.Equal({"Polog pazara", "Isplata dobavljacu", Nothing}, s.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
                End Sub)
     End Sub
 
