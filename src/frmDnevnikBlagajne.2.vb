@@ -226,9 +226,10 @@ Partial Public Class frmDnevnikBlagajne
 
     Private Sub DataGridView1_DataBindingComplete(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles DataGridView1.DataBindingComplete
         On Error Resume Next
-        ' CurrentRow is Nothing on an empty grid, and the error is ignored so the date stays
-        ' unchanged. A different date raises ValueChanged and reloads the grid.
-        DateTimePicker1.Value = CDate(DataGridView1.CurrentRow.Cells(2).Value)
+        ' An empty grid has no first row, and the error is ignored so the date stays
+        ' unchanged. A different date raises ValueChanged and reloads the grid, once this binding
+        ' is done: under Mono a grid bound again inside this event stays empty.
+        BeginInvoke(New Action(Of Date)(Sub(d) DateTimePicker1.Value = d), CDate(DataGridView1.Rows(0).Cells(2).Value))
     End Sub
 
     Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click

@@ -130,6 +130,7 @@ Public Class BlagajnaTests
     Public Sub NewDayIsStartedAndTheSavedDayOpened()
         Ui.Run(Sub()
                    Dim f = CashBook()
+                   f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 10)
                    TypicalDay(f)
                    f.ToolStripButton7.PerformClick()
                    Ui.Seen.Clear()
@@ -137,12 +138,17 @@ Public Class BlagajnaTests
                    Pump()
                    Assert.DoesNotContain(Ui.Seen, Function(m) m.Contains("nije spremljen"))
                    Assert.Equal(0, f.DataGridView1.Rows.Count)
+                   f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 11)
                    f.ToolStripButton9.PerformClick()
                    Dim o As frmOpenDB = Forms.frmOpenDB
-                   Assert.Equal({Dan(f) & "|117,00|40,00|77,00"}, o.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.FormattedValue))))
+                   Assert.Equal({"10.03." & Godina & "|117,00|40,00|77,00"}, o.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.FormattedValue))))
                    o.Button1.PerformClick()
                    Pump()
                    Assert.Equal({"Pazar", "Roba"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(6).Value))
+                   ' The day opened shows its own date, and saving it again keeps one copy.
+                   Assert.Equal("10.03." & Godina, Dan(f))
+                   f.ToolStripButton7.PerformClick()
+                   Assert.Equal({"10.03." & Godina & "|Pazar", "10.03." & Godina & "|Roba"}, Rows(Knj, "select datum, opis from dnevnikblagajne order by id"))
                End Sub)
     End Sub
 
