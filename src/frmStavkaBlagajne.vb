@@ -21,9 +21,12 @@ Public Class frmStavkaBlagajne
         Ucitavanje = True
         DateTimePicker1.Value = frmDnevnikBlagajne.DateTimePicker1.Value
         ' Rows: cash, card, transfer. Columns: total, of it products, of it services, and their PDV.
-        DataGridView1.Rows.Add("Gotovina", 0, 0, 0, 0, 0, 0)
-        DataGridView1.Rows.Add("Kartica", 0, 0, 0, 0, 0, 0)
-        DataGridView1.Rows.Add("Virman", 0, 0, 0, 0, 0, 0)
+        ' The zeros are text, as an edited entry's amounts below: Mono parses what is typed over a
+        ' cell as the type of its value.
+        Dim nula As String = Format(0, "0.00")
+        DataGridView1.Rows.Add("Gotovina", nula, nula, nula, nula, nula, nula)
+        DataGridView1.Rows.Add("Kartica", nula, nula, nula, nula, nula, nula)
+        DataGridView1.Rows.Add("Virman", nula, nula, nula, nula, nula, nula)
 
         Dim dbe As New DAO.DBEngine
         Dim db As DAO.Database = dbe.OpenDatabase(PUTANJA_SEME_KNIZENJA)

@@ -61,9 +61,9 @@ Public Class BlagajnaTests
         s.TextBox2.Text = opis
         s.TextBox4.Text = partner
         s.TextBox4.Focus() : s.TextBox2.Focus()
-        s.DataGridView1.Rows(0).Cells(1).Value = Format(gotovina, "0.00")
-        s.DataGridView1.Rows(0).Cells(4).Value = Format(pdv, "0.00")
-        s.DataGridView1.Rows(1).Cells(1).Value = Format(kartica, "0.00")
+        Typed(s.DataGridView1, 0, 1, Format(gotovina, "0.00"))
+        Typed(s.DataGridView1, 0, 4, Format(pdv, "0.00"))
+        Typed(s.DataGridView1, 1, 1, Format(kartica, "0.00"))
         s.Button1.PerformClick()
         Pump()
     End Sub
@@ -88,14 +88,14 @@ Public Class BlagajnaTests
     Public Sub EntryIsEnteredAndEdited()
         Ui.Run(Sub()
                    Dim f = CashBook()
-                   Entry(f.ToolStripButton1, "001", "Pazar", 100)
+                   Entry(f.ToolStripButton1, "001", "Pazar", 234.5)
                    Entry(f.ToolStripButton1, "102", "Gorivo", 30, "77")
                    f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(3)
                    Entry(f.ToolStripButton2, "102", "Gorivo i ulje", 35, "77")
-                   Assert.Equal({"1|1||Pazar|100.00|0.00|001|Uplatnica||2430|", "2||1|Gorivo i ulje|0.00|35.00|102|Isplata dobavljacu|Dobavljac FB||2430"},
+                   Assert.Equal({"1|1||Pazar|234.50|0.00|001|Uplatnica||2430|", "2||1|Gorivo i ulje|0.00|35.00|102|Isplata dobavljacu|Dobavljac FB||2430"},
                                 Rows(Tmp, "select rbr, tem1, tem2, opis, ulaz, izlaz, tipdok, opisd, partnernaziv, kontod, kontop from dnevnikblagajne order by id"))
                    Assert.Equal(2, f.DataGridView1.Rows.Count)
-                   Assert.Equal(65D, CDec(f.Label6.Text))
+                   Assert.Equal(199.5D, CDec(f.Label6.Text))
                End Sub)
     End Sub
 
@@ -408,8 +408,8 @@ Public Class BlagajnaTests
                    f.ToolStripButton1.PerformClick()
                    r = Forms.frmStavkaBlagajne
                    r.TextBox2.Text = "Pazar"
-                   r.DataGridView1.Rows(1).Cells(1).Value = "3,00"
-                   r.DataGridView1.Rows(2).Cells(1).Value = "4,00"
+                   Typed(r.DataGridView1, 1, 1, "3,00")
+                   Typed(r.DataGridView1, 2, 1, "4,00")
                    r.Button1.PerformClick()
                    Pump()
                    f.TabControl1.SelectedIndex = 1
