@@ -342,7 +342,7 @@ Partial Module ModQUAVIRIA
             ' Sorting on val(tem1) rather than the text keeps "10" above "9". Only the first
             ' character of TipD is compared, so document types sharing a first letter share one
             ' number sequence.
-            rs = db.OpenRecordset("select tem1 from dnevnikblagajne where vrsta = " & BLAGAJNAD & " and left(tipdok,1) = '" & Replace(Left(TipD, 1), "'", "''") & "' order by val(tem1) desc")
+            rs = db.OpenRecordset("select tem1 from dnevnikblagajne where TIPDOK <> '000' AND vrsta = " & BLAGAJNAD & " and left(tipdok,1) = '" & Replace(Left(TipD, 1), "'", "''") & "' order by val(tem1) desc")
 
             If rs.RecordCount > 0 Then
                 ' Str puts a leading space before a positive number, so LTrim is needed. Example:

@@ -364,9 +364,10 @@ Public Class BlagajnaTests
                    Entry(f.ToolStripButton1, "001", "Pazar", 100)
                    Entry(f.ToolStripButton1, "102", "Roba", 30, "77")
                    NextDay(f, New Date(CInt(Godina), 3, 2))
-                   ' The first entry of an empty day brings the balance of the last saved day.
+                   ' The first entry of an empty day brings the balance of the last saved day; the
+                   ' receipt continues the year's numbers.
                    Entry(f.ToolStripButton1, "001", "Pazar", 50)
-                   Assert.Equal({"1|Donos|70.00|000", "2|Pazar|50.00|001"}, Rows(Tmp, "select rbr, opis, ulaz, tipdok from dnevnikblagajne order by id"))
+                   Assert.Equal({"1|Donos|70.00|000|", "2|Pazar|50.00|001|2"}, Rows(Tmp, "select rbr, opis, ulaz, tipdok, tem1 from dnevnikblagajne order by id"))
                    Assert.Equal(120D, CDec(f.Label6.Text))
                    ' Its voucher is still a proposal; without the cash desk as partner a deposit to the
                    ' bank also books the supplier, the voucher is out of balance and is not posted.
