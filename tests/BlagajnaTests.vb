@@ -20,7 +20,8 @@ Public Class BlagajnaTests
     ' A company at the start (its tables made as the start makes them), with the cash book's
     ' settings (blagajna.ini), a receipt type and two payment types (a deposit to the bank, a
     ' supplier payment), a supplier from the Federation, and the cash book opened from Dokumenti ›
-    ' Dnevnik blagajne in the main window.
+    ' Dnevnik blagajne in the main window. Without tipovi the document types stay as a new company's:
+    ' none.
     Private Shared Function CashBook(Optional tipovi As Boolean = True) As frmDnevnikBlagajne
         NewData()
         KreirajTabele(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
@@ -314,6 +315,7 @@ Public Class BlagajnaTests
         g.EndEdit()
     End Sub
 
+    ' A new company's settings window: its grids hold only the new row; the types are typed in.
     <Fact>
     Public Sub NewCompanyGetsItsFirstDocumentTypes()
         Ui.Run(Sub()
