@@ -306,9 +306,11 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
                 celije.Add(izabrane.Select(Function(c) Celija(red(c))).ToArray())
             Next
             Dim sirine(izabrane.Count - 1) As Integer
+            ' A report of one column (lines the program has laid out itself) takes the lines whole.
+            Dim najvise = If(izabrane.Count = 1, Integer.MaxValue, SirinaKolone)
             For Each red In celije
                 For i = 0 To red.Length - 1
-                    sirine(i) = Math.Min(SirinaKolone, Math.Max(sirine(i), red(i).Length))
+                    sirine(i) = Math.Min(najvise, Math.Max(sirine(i), red(i).Length))
                 Next
             Next
             Dim r As New List(Of String)
