@@ -197,7 +197,7 @@ compact_error_be:
         Next
 
         ' Field 4 is overwritten after the loop, so the working copy holds it as dd.MM.yyyy text.
-        RsNalozi_maintemp.Fields(4).Value = Format(RsNalozi.Fields(4).Value, "dd.MM.yyyy")
+        RsNalozi_maintemp.Fields(4).Value = Format(CDate(RsNalozi.Fields(4).Value), "dd.MM.yyyy")
         RsNalozi_maintemp.Update()
 
         RsNalozi = Nothing

@@ -1147,7 +1147,7 @@ Public Class frmSP
                 RECTemp.Fields(1).Value = Razmak & RecStavke.Fields(0).Value & Space(5 - Len(RecStavke.Fields(0).Value)) &
                   Strings.Left(RecStavke.Fields(1).Value, 20) & Space(20 - Len(Strings.Left(RecStavke.Fields(1).Value, 20))) &
                   Strings.Left(RecStavke.Fields(2).Value, 15) & Space(15 - Len(Strings.Left(RecStavke.Fields(2).Value, 15))) &
-                  Format(RecStavke.Fields(3).Value, "  dd.MM.yy") & Space(12 - Len(Format(RecStavke.Fields(3).Value, "  dd.MM.yy"))) & Space(12 - Len(Format(RecStavke.Fields(5).Value, "0.00"))) & Format(RecStavke.Fields(5).Value, "0.00") & Space(12 - Len(Format(RecStavke.Fields(6).Value, "0.00"))) & Format(RecStavke.Fields(6).Value, "0.00")
+                  Format(CDate(RecStavke.Fields(3).Value), "  dd.MM.yy") & Space(12 - Len(Format(CDate(RecStavke.Fields(3).Value), "  dd.MM.yy"))) & Space(12 - Len(Format(RecStavke.Fields(5).Value, "0.00"))) & Format(RecStavke.Fields(5).Value, "0.00") & Space(12 - Len(Format(RecStavke.Fields(6).Value, "0.00"))) & Format(RecStavke.Fields(6).Value, "0.00")
 
                 RECTemp.Update(1, 0)
                 RecStavke.MoveNext()
@@ -1319,7 +1319,7 @@ Public Class frmSP
                 RECTemp.Fields(1).Value = Razmak & RecStavke.Fields(0).Value & Space(5 - Len(RecStavke.Fields(0).Value)) &
                  Strings.Left(RecStavke.Fields(1).Value, 20) & Space(20 - Len(Strings.Left(RecStavke.Fields(1).Value, 20))) &
                  Strings.Left(RecStavke.Fields(2).Value, 15) & Space(15 - Len(Strings.Left(RecStavke.Fields(2).Value, 15))) &
-                  Format(RecStavke.Fields(3).Value, "  dd.MM.yy") & Space(12 - Len(Format(RecStavke.Fields(3).Value, "  dd.MM.yy"))) & Space(12 - Len(Format(RecStavke.Fields(5).Value, "0.00"))) & Format(RecStavke.Fields(5).Value, "0.00") & Space(12 - Len(Format(RecStavke.Fields(6).Value, "0.00"))) & Format(RecStavke.Fields(6).Value, "0.00")
+                  Format(CDate(RecStavke.Fields(3).Value), "  dd.MM.yy") & Space(12 - Len(Format(CDate(RecStavke.Fields(3).Value), "  dd.MM.yy"))) & Space(12 - Len(Format(RecStavke.Fields(5).Value, "0.00"))) & Format(RecStavke.Fields(5).Value, "0.00") & Space(12 - Len(Format(RecStavke.Fields(6).Value, "0.00"))) & Format(RecStavke.Fields(6).Value, "0.00")
 
                 RECTemp.Update(1, 0)
                 RecStavke.MoveNext()

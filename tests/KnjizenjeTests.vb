@@ -167,6 +167,7 @@ Public Class KnjizenjeTests
                    Assert.Equal("NALOG JE ZAKLJUČEN", k.LabelStatus.Text)
                    Assert.Equal("2", k.Label3.Text)
                    Assert.Equal({"2 1330 100.00 0.00", "2 4320 0.00 100.00"}, Redovi(Tmp(), "select brojnaloga, konto, duguje, potrazuje from dnevnik order by id"))
+                   Assert.Equal({"2 15.03." & POSLOVNA_GODINA}, Redovi(Tmp(), "select brojnaloga, datumzatvaranja from nalozi"))
                End Sub)
     End Sub
 
