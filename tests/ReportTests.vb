@@ -175,6 +175,23 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub AllCardsShowEachLinesDateAndAmounts()
+        Ui.Run(Sub()
+                   Company()
+                   Dim g = TestData.Godina
+                   Post(Journal(), {"1", "10.01." & g, "2020", "Bor", 300D, 0D}, {"2", "15.01." & g, "2020", "Bor", 0D, 120D})
+                   Global.quaviria.My.MyProject.Forms.frmMain.SintetickeKarticeToolStripMenuItem.PerformClick()
+                   Dim f As frmSP = Global.quaviria.My.MyProject.Forms.frmSP
+                   f.CheckBox2.Checked = True
+                   f.Button1.PerformClick()
+                   Dim shown = Preview()
+                   Assert.Matches(Line("1", "UF", "12", "10.01." & Right(g, 2), 300D, 0D), shown)
+                   Assert.Matches(Line("2", "UF", "12", "15.01." & Right(g, 2), 0D, 120D), shown)
+                   Assert.Matches(Line("SALDO", 180D), shown)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ReceivablesAreExportedPerPartner()
         Ui.Run(Sub()
                    Company()
