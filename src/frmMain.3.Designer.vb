@@ -35,6 +35,7 @@ Partial Class frmMain
     Friend WithEvents DomaćaValutaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StranaValuatToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PregledKnjiženihFakturaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PregledKnjiženihFakturaToolStripMenuItem1 As New System.Windows.Forms.ToolStripMenuItem("Pregled knjiženih faktura")
     Friend WithEvents Button20 As System.Windows.Forms.Button
     Friend WithEvents Button21 As System.Windows.Forms.Button
     Friend WithEvents FinansijskiIzvještajToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

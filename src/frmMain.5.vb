@@ -371,6 +371,12 @@ Partial Public Class frmMain
         frmKUFKIF.Show()
     End Sub
 
+    Private Sub PregledKnjiženihFakturaToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles PregledKnjiženihFakturaToolStripMenuItem1.Click
+        CloseALL()
+        frmFakture.MdiParent = Me
+        frmFakture.Show()
+    End Sub
+
     Private Sub Button20_Click(sender As Object, e As EventArgs) Handles Button20.Click
         PregledKnjiženihFakturaToolStripMenuItem_Click(Nothing, Nothing)
     End Sub

@@ -243,7 +243,7 @@ Partial Class frmMain
         '
         'DokumentiToolStripMenuItem
         '
-        Me.DokumentiToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DnevnikKnjizenjaToolStripMenuItem, Me.NaloziToolStripMenuItem, Me.SintetickeKarticeToolStripMenuItem, Me.AnalitickeKarticeToolStripMenuItem, Me.PregledPotrazivanjaToolStripMenuItem, Me.PregledDugovanjaToolStripMenuItem, Me.IzvodiOtvorenihStavkiToolStripMenuItem, Me.DnevnikBlagajneToolStripMenuItem, Me.ToolStripSeparator9, Me.ToolStripMenuItem6, Me.ToolStripMenuItem7, Me.BrutoBilansToolStripMenuItem, Me.BilansUspjehaToolStripMenuItem, Me.PregledKnjiženihFakturaToolStripMenuItem})
+        Me.DokumentiToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DnevnikKnjizenjaToolStripMenuItem, Me.NaloziToolStripMenuItem, Me.SintetickeKarticeToolStripMenuItem, Me.AnalitickeKarticeToolStripMenuItem, Me.PregledPotrazivanjaToolStripMenuItem, Me.PregledDugovanjaToolStripMenuItem, Me.IzvodiOtvorenihStavkiToolStripMenuItem, Me.DnevnikBlagajneToolStripMenuItem, Me.ToolStripSeparator9, Me.ToolStripMenuItem6, Me.ToolStripMenuItem7, Me.BrutoBilansToolStripMenuItem, Me.BilansUspjehaToolStripMenuItem, Me.PregledKnjiženihFakturaToolStripMenuItem, Me.PregledKnjiženihFakturaToolStripMenuItem1})
         Me.DokumentiToolStripMenuItem.Name = "DokumentiToolStripMenuItem"
         Me.DokumentiToolStripMenuItem.Size = New System.Drawing.Size(78, 20)
         Me.DokumentiToolStripMenuItem.Text = "Dokumenti"

@@ -339,13 +339,15 @@ Public Class ReportTests
                    d.Execute("UPDATE dnevnik SET datumprijema = datumknjizenja, pdvkojisemozeodbiti = 17 WHERE konto = '4320' AND partnernaziv = 'Bor'")
                    d.Execute("UPDATE dnevnik SET pdvkojisemozeodbiti = 34 WHERE konto = '2010'")
                    d.Close()
+                   Global.quaviria.My.MyProject.Forms.frmMain.DokumentiToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Pregled knjiženih faktura").PerformClick()
                    Dim f As frmFakture = Global.quaviria.My.MyProject.Forms.frmFakture
-                   f.Show()
                    f.DateTimePicker1.Value = New Date(g, 3, 1) : f.DateTimePicker2.Value = New Date(g, 3, 31)
+                   Assert.Equal({"Bor"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(9).Value)))
                    f.ToolStripButton9.PerformClick()
                    Application.DoEvents() : Threading.Thread.Sleep(200) : Application.DoEvents()
                    Dim shown = Preview()
                    Assert.Contains("KNJIGA ULAZNIH FAKTURA", shown)
+                   Assert.Contains("Period od 01.03." & g, shown)
                    Assert.Matches(Line("Bor") & ".*" & Line(100D, 17D, 117D), shown)
                    Assert.DoesNotContain("Jela", shown)
                    f.ToolStripComboBox1.SelectedIndex = 0
