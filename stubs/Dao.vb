@@ -4,6 +4,8 @@
 ' Jet SQL the program sends is translated by JetSql (below) where SQLite differs.
 ' Recordsets are read in full when they are opened, and every statement runs on a connection that is
 ' closed again at once, so several handles may be open on one file and none holds it when it is copied over.
+' As in Jet's dynaset, a row of a one-table recordset is read again when it is used after the file has
+' changed (a statement, another recordset's Update) since it was read.
 
 Namespace Global.DAO
 
@@ -445,6 +447,7 @@ Namespace Global.DAO
         Private ReadOnly cols As List(Of JetColumn)
         Private ReadOnly rows As New List(Of Object())
         Private ReadOnly rids As New List(Of Long)
+        Private ReadOnly seen As New List(Of Integer) ' the file's change count when each row was read
         Private ReadOnly table As String
         Private ReadOnly flds As Fields
         Private pos As Integer
@@ -454,11 +457,13 @@ Namespace Global.DAO
 
         Friend Sub New(ByVal d As Database, ByVal source As String, ByVal prms As Parameters)
             db = d
+            Dim n As Integer = JetSql.Changes(d.Path)
             Dim r As JetResult = JetSql.Read(d.Path, source, prms)
             cols = r.Cols
             table = r.Table
             For Each row As Object() In r.Rows
                 rids.Add(If(r.HasRowId AndAlso Not IsDBNull(row(0)), CLng(row(0)), -1L))
+                seen.Add(n)
                 Dim vals(cols.Count - 1) As Object
                 Array.Copy(row, If(r.HasRowId, 1, 0), vals, 0, cols.Count)
                 rows.Add(vals)
@@ -535,6 +540,7 @@ Namespace Global.DAO
         Public Sub Edit()
             If pos >= rows.Count Then Throw New DaoException(3021, "No current record.")
             mode = 1
+            Fresh()
             buf = CType(rows(pos).Clone(), Object())
             ReDim dirty(cols.Count - 1)
         End Sub
@@ -558,9 +564,11 @@ Namespace Global.DAO
                 Dim atEnd As Boolean = pos >= rows.Count
                 rows.Add(row)
                 rids.Add(rid)
+                seen.Add(JetSql.Changes(db.Path))
                 If atEnd Then pos = rows.Count
             Else
                 rows(pos) = JetSql.UpdateRow(db.Path, table, names, vals, cols, rids(pos))
+                seen(pos) = JetSql.Changes(db.Path)
             End If
         End Sub
 
@@ -574,8 +582,21 @@ Namespace Global.DAO
         Friend Function GetValue(ByVal i As Integer) As Object
             If mode <> 0 Then Return buf(i)
             If pos >= rows.Count OrElse pos < 0 Then Throw New DaoException(3021, "No current record.")
+            Fresh()
             Return rows(pos)(i)
         End Function
+
+        ' The current row's table columns read again if the file has changed since; a row deleted since keeps what was read.
+        Private Sub Fresh()
+            Dim n As Integer = JetSql.Changes(db.Path)
+            If table Is Nothing OrElse rids(pos) < 0 OrElse seen(pos) = n Then Return
+            seen(pos) = n
+            Dim row As Object() = JetSql.UpdateRow(db.Path, table, New List(Of JetColumn), Nothing, cols, rids(pos))
+            If row(0) Is Nothing Then Return
+            For i As Integer = 0 To cols.Count - 1
+                If cols(i).IsTableColumn Then rows(pos)(i) = row(i)
+            Next
+        End Sub
 
         Friend Sub SetValue(ByVal i As Integer, ByVal v As Object)
             Dim c As JetColumn = cols(i)
@@ -1154,6 +1175,20 @@ Namespace Global.DAO
                     c.ExecuteNonQuery()
                 End Using
             End Using
+            Changed(path)
+        End Sub
+
+        ' How many times each file (a Database's path) has been written through the engine.
+        Private Shared ReadOnly Writes As New Concurrent.ConcurrentDictionary(Of String, Integer)
+
+        Public Shared Function Changes(ByVal path As String) As Integer
+            Dim n As Integer
+            Writes.TryGetValue(path, n)
+            Return n
+        End Function
+
+        Private Shared Sub Changed(ByVal path As String)
+            Writes.AddOrUpdate(path, 1, Function(k, n) n + 1)
         End Sub
 
         Private Shared Function IsTableName(ByVal s As String) As Boolean
@@ -1342,6 +1377,7 @@ Namespace Global.DAO
                 Using c As New Mono.Data.Sqlite.SqliteCommand("SELECT last_insert_rowid()", cn)
                     rid = CLng(c.ExecuteScalar())
                 End Using
+                Changed(path)
                 Return ReadRow(cn, table, rsCols, rid)
             End Using
         End Function
@@ -1361,6 +1397,7 @@ Namespace Global.DAO
                     c.Parameters.Add(New Mono.Data.Sqlite.SqliteParameter("@rid", rid))
                     c.ExecuteNonQuery()
                 End Using
+                Changed(path)
                 Return ReadRow(cn, table, rsCols, rid)
             End Using
         End Function
