@@ -590,7 +590,7 @@ Public Class frmKnjizenjeIzvoda
         cn.Close()
 
         'Izgled tabele:
-        For I = 0 To 28
+        For I = 0 To DataGridPart.Columns.Count - 1
             DataGridPart.Columns(I).Visible = False
         Next
         DataGridPart.Columns(2).Visible = True

@@ -473,6 +473,41 @@ Public Class ImportTests
                              End Sub)
     End Sub
 
+    ' A statement's partner typed by name into its line and picked from the list; one amount cell of each
+    ' line left empty.
+    <Fact>
+    Public Sub BankStatementWithCustomerAndSupplierPaymentsIsPosted()
+        Ui.Run(Sub()
+                   Company()
+                   Dim db = New DAO.DBEngine().OpenDatabase(PARTNERI_A)
+                   db.Execute("insert into partneri (sifra, naziv, mjesto, entitet, tippartnera) values ('1', 'Kupac d.o.o.', 'Doboj', 'Republika Srpska', '0 - Registrovani PDV obveznik')")
+                   db.Execute("insert into partneri (sifra, naziv, mjesto, entitet, tippartnera) values ('2', 'Dobavljac d.o.o.', 'Bijeljina', 'Republika Srpska', '0 - Registrovani PDV obveznik')")
+                   NewVoucher().ToolStripButton20.PerformClick()
+                   Dim f As frmKnjizenjeIzvoda = Forms.frmKnjizenjeIzvoda
+                   f.PodesavanjeToolStripMenuItem.PerformClick()
+                   f.DataGridView2.Rows.Add("01", "Banka A", "2410", "", "", "")
+                   f.Button1.PerformClick()
+                   f.TabControl1.SelectedTab = f.TabPage1
+                   f.ComboBox1.SelectedIndex = 0
+                   f.TextBox1.Text = "9"
+                   For Each l In {({"Uplata", "2010", "Kup", "13", "117"}), ({"Isplata", "4320", "Dob", "12", "60"})}
+                       Dim r = f.DataGridView1.Rows.Add("", "", l(0), l(1))
+                       f.DataGridView1.Rows(r).Cells(CInt(l(3))).Value = CDec(l(4))
+                       f.DataGridView1.CurrentCell = f.DataGridView1.Rows(r).Cells(6)
+                       For Each c In l(2)
+                           GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {New KeyPressEventArgs(c)})
+                       Next
+                       Assert.True(f.DataGridPart.Visible)
+                       ClickRowHeader(f.DataGridPart, 0)
+                   Next
+                   f.TextBox2.Text = "60" : f.TextBox3.Text = "117"
+                   f.SpremiToolStripMenuItem.PerformClick()
+                   f.ProknjiziUFinansijskoKnjigovodstvoToolStripMenuItem.PerformClick()
+                   Assert.Equal({"2410 60.00 117.00 ", "2010 117.00 0.00 Kupac d.o.o.", "4320 0.00 60.00 Dobavljac d.o.o."},
+                                Rows(appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb", "select konto, duguje, potrazuje, partnernaziv from dnevnik order by id").Select(Function(x) x.Replace("|", " ")))
+               End Sub)
+    End Sub
+
     ' frmWelnerio's purchases: the supplier is credited on the account of its entity.
     <Theory>
     <InlineData("Republika Srpska", "4320")>
