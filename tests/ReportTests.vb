@@ -175,6 +175,23 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub AllCardsShowEachLinesDateAndAmounts()
+        Ui.Run(Sub()
+                   Company()
+                   Dim g = TestData.Godina
+                   Post(Journal(), {"1", "10.01." & g, "2020", "Bor", 300D, 0D}, {"2", "15.01." & g, "2020", "Bor", 0D, 120D})
+                   Global.quaviria.My.MyProject.Forms.frmMain.SintetickeKarticeToolStripMenuItem.PerformClick()
+                   Dim f As frmSP = Global.quaviria.My.MyProject.Forms.frmSP
+                   f.CheckBox2.Checked = True
+                   f.Button1.PerformClick()
+                   Dim shown = Preview()
+                   Assert.Matches(Line("1", "UF", "12", "10.01." & Right(g, 2), 300D, 0D), shown)
+                   Assert.Matches(Line("2", "UF", "12", "15.01." & Right(g, 2), 0D, 120D), shown)
+                   Assert.Matches(Line("SALDO", 180D), shown)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ReceivablesAreExportedPerPartner()
         Ui.Run(Sub()
                    Company()
@@ -322,13 +339,15 @@ Public Class ReportTests
                    d.Execute("UPDATE dnevnik SET datumprijema = datumknjizenja, pdvkojisemozeodbiti = 17 WHERE konto = '4320' AND partnernaziv = 'Bor'")
                    d.Execute("UPDATE dnevnik SET pdvkojisemozeodbiti = 34 WHERE konto = '2010'")
                    d.Close()
+                   Global.quaviria.My.MyProject.Forms.frmMain.DokumentiToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Pregled knjiženih faktura").PerformClick()
                    Dim f As frmFakture = Global.quaviria.My.MyProject.Forms.frmFakture
-                   f.Show()
                    f.DateTimePicker1.Value = New Date(g, 3, 1) : f.DateTimePicker2.Value = New Date(g, 3, 31)
+                   Assert.Equal({"Bor"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(9).Value)))
                    f.ToolStripButton9.PerformClick()
                    Application.DoEvents() : Threading.Thread.Sleep(200) : Application.DoEvents()
                    Dim shown = Preview()
                    Assert.Contains("KNJIGA ULAZNIH FAKTURA", shown)
+                   Assert.Contains("Period od 01.03." & g, shown)
                    Assert.Matches(Line("Bor") & ".*" & Line(100D, 17D, 117D), shown)
                    Assert.DoesNotContain("Jela", shown)
                    f.ToolStripComboBox1.SelectedIndex = 0
