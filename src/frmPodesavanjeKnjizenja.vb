@@ -171,7 +171,7 @@ Public Class frmPodesavanjeKnjizenja
 
     End Sub
 
-    Private Sub TextBox1_LostFocus(sender As Object, e As EventArgs)
+    Private Sub TextBox1_LostFocus(sender As Object, e As EventArgs) Handles TextBox1.LostFocus
         ' Both "." and "," become DECIMAL_SEPARATOR. For example, "1.95" and "1,95" end up in the
         ' same form.
         TextBox1.Text = Replace(TextBox1.Text, ".", DECIMAL_SEPARATOR)

@@ -410,10 +410,15 @@ Public Class KnjizenjeTests
                    k.ToolStripButton11.PerformClick()
                    Dim s As frmPodesavanjeKnjizenja = Forms.frmPodesavanjeKnjizenja
                    s.CheckBox13.Checked = True
+                   ' The EUR rate typed with a decimal point is saved with the regional settings' comma.
+                   s.TextBox1.Text = "1.95583"
+                   Napusti(s.TextBox1)
                    s.Button1.PerformClick()
                    Assert.Equal("1", New IniFile(appPath & "\quaviria.ini").GetINISetting("NACINRADA", "ALAT_AUTOMATSKO"))
+                   Assert.Equal("1,95583", New IniFile(appPath & "\quaviria.ini").GetINISetting("NACINRADA", "KURS_EUR"))
                    s.Close()
                    Assert.Equal(1, CInt(ALAT_AUTOMATSKO))
+                   Assert.Equal(1.95583D, KURS_EUR)
                    ALAT_AUTOMATSKO = 0
                End Sub)
     End Sub
