@@ -110,7 +110,8 @@ Partial Public Class frmKnjizenje
     End Sub
 
     Private Sub DataGridView2_SelectionChanged(sender As Object, e As System.EventArgs) Handles DataGridView2.SelectionChanged
-
+        ' The line the user chose is the one the pop-up edit opens (-1: none).
+        Nalog_Stavka_Index = DataGridView2.CurrentCellAddress.Y
     End Sub
 
     Private Sub ListPomoc_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles ListPomoc.SelectedIndexChanged

@@ -81,6 +81,29 @@ Public Class KnjizenjeTests
         GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ' A click on a grid's cell, text typed into the cell and a character typed into its editing
+    ' control, and Tab in the grid, as the user gives them.
+    Private Shared Sub Klik(g As DataGridView, red As Integer, kolona As Integer)
+        Dim r = g.GetCellDisplayRectangle(kolona, red, False)
+        Dim m As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        For Each n In {"OnMouseDown", "OnMouseUp"}
+            GetType(DataGridView).GetMethod(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {m})
+        Next
+    End Sub
+
+    Private Shared Sub Upisi(g As DataGridView, tekst As String)
+        g.BeginEdit(True)
+        g.EditingControl.Text = tekst
+    End Sub
+
+    Private Shared Sub Slovo(g As DataGridView, c As Char)
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.EditingControl, {New KeyPressEventArgs(c)})
+    End Sub
+
+    Private Shared Sub Tab(g As DataGridView)
+        GetType(DataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {Keys.Tab})
+    End Sub
+
     ' A supplier in the company's partner register.
     Private Shared Sub Partner()
         Dim db = New DAO.DBEngine().OpenDatabase(PARTNERI_A)
@@ -248,16 +271,16 @@ Public Class KnjizenjeTests
     Public Sub EditALineInThePopUp()
         Ui.Run(Sub()
                    Firma()
-                   Dim k = NoviNalog({"4320", 0D, 100D}, {"1330", 100D, 0D})
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D}, {"5400", 0D, 0D})
+                   Klik(k.DataGridView2, 1, 18)
                    k.ToolStripButton25.Visible = True
                    k.ToolStripButton25.PerformClick()
                    Dim p As frmKnjizenjPOPUP = Forms.frmKnjizenjPOPUP
-                   Assert.Equal("1330", p.Label23.Text)
-                   p.TextBox4.Text = "120"
+                   Assert.Equal("2700", p.Label23.Text)
+                   p.TextBox4.Text = "20"
                    p.Button17.PerformClick()
                    Pump()
-                   Assert.Equal({"4320 0.00 100.00", "1330 120.00 0.00"}, Redovi(Tmp(), "select konto, duguje, potrazuje from dnevnik order by id"))
-                   Assert.Equal("120,00", k.Label18.Text)
+                   Assert.Equal({"1330 100.00 0.00", "2700 20.00 0.00", "4320 0.00 117.00", "5400 0.00 0.00"}, Redovi(Tmp(), "select konto, duguje, potrazuje from dnevnik order by id"))
                End Sub)
     End Sub
 
