@@ -427,8 +427,16 @@ Partial Public Class frmKnjizenje
         If e.KeyCode = 27 Then
             DataGridPart.Visible = False
             PARTNER_PR = ""
-        Else
-
+        ElseIf e.KeyCode = Keys.Delete Then
+            ' Mono's grid deletes the selected lines on Del without raising UserDeletingRow, and fails
+            ' at the second: each line is asked about and taken out here, as Windows' grid does, and
+            ' none is left selected for Mono's.
+            For Each red As DataGridViewRow In DataGridView2.SelectedRows
+                Dim brisanje As New DataGridViewRowCancelEventArgs(red)
+                DataGridView2_UserDeletingRow(DataGridView2, brisanje)
+                If Not brisanje.Cancel Then CType(red.DataBoundItem, DataRowView).Delete()
+            Next
+            DataGridView2.ClearSelection()
         End If
     End Sub
 

@@ -103,7 +103,7 @@ DataGridPart.RowHeaderMouseClick
         dbs = db.OpenDatabase(appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb")
         ' The row is removed from the temporary database by the id in column 0; ZBIR then
         ' refreshes the totals.
-        dbs.Execute("delete * from dnevnik where id = " & CLng(DataGridView2.CurrentRow.Cells(0).Value))
+        dbs.Execute("delete * from dnevnik where id = " & CLng(e.Row.Cells(0).Value))
         Call ZBIR()
     End Sub
 

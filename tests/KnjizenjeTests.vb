@@ -350,6 +350,27 @@ Public Class KnjizenjeTests
     End Sub
 
     <Fact>
+    Public Sub DelKeyAsksBeforeDeletingTheSelectedLines()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
+                   Dim g = k.DataGridView2
+                   g.ClearSelection()
+                   g.Rows(0).Selected = True : g.Rows(1).Selected = True
+                   Ui.Answer = DialogResult.No
+                   Tipka(g, Keys.Delete)
+                   Assert.Contains(Ui.Seen, Function(x) x.Contains("izbrisati ovu stavku"))
+                   Assert.Equal(3, g.Rows.Count)
+                   g.Rows(0).Selected = True : g.Rows(1).Selected = True
+                   Ui.Answer = DialogResult.Yes
+                   Tipka(g, Keys.Delete)
+                   Pump()
+                   Assert.Equal({"4320"}, Redovi(Tmp(), "select konto from dnevnik order by id"))
+                   Assert.Equal(1, g.Rows.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PickTheVoucherNumber()
         Ui.Run(Sub()
                    Firma()
