@@ -668,16 +668,13 @@ Partial Public Class frmKnjizenje
 
     Private Sub DataGridView2_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView2.EditingControlShowing
 
-        ' Only the first editing TextBox gets the KeyPress handler. IsHandleAdded and removing
-        ' this handler stop it from being attached again, which would run each keystroke twice and
-        ' add every character to the search text twice.
-        If Not IsHandleAdded Then
-            Dim tb As TextBox = DirectCast(e.Control, TextBox)
-            If tb IsNot Nothing Then
-                AddHandler tb.KeyPress, AddressOf DataGridView2_KeyPress
-                IsHandleAdded = True
-                RemoveHandler DataGridView2.EditingControlShowing, AddressOf DataGridView2_EditingControlShowing
-            End If
+        ' Each editing TextBox gets the KeyPress handler once (Mono's grid makes a new one for every
+        ' edit, Windows' reuses one): attached twice, it would run each keystroke twice and add every
+        ' character to the search text twice.
+        Dim tb As TextBox = DirectCast(e.Control, TextBox)
+        If tb IsNot Nothing Then
+            RemoveHandler tb.KeyPress, AddressOf DataGridView2_KeyPress
+            AddHandler tb.KeyPress, AddressOf DataGridView2_KeyPress
         End If
 
     End Sub

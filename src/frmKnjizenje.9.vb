@@ -386,18 +386,14 @@ Partial Public Class frmKnjizenje
         ' A KeyDown handler is attached each time an editing control is shown.
         AddHandler e.Control.KeyDown, AddressOf Me.cell_KeyDown
 
-        ' The KeyPress handler is attached only once, to the first TextBox editor. After that,
-        ' this form stops handling the other EditingControlShowing event.
-        If Not IsHandleAdded Then
-
-            ' Add the event handler.
-            Dim tb As TextBox = CType(e.Control, TextBox)
-            If tb IsNot Nothing Then
-                AddHandler tb.KeyPress, AddressOf datagridview4_KeyPress
-                IsHandleAdded = True
-                RemoveHandler DataGridView4.EditingControlShowing, AddressOf DataGridView4_EditingControlShowing
-            End If
-
+        ' Each TextBox editor gets the KeyPress handler once (Mono's grid makes a new one for every
+        ' edit, Windows' reuses one). After that, this form stops handling the other
+        ' EditingControlShowing event.
+        Dim tb As TextBox = CType(e.Control, TextBox)
+        If tb IsNot Nothing Then
+            RemoveHandler tb.KeyPress, AddressOf datagridview4_KeyPress
+            AddHandler tb.KeyPress, AddressOf datagridview4_KeyPress
+            RemoveHandler DataGridView4.EditingControlShowing, AddressOf DataGridView4_EditingControlShowing
         End If
 
     End Sub

@@ -620,15 +620,13 @@ Public Class frmKnjizenjeIzvoda
     Dim IsHandleAdded As Boolean
     Private Sub DataGridView1_EditingControlShowing1(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
 
-        If Not IsHandleAdded Then
-            Dim txtBox As TextBox = CType(e.Control, TextBox)
-            If txtBox IsNot Nothing Then
+        ' Each editing TextBox gets the KeyPress handler once: Mono's grid makes a new one for every
+        ' edit, Windows' reuses one.
+        Dim txtBox As TextBox = CType(e.Control, TextBox)
+        If txtBox IsNot Nothing Then
 
-                AddHandler txtBox.KeyPress, AddressOf DataGridView1_KeyPress
-
-                IsHandleAdded = True
-                RemoveHandler DataGridView1.EditingControlShowing, AddressOf DataGridView1_EditingControlShowing1
-            End If
+            RemoveHandler txtBox.KeyPress, AddressOf DataGridView1_KeyPress
+            AddHandler txtBox.KeyPress, AddressOf DataGridView1_KeyPress
         End If
     End Sub
 

@@ -200,6 +200,27 @@ Public Class ImportTests
         End Try
     End Sub
 
+    ' The look-up of the statement grid's posting types answers in its third line as in the first.
+    <Fact>
+    Public Sub BankStatementLookUpAnswersInEveryLine()
+        Ui.Run(Sub()
+                   Company()
+                   NewVoucher().ToolStripButton20.PerformClick()
+                   Dim f As frmKnjizenjeIzvoda = Forms.frmKnjizenjeIzvoda
+                   Call New DAO.DBEngine().OpenDatabase(FIRMA_PATH & "\izvodi.mdb").Execute("insert into tipoviknjizenja (tipdok, nazivdok, konto) values ('N01', 'Naplata od kupca', '2010')")
+                   Dim g = f.DataGridView1
+                   g.Rows.Add() : g.Rows.Add() : g.Rows.Add()
+                   For Each red In {0, 2}
+                       g.CurrentCell = g.Rows(red).Cells(1)
+                       g.BeginEdit(True)
+                       GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.EditingControl, {New KeyPressEventArgs("N"c)})
+                       Assert.True(f.DataGridDOK.Visible)
+                       ClickRowHeader(f.DataGridDOK, 0)
+                       Assert.Equal("Naplata od kupca", g.Rows(red).Cells(1).Value)
+                   Next
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub ErkosDocumentsOfThePeriodAreBookedIntoTheVoucher()
         Ui.Run(Sub()

@@ -267,6 +267,28 @@ Public Class KnjizenjeTests
                End Sub)
     End Sub
 
+    ' The partner look-up answers in each line of the grid it is typed in, as in the first.
+    <Fact>
+    Public Sub PartnerLookUpInEveryLineOfTheGrid()
+        Ui.Run(Sub()
+                   Firma()
+                   Partner()
+                   Call New DAO.DBEngine().OpenDatabase(PARTNERI_A).Execute("insert into partneri (sifra, naziv) values ('101', 'Kupac d.o.o.')")
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
+                   k.ToolStripButton2.Visible = True
+                   k.ToolStripButton2.PerformClick()
+                   Dim g = k.DataGridView2
+                   For Each red In {0, 2}
+                       Klik(g, red, 9)
+                       g.BeginEdit(True)
+                       Slovo(g, "1"c)
+                       Assert.True(k.DataGridPart.Visible)
+                       Slovo(g, ChrW(Keys.Back))
+                       Assert.False(k.DataGridPart.Visible)
+                   Next
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub EditALineInThePopUp()
         Ui.Run(Sub()
