@@ -3,7 +3,19 @@ Partial Public Class frmKnjizenje
 
     Dim KONTIRANJE_ZAVRSENO As Integer
     Dim DOKVRSTA As String
-    Private Sub DataGridView4_RowLeave(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView4.RowLeave
+    Dim RowLeaveTraje As Boolean
+    ' Mono's grid raises RowLeave again for a current cell set inside it, where Windows' refuses to
+    ' set it there: the handler runs once.
+    Private Sub DataGridView4_RowLeaveJednom(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView4.RowLeave
+        If RowLeaveTraje Then Exit Sub
+        RowLeaveTraje = True
+        Try
+            DataGridView4_RowLeave(sender, e)
+        Finally
+            RowLeaveTraje = False
+        End Try
+    End Sub
+    Private Sub DataGridView4_RowLeave(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
         If Panel2.Visible = False Then Exit Sub
         If ProcesNew = 1 Then Exit Sub
         If (DataGridView4.CurrentRow.Cells(0).Value = "") = True Then Exit Sub

@@ -545,6 +545,8 @@ Partial Public Class frmKnjizenje
     End Sub
 
     Private Sub datagridview4_Enter(sender As Object, e As EventArgs) Handles DataGridView4.Enter
-
+        ' Entered with no current cell, Windows' grid makes its first cell current and Mono's does not:
+        ' the partner search writes into the current row.
+        If DataGridView4.CurrentCell Is Nothing And DataGridView4.RowCount > 0 Then DataGridView4.CurrentCell = DataGridView4.Rows(0).Cells(0)
     End Sub
 End Class

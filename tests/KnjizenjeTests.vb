@@ -233,21 +233,26 @@ Public Class KnjizenjeTests
                    k.ToolStripButton3.Visible = True
                    k.ToolStripButton3.PerformClick()
                    Assert.True(k.Panel2.Visible)
-                   k.Combo1.SelectedIndex = 1
-                   Napusti(k.Combo1)
+                   ' An output invoice, its number and the partner: the customers' account is proposed.
+                   k.Combo2.Focus()
+                   k.Combo2.SelectedIndex = 1
+                   Tipka(k.Combo2, Keys.Enter)
                    k.TextBox20.Text = "F-20"
                    Tipka(k.TextBox20, Keys.Enter)
-                   k.DataGridView4.CurrentCell = k.DataGridView4.Rows(0).Cells(0)
+                   k.TextBox15.Focus()
                    k.TextBox15.Text = "100"
                    Tipka(k.TextBox15, Keys.Enter)
                    Assert.Equal("Dobavljac d.o.o.", k.TextBox16.Text)
-                   k.DataGridView4.Rows.Clear()
-                   k.DataGridView4.Rows.Add("1330", "100", "0", "0", "0", "0", "0", "0", "UFR", "F-20", "Roba")
-                   k.DataGridView4.Rows.Add("4320", "0", "100", "0", "0", "0", "100", "01", "UFR", "F-20", "Dobavljaci")
+                   ' Its amount; the output VAT proposed on the next line; the revenue.
+                   Dim g = k.DataGridView4
+                   Upisi(g, "117") : Tab(g)
+                   Klik(g, 1, 2) : Upisi(g, "17") : Tab(g)
+                   Klik(g, 2, 0) : Upisi(g, "6120") : Tab(g)
+                   Klik(g, 2, 2) : Upisi(g, "100") : Tab(g)
                    k.Button17.PerformClick()
                    Pump()
-                   Assert.Equal({"01 F-20 1330 100.00 0.00 0", "01 F-20 4320 0.00 100.00 Dobavljac d.o.o."},
-                                Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje, partnernaziv from dnevnik order by id"))
+                   Assert.Equal({"11 F-20 2010 117.00 0.00", "11 F-20 4700 0.00 17.00", "11 F-20 6120 0.00 100.00"},
+                                Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje from dnevnik order by id"))
                End Sub)
     End Sub
     <Fact>
@@ -611,7 +616,6 @@ Public Class KnjizenjeTests
                    d.Button6.PerformClick()
                    Pump()
                    Assert.Contains("Kupac d.o.o. Bijeljina", Redovi(New DAO.DBEngine().OpenDatabase(PARTNERI_A), "select naziv, mjesto from partneri"))
-                   k.DataGridView4.CurrentCell = k.DataGridView4.Rows(0).Cells(0)
                    k.TextBox15.Text = "100"
                    Tipka(k.TextBox15, Keys.Enter)
                    k.Button20.PerformClick()
