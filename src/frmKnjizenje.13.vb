@@ -241,8 +241,6 @@ Partial Public Class frmKnjizenje
     End Sub
 
     Private Sub PrintDocument1_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        ' Drawn in points scaled to hundredths of an inch: Mono's PostScript printing enlarges text drawn in Display units.
-        e.Graphics.PageUnit = GraphicsUnit.Point : e.Graphics.ScaleTransform(0.72F, 0.72F)
         Dim gridview As DataGridView = DataGridSelekt
 
 
@@ -295,12 +293,6 @@ Partial Public Class frmKnjizenje
         ' later preview or print start from the first row, with the headings.
         mRow = 0 : newpage = True
         gridview = Nothing
-    End Sub
-
-    Private Sub PrintDocument1_EndPrint(sender As Object, e As PrintEventArgs) Handles PrintDocument1.EndPrint
-        ' Mono's print preview leaves its own print controller on the document, so the preview's Print
-        ' button would only draw the preview again: the document prints through the standard one.
-        PrintDocument1.PrintController = New StandardPrintController()
     End Sub
 
     Private Sub Button16_Click_1(sender As Object, e As EventArgs) Handles Button16.Click

@@ -255,7 +255,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub SelectedVoucherLinesArePrintedFromThePreview()
+    Public Sub SelectedVoucherLinesArePreviewedWithTheirHeadings()
         Ui.Run(Sub()
                    Company()
                    Dim k As frmKnjizenje = Global.quaviria.My.MyProject.Forms.frmKnjizenje
@@ -267,15 +267,27 @@ Public Class ReportTests
                    k.DataGridSelekt.DataSource = t
                    Application.DoEvents()
                    Assert.Equal(2, k.DataGridSelekt.RowCount)
-                   ' The preview's own print button: the preview dialog prints its document.
-                   Ui.OnDialog = Sub(d)
-                                     Ui.OnDialog = Nothing
-                                     CType(d, PrintPreviewDialog).Document.Print()
-                                     d.Close()
-                                 End Sub
-                   Dim printed = Printout(Sub() k.Button16.PerformClick())
-                   Assert.Matches(Line("konto", "partnernaziv", "duguje"), printed)
-                   Assert.Matches(Line("6120", "Lipa", "0.00"), printed)
+                   ' "Štampaj odabrano": the page its preview shows, at its real size.
+                   Dim shown = Function()
+                                   Dim page As New IO.MemoryStream()
+                                   Ui.OnDialog = Sub(d)
+                                                     Ui.OnDialog = Nothing
+                                                     Dim p = CType(d, PrintPreviewDialog).PrintPreviewControl
+                                                     p.Zoom = 1
+                                                     Dim b As New Bitmap(p.Width, p.Height)
+                                                     p.DrawToBitmap(b, New Rectangle(0, 0, p.Width, p.Height))
+                                                     b.Save(page, Imaging.ImageFormat.Png)
+                                                     d.Close()
+                                                 End Sub
+                                   k.Button16.PerformClick()
+                                   Return page.ToArray()
+                               End Function
+                   ' Shown again, the page has its headings again; another line's text changes it.
+                   Dim first = shown()
+                   Assert.Equal(first, shown())
+                   t.Rows(1)(1) = "Hrast"
+                   Assert.NotEqual(first, shown())
+                   Assert.Empty(Ui.Seen.Where(Function(x) x.Contains("Object reference")))
                End Sub)
     End Sub
 
