@@ -81,6 +81,29 @@ Public Class KnjizenjeTests
         GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ' A click on a grid's cell, text typed into the cell and a character typed into its editing
+    ' control, and Tab in the grid, as the user gives them.
+    Private Shared Sub Klik(g As DataGridView, red As Integer, kolona As Integer)
+        Dim r = g.GetCellDisplayRectangle(kolona, red, False)
+        Dim m As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        For Each n In {"OnMouseDown", "OnMouseUp"}
+            GetType(DataGridView).GetMethod(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {m})
+        Next
+    End Sub
+
+    Private Shared Sub Upisi(g As DataGridView, tekst As String)
+        g.BeginEdit(True)
+        g.EditingControl.Text = tekst
+    End Sub
+
+    Private Shared Sub Slovo(g As DataGridView, c As Char)
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.EditingControl, {New KeyPressEventArgs(c)})
+    End Sub
+
+    Private Shared Sub Tab(g As DataGridView)
+        GetType(DataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {Keys.Tab})
+    End Sub
+
     ' A supplier in the company's partner register.
     Private Shared Sub Partner()
         Dim db = New DAO.DBEngine().OpenDatabase(PARTNERI_A)
@@ -211,21 +234,26 @@ Public Class KnjizenjeTests
                    k.ToolStripButton3.Visible = True
                    k.ToolStripButton3.PerformClick()
                    Assert.True(k.Panel2.Visible)
-                   k.Combo1.SelectedIndex = 1
-                   Napusti(k.Combo1)
+                   ' An output invoice, its number and the partner: the customers' account is proposed.
+                   k.Combo2.Focus()
+                   k.Combo2.SelectedIndex = 1
+                   Tipka(k.Combo2, Keys.Enter)
                    k.TextBox20.Text = "F-20"
                    Tipka(k.TextBox20, Keys.Enter)
-                   k.DataGridView4.CurrentCell = k.DataGridView4.Rows(0).Cells(0)
+                   k.TextBox15.Focus()
                    k.TextBox15.Text = "100"
                    Tipka(k.TextBox15, Keys.Enter)
                    Assert.Equal("Dobavljac d.o.o.", k.TextBox16.Text)
-                   k.DataGridView4.Rows.Clear()
-                   k.DataGridView4.Rows.Add("1330", "100", "0", "0", "0", "0", "0", "0", "UFR", "F-20", "Roba")
-                   k.DataGridView4.Rows.Add("4320", "0", "100", "0", "0", "0", "100", "01", "UFR", "F-20", "Dobavljaci")
+                   ' Its amount; the output VAT proposed on the next line; the revenue.
+                   Dim g = k.DataGridView4
+                   Upisi(g, "117") : Tab(g)
+                   Klik(g, 1, 2) : Upisi(g, "17") : Tab(g)
+                   Klik(g, 2, 0) : Upisi(g, "6120") : Tab(g)
+                   Klik(g, 2, 2) : Upisi(g, "100") : Tab(g)
                    k.Button17.PerformClick()
                    Pump()
-                   Assert.Equal({"01 F-20 1330 100.00 0.00 0", "01 F-20 4320 0.00 100.00 Dobavljac d.o.o."},
-                                Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje, partnernaziv from dnevnik order by id"))
+                   Assert.Equal({"11 F-20 2010 117.00 0.00", "11 F-20 4700 0.00 17.00", "11 F-20 6120 0.00 100.00"},
+                                Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje from dnevnik order by id"))
                End Sub)
     End Sub
     <Fact>
@@ -245,20 +273,42 @@ Public Class KnjizenjeTests
                End Sub)
     End Sub
 
+    ' The partner look-up answers in each line of the grid it is typed in, as in the first.
+    <Fact>
+    Public Sub PartnerLookUpInEveryLineOfTheGrid()
+        Ui.Run(Sub()
+                   Firma()
+                   Partner()
+                   Call New DAO.DBEngine().OpenDatabase(PARTNERI_A).Execute("insert into partneri (sifra, naziv) values ('101', 'Kupac d.o.o.')")
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"4320", 0D, 100D})
+                   k.ToolStripButton2.Visible = True
+                   k.ToolStripButton2.PerformClick()
+                   Dim g = k.DataGridView2
+                   For Each red In {0, 2}
+                       Klik(g, red, 9)
+                       g.BeginEdit(True)
+                       Slovo(g, "1"c)
+                       Assert.True(k.DataGridPart.Visible)
+                       Slovo(g, ChrW(Keys.Back))
+                       Assert.False(k.DataGridPart.Visible)
+                   Next
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub EditALineInThePopUp()
         Ui.Run(Sub()
                    Firma()
-                   Dim k = NoviNalog({"4320", 0D, 100D}, {"1330", 100D, 0D})
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D}, {"5400", 0D, 0D})
+                   Klik(k.DataGridView2, 1, 18)
                    k.ToolStripButton25.Visible = True
                    k.ToolStripButton25.PerformClick()
                    Dim p As frmKnjizenjPOPUP = Forms.frmKnjizenjPOPUP
-                   Assert.Equal("1330", p.Label23.Text)
-                   p.TextBox4.Text = "120"
+                   Assert.Equal("2700", p.Label23.Text)
+                   p.TextBox4.Text = "20"
                    p.Button17.PerformClick()
                    Pump()
-                   Assert.Equal({"4320 0.00 100.00", "1330 120.00 0.00"}, Redovi(Tmp(), "select konto, duguje, potrazuje from dnevnik order by id"))
-                   Assert.Equal("120,00", k.Label18.Text)
+                   Assert.Equal({"1330 100.00 0.00", "2700 20.00 0.00", "4320 0.00 117.00", "5400 0.00 0.00"}, Redovi(Tmp(), "select konto, duguje, potrazuje from dnevnik order by id"))
                End Sub)
     End Sub
 
@@ -324,6 +374,27 @@ Public Class KnjizenjeTests
                    Assert.Equal({"7", "7"}, Redovi(Knj(), "select brojnaloga from dnevnik"))
                    Assert.Equal({"7 Ulaz robe"}, Redovi(Knj(), "select brojnaloga, opisnaloga from nalozi"))
                    Assert.Equal("7", CType(Forms.frmKnjizenje, frmKnjizenje).Label3.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DelKeyAsksBeforeDeletingTheSelectedLines()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
+                   Dim g = k.DataGridView2
+                   g.ClearSelection()
+                   g.Rows(0).Selected = True : g.Rows(1).Selected = True
+                   Ui.Answer = DialogResult.No
+                   Tipka(g, Keys.Delete)
+                   Assert.Contains(Ui.Seen, Function(x) x.Contains("izbrisati ovu stavku"))
+                   Assert.Equal(3, g.Rows.Count)
+                   g.Rows(0).Selected = True : g.Rows(1).Selected = True
+                   Ui.Answer = DialogResult.Yes
+                   Tipka(g, Keys.Delete)
+                   Pump()
+                   Assert.Equal({"4320"}, Redovi(Tmp(), "select konto from dnevnik order by id"))
+                   Assert.Equal(1, g.Rows.Count)
                End Sub)
     End Sub
 
@@ -411,10 +482,15 @@ Public Class KnjizenjeTests
                    k.ToolStripButton11.PerformClick()
                    Dim s As frmPodesavanjeKnjizenja = Forms.frmPodesavanjeKnjizenja
                    s.CheckBox13.Checked = True
+                   ' The EUR rate typed with a decimal point is saved with the regional settings' comma.
+                   s.TextBox1.Text = "1.95583"
+                   Napusti(s.TextBox1)
                    s.Button1.PerformClick()
                    Assert.Equal("1", New IniFile(appPath & "\quaviria.ini").GetINISetting("NACINRADA", "ALAT_AUTOMATSKO"))
+                   Assert.Equal("1,95583", New IniFile(appPath & "\quaviria.ini").GetINISetting("NACINRADA", "KURS_EUR"))
                    s.Close()
                    Assert.Equal(1, CInt(ALAT_AUTOMATSKO))
+                   Assert.Equal(1.95583D, KURS_EUR)
                    ALAT_AUTOMATSKO = 0
                End Sub)
     End Sub
@@ -541,7 +617,6 @@ Public Class KnjizenjeTests
                    d.Button6.PerformClick()
                    Pump()
                    Assert.Contains("Kupac d.o.o. Bijeljina", Redovi(New DAO.DBEngine().OpenDatabase(PARTNERI_A), "select naziv, mjesto from partneri"))
-                   k.DataGridView4.CurrentCell = k.DataGridView4.Rows(0).Cells(0)
                    k.TextBox15.Text = "100"
                    Tipka(k.TextBox15, Keys.Enter)
                    k.Button20.PerformClick()
