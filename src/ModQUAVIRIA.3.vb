@@ -251,6 +251,23 @@ Partial Module ModQUAVIRIA
 
     End Sub
 
+    ' Mono's DataGridView raises no RowHeaderMouseClick or RowHeaderMouseDoubleClick, and a click on a
+    ' row's header only selects the row: the grids whose row headers pick a row get both from the mouse
+    ' clicks on a row's header, as on Windows, where the row also becomes current.
+    Public Sub ZaglavljaRedova(ByVal ParamArray Grids() As DataGridView)
+        For Each G In Grids
+            AddHandler G.MouseClick, Sub(s, e) KlikNaZaglavlje(G, e, "OnRowHeaderMouseClick")
+            AddHandler G.MouseDoubleClick, Sub(s, e) KlikNaZaglavlje(G, e, "OnRowHeaderMouseDoubleClick")
+        Next
+    End Sub
+
+    Private Sub KlikNaZaglavlje(ByVal G As DataGridView, ByVal e As MouseEventArgs, ByVal Dogadjaj As String)
+        Dim H As DataGridView.HitTestInfo = G.HitTest(e.X, e.Y)
+        If H.Type <> DataGridViewHitTestType.RowHeader Then Exit Sub
+        G.CurrentCell = G.Rows(H.RowIndex).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        GetType(DataGridView).GetMethod(Dogadjaj, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {New DataGridViewCellMouseEventArgs(-1, H.RowIndex, e.X, e.Y, e)})
+    End Sub
+
     Function BROJNALOGA() As String
         Dim KnnjeznikDao As DBEngine
         KnnjeznikDao = New DBEngine

@@ -19,6 +19,7 @@ Partial Public Class frmDnevnikBlagajne
     Friend WithEvents ToolStripButton16 As ToolStripButton
 
     Public Sub frmDnevnikBlagajne_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ZaglavljaRedova(DataGridView1)
 
         ToolStripButton4.Visible = False
         ToolStripSeparator5.Visible = False

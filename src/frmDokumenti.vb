@@ -8,6 +8,7 @@ Public Class frmDokumenti
     Dim IDDOK As String
     Public Izmjene As Integer
     Private Sub frmDokumenti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ZaglavljaRedova(DataGridOstD, DataGridIzlD, DataGridULD)
         GroupBox1.Location = New Point(355, 43)
         Call LoadGridovi()
     End Sub

@@ -41,6 +41,7 @@ Public Class frmFirme
     End Sub
 
     Private Sub frmFirme_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ZaglavljaRedova(DataGridView1, DataGridView2)
         DOKUMENT_OTVOREN = "REGISTARFIRMI"
 
         If LICENSA = 21 Then

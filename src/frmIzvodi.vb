@@ -25,6 +25,7 @@ Public Class frmIzvodi
         Next
     End Sub
     Private Sub frmIzvodi_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+        ZaglavljaRedova(DataGridView3)
         Me.DataGridView3.Location = New Point(0, 200)
         ' When IOSA4 is 1, the alternate report is used, and the header address carries the place
         ' as well.

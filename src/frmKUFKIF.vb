@@ -61,6 +61,7 @@ Partial Public Class frmKUFKIF
     End Function
 
     Private Sub frmKUFKIF_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ZaglavljaRedova(DataGridView1, DataGridView2)
 
         Me.DataGridView1.Height = frmMain.Height
         Me.DataGridView2.Height = frmMain.Height

@@ -41,6 +41,7 @@ Partial Public Class frmKnjizenje
     Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
 
     Private Sub frmKnjizenje_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ZaglavljaRedova(DataGridPart, DataGridView2)
         Dim DBASA As DAO.Database
         Dim RS As DAO.Recordset
         Dim DAO_Engine As DAO.DBEngine

@@ -16,6 +16,7 @@ Public Class frmKnjizenjeIzvoda
         InitializeComponent()
     End Sub
     Private Sub frmKnjizenjeIzvoda_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ZaglavljaRedova(DataGridDOK, DataGridPart)
         KopirajBazu()
         LoadBanke()
         LoadDok()

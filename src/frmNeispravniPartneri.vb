@@ -7,6 +7,7 @@ Public Class frmNeispravniPartneri
     End Sub
 
     Private Sub frmNeispravniPartneri_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ZaglavljaRedova(DataGridPart)
         ' Columns exist only after LoadGrid binds the data, so saved widths must be applied after
         ' it.
         LoadGrid()

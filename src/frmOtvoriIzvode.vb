@@ -6,6 +6,7 @@ Public Class frmOtvoriIzvode
    End Sub
 
    Private Sub frmOtvoriIzvode_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+      ZaglavljaRedova(DataGridView1)
       Call LoadIzvodi("SVE BANKE")
       loadComboBank()
       ' Set only after the bank list is filled, so setting its first item does not load the

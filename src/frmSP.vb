@@ -43,6 +43,7 @@ Public Class frmSP
 
     End Sub
     Private Sub frmKartice_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ZaglavljaRedova(DataGridView1)
 
         ' Starts at 0 to match CheckBox4's unchecked default.
         KarticeEUR = 0

@@ -35,6 +35,7 @@ Public Class frmSema
 
 
     Private Sub frmUredjivanjeSemaKnjizenja_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ZaglavljaRedova(DataGridKonto)
         IZ_SEME = 1
         DataGridView1.Top = 140
         DataGridView1.Left = 0

@@ -127,13 +127,6 @@ Public Class ImportTests
         Throw New Exception(file & " " & args & " does not answer")
     End Function
 
-    ' A click on a row's header, as the user makes it.
-    Private Shared Sub ClickRowHeader(g As DataGridView, row As Integer)
-        g.CurrentCell = g.Rows(row).Cells(1)
-        GetType(DataGridView).GetMethod("OnRowHeaderMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(g, {New DataGridViewCellMouseEventArgs(-1, row, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
-    End Sub
-
     <Fact>
     Public Sub BankStatementIsSavedOpenedAndPostedIntoTheVoucher()
         Ui.Run(AddressOf BankStatement)
@@ -200,23 +193,23 @@ Public Class ImportTests
         End Try
     End Sub
 
-    ' The look-up of the statement grid's posting types answers in its third line as in the first.
+    ' The look-up of the statement grid's partners answers in its third line as in the first.
     <Fact>
     Public Sub BankStatementLookUpAnswersInEveryLine()
         Ui.Run(Sub()
                    Company()
                    NewVoucher().ToolStripButton20.PerformClick()
                    Dim f As frmKnjizenjeIzvoda = Forms.frmKnjizenjeIzvoda
-                   Call New DAO.DBEngine().OpenDatabase(FIRMA_PATH & "\izvodi.mdb").Execute("insert into tipoviknjizenja (tipdok, nazivdok, konto) values ('N01', 'Naplata od kupca', '2010')")
+                   Call New DAO.DBEngine().OpenDatabase(PARTNERI_A).Execute("insert into partneri (sifra, naziv, mjesto, entitet, tippartnera) values ('1', 'Kupac d.o.o.', 'Doboj', 'Republika Srpska', '0 - Registrovani PDV obveznik')")
                    Dim g = f.DataGridView1
                    g.Rows.Add() : g.Rows.Add() : g.Rows.Add()
                    For Each red In {0, 2}
-                       g.CurrentCell = g.Rows(red).Cells(1)
+                       g.CurrentCell = g.Rows(red).Cells(6)
                        g.BeginEdit(True)
-                       GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.EditingControl, {New KeyPressEventArgs("N"c)})
-                       Assert.True(f.DataGridDOK.Visible)
-                       ClickRowHeader(f.DataGridDOK, 0)
-                       Assert.Equal("Naplata od kupca", g.Rows(red).Cells(1).Value)
+                       GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.EditingControl, {New KeyPressEventArgs("K"c)})
+                       Assert.True(f.DataGridPart.Visible)
+                       ClickRowHeader(f.DataGridPart, 0)
+                       Assert.Equal("Kupac d.o.o.", g.Rows(red).Cells(6).Value)
                    Next
                End Sub)
     End Sub

@@ -83,14 +83,6 @@ Public Class KnjizenjeTests
 
     ' A click on a grid's cell, text typed into the cell and a character typed into its editing
     ' control, and Tab in the grid, as the user gives them.
-    Private Shared Sub Klik(g As DataGridView, red As Integer, kolona As Integer)
-        Dim r = g.GetCellDisplayRectangle(kolona, red, False)
-        Dim m As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
-        For Each n In {"OnMouseDown", "OnMouseUp"}
-            GetType(DataGridView).GetMethod(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {m})
-        Next
-    End Sub
-
     Private Shared Sub Upisi(g As DataGridView, tekst As String)
         g.BeginEdit(True)
         g.EditingControl.Text = tekst
@@ -247,9 +239,9 @@ Public Class KnjizenjeTests
                    ' Its amount; the output VAT proposed on the next line; the revenue.
                    Dim g = k.DataGridView4
                    Upisi(g, "117") : Tab(g)
-                   Klik(g, 1, 2) : Upisi(g, "17") : Tab(g)
-                   Klik(g, 2, 0) : Upisi(g, "6120") : Tab(g)
-                   Klik(g, 2, 2) : Upisi(g, "100") : Tab(g)
+                   ClickCell(g, 1, 2) : Upisi(g, "17") : Tab(g)
+                   ClickCell(g, 2, 0) : Upisi(g, "6120") : Tab(g)
+                   ClickCell(g, 2, 2) : Upisi(g, "100") : Tab(g)
                    k.Button17.PerformClick()
                    Pump()
                    Assert.Equal({"11 F-20 2010 117.00 0.00", "11 F-20 4700 0.00 17.00", "11 F-20 6120 0.00 100.00"},
@@ -285,7 +277,7 @@ Public Class KnjizenjeTests
                    k.ToolStripButton2.PerformClick()
                    Dim g = k.DataGridView2
                    For Each red In {0, 2}
-                       Klik(g, red, 9)
+                       ClickCell(g, red, 9)
                        g.BeginEdit(True)
                        Slovo(g, "1"c)
                        Assert.True(k.DataGridPart.Visible)
@@ -300,7 +292,7 @@ Public Class KnjizenjeTests
         Ui.Run(Sub()
                    Firma()
                    Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D}, {"5400", 0D, 0D})
-                   Klik(k.DataGridView2, 1, 18)
+                   ClickCell(k.DataGridView2, 1, 18)
                    k.ToolStripButton25.Visible = True
                    k.ToolStripButton25.PerformClick()
                    Dim p As frmKnjizenjPOPUP = Forms.frmKnjizenjPOPUP
@@ -309,6 +301,11 @@ Public Class KnjizenjeTests
                    p.Button17.PerformClick()
                    Pump()
                    Assert.Equal({"1330 100.00 0.00", "2700 20.00 0.00", "4320 0.00 117.00", "5400 0.00 0.00"}, Redovi(Tmp(), "select konto, duguje, potrazuje from dnevnik order by id"))
+                   ' A double-click on a line's header opens that line.
+                   Dim g = k.DataGridView2, r = g.GetCellDisplayRectangle(-1, 2, False)
+                   ClickRowHeader(g, 2)
+                   GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 2, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)})
+                   Assert.Equal("4320", CType(Forms.frmKnjizenjPOPUP, frmKnjizenjPOPUP).Label23.Text)
                End Sub)
     End Sub
 

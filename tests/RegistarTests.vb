@@ -53,12 +53,6 @@ Public Class RegistarTests
         c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
     End Sub
 
-    ' A click on the header of a grid row, as the user picks a row.
-    Private Shared Sub ClickRowHeader(grid As DataGridView, row As Integer)
-        grid.CurrentCell = grid.Rows(row).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
-        Raise(grid, "OnRowHeaderMouseClick", New DataGridViewCellMouseEventArgs(-1, row, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
-    End Sub
-
     ' Pumps the window messages until the condition holds (the program refreshes some grids from timers).
     Private Shared Sub WaitFor(condition As Func(Of Boolean))
         Dim till = Now.AddSeconds(10)

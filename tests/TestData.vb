@@ -143,6 +143,20 @@ Public Module TestData
         Return main
     End Function
 
+    ' The mouse clicked on a grid's cell, as Mono hands the click to the grid (pressed, released, clicked).
+    Public Sub ClickCell(g As DataGridView, row As Integer, column As Integer)
+        Dim r = g.GetCellDisplayRectangle(column, row, False)
+        Dim m As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        For Each n In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(DataGridView).GetMethod(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {m})
+        Next
+    End Sub
+
+    ' A click on the header of a grid row, as the user picks a row.
+    Public Sub ClickRowHeader(g As DataGridView, row As Integer)
+        ClickCell(g, row, -1)
+    End Sub
+
     ' The rows of a query, each row's fields joined with sep (amounts with two decimals, null as "").
     Public Function Rows(db As DAO.Database, sql As String, Optional sep As String = "|") As List(Of String)
         Dim l As New List(Of String)
