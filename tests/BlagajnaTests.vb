@@ -62,9 +62,9 @@ Public Class BlagajnaTests
         s.TextBox2.Text = opis
         s.TextBox4.Text = partner
         s.TextBox4.Focus() : s.TextBox2.Focus()
-        Typed(s.DataGridView1, 0, 1, Format(gotovina, "0.00"))
-        Typed(s.DataGridView1, 0, 4, Format(pdv, "0.00"))
-        Typed(s.DataGridView1, 1, 1, Format(kartica, "0.00"))
+        EditCell(s.DataGridView1, 0, 1, Format(gotovina, "0.00"))
+        EditCell(s.DataGridView1, 0, 4, Format(pdv, "0.00"))
+        EditCell(s.DataGridView1, 1, 1, Format(kartica, "0.00"))
         s.Button1.PerformClick()
         Pump()
     End Sub
@@ -307,14 +307,6 @@ Public Class BlagajnaTests
                End Sub)
     End Sub
 
-    ' Types into a cell and leaves it, as the user does.
-    Private Shared Sub Typed(g As DataGridView, row As Integer, col As Integer, text As String)
-        g.CurrentCell = g.Rows(row).Cells(col)
-        g.BeginEdit(True)
-        g.EditingControl.Text = text
-        g.EndEdit()
-    End Sub
-
     ' A new company's settings window: its grids hold only the new row; the types are typed in.
     <Fact>
     Public Sub NewCompanyGetsItsFirstDocumentTypes()
@@ -325,8 +317,8 @@ Public Class BlagajnaTests
                    Dim s As frmDokumentiBL = Forms.frmDokumentiBL
                    For Each t In {"Uplatnica|2430|1", "Pazar karticom|2433|3"}
                        Dim r = s.DataGridView1.NewRowIndex
-                       Typed(s.DataGridView1, r, 1, t.Split("|"c)(0))
-                       Typed(s.DataGridView1, r, 3, t.Split("|"c)(1))
+                       EditCell(s.DataGridView1, r, 1, t.Split("|"c)(0))
+                       EditCell(s.DataGridView1, r, 3, t.Split("|"c)(1))
                        s.ComboBox1.SelectedIndex = CInt(t.Split("|"c)(2))
                    Next
                    s.DataGridView1.CurrentCell = s.DataGridView1.Rows(s.DataGridView1.NewRowIndex).Cells(1)
@@ -334,8 +326,8 @@ Public Class BlagajnaTests
                    Pump()
                    For Each t In {"Polog pazara|8", "Isplata dobavljacu|1"}
                        Dim r = s.DataGridView2.NewRowIndex
-                       Typed(s.DataGridView2, r, 1, t.Split("|"c)(0))
-                       Typed(s.DataGridView2, r, 4, "2430")
+                       EditCell(s.DataGridView2, r, 1, t.Split("|"c)(0))
+                       EditCell(s.DataGridView2, r, 4, "2430")
                        s.ComboBox1.SelectedIndex = CInt(t.Split("|"c)(1))
                    Next
                    s.DataGridView2.CurrentCell = s.DataGridView2.Rows(s.DataGridView2.NewRowIndex).Cells(1)
@@ -411,8 +403,8 @@ Public Class BlagajnaTests
                    f.ToolStripButton1.PerformClick()
                    r = Forms.frmStavkaBlagajne
                    r.TextBox2.Text = "Pazar"
-                   Typed(r.DataGridView1, 1, 1, "3,00")
-                   Typed(r.DataGridView1, 2, 1, "4,00")
+                   EditCell(r.DataGridView1, 1, 1, "3,00")
+                   EditCell(r.DataGridView1, 2, 1, "4,00")
                    r.Button1.PerformClick()
                    Pump()
                    f.TabControl1.SelectedIndex = 1

@@ -65,18 +65,6 @@ Public Class KufKifTests
         Loop Until (Not k.Timer1.Enabled And Not k.Timer2.Enabled) Or (Date.Now - t).TotalSeconds > 10
     End Sub
 
-    ' Types into a cell and leaves it, as the user does.
-    Private Shared Sub EditCell(g As DataGridView, row As Integer, col As Integer, value As Object)
-        g.CurrentCell = g.Rows(row).Cells(col)
-        g.BeginEdit(True)
-        If g.EditingControl Is Nothing Then
-            CType(g.CurrentCell, IDataGridViewEditingCell).EditingCellFormattedValue = value
-        Else
-            g.EditingControl.Text = CStr(value)
-        End If
-        g.EndEdit()
-    End Sub
-
     Private Shared Function Amount(l As Label) As Decimal
         Return CDec(Val(l.Text.Replace(",", ".")))
     End Function

@@ -152,6 +152,18 @@ Public Module TestData
         Next
     End Sub
 
+    ' Types into a cell and leaves it, as the user does.
+    Public Sub EditCell(g As DataGridView, row As Integer, col As Integer, value As Object)
+        g.CurrentCell = g.Rows(row).Cells(col)
+        g.BeginEdit(True)
+        If g.EditingControl Is Nothing Then
+            CType(g.CurrentCell, IDataGridViewEditingCell).EditingCellFormattedValue = value
+        Else
+            g.EditingControl.Text = CStr(value)
+        End If
+        g.EndEdit()
+    End Sub
+
     ' A click on the header of a grid row, as the user picks a row.
     Public Sub ClickRowHeader(g As DataGridView, row As Integer)
         ClickCell(g, row, -1)
