@@ -4,7 +4,6 @@ Imports System.Drawing.Printing
 Public Class frmSema
     Dim RIJECKONTO As String
     Dim KONTO_PR As String
-    Dim IsHandleAdded As Boolean
 
     Private Sub frmSema_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' IZ_SEME is cleared on close and set to 1 on load.
@@ -955,21 +954,16 @@ Public Class frmSema
 
 
     Private Sub DataGridView1_EditingControlShowing1(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
-        If Not (IsHandleAdded) Then
+        Dim txt As TextBox
 
-            Dim txt As TextBox
+        txt = TryCast(e.Control, TextBox)
 
-            txt = TryCast(e.Control, TextBox)
+        If Not (txt Is Nothing) Then
 
-            If Not (txt Is Nothing) Then
-
-                ' The grid reuses one editing TextBox, so one KeyPress subscription covers every
-                ' later edit. The flag and the RemoveHandler keep it from being added twice.
-                AddHandler txt.KeyPress, AddressOf DataGridView1_KeyPress
-                IsHandleAdded = True
-                RemoveHandler DataGridView1.EditingControlShowing, AddressOf DataGridView1_EditingControlShowing1
-
-            End If
+            ' Each editing TextBox gets the KeyPress handler once: Mono's grid makes a new one for
+            ' every edit, Windows' reuses one.
+            RemoveHandler txt.KeyPress, AddressOf DataGridView1_KeyPress
+            AddHandler txt.KeyPress, AddressOf DataGridView1_KeyPress
 
         End If
     End Sub

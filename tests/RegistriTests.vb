@@ -166,6 +166,26 @@ Public Class RegistriTests
                End Sub)
     End Sub
 
+    ' The account look-up of the scheme's grid answers in every line edited, as in the first.
+    <Fact>
+    Public Sub Sema_PretragaKontaUSvakomRedu()
+        Ui.Run(Sub()
+                   NewData()
+                   Dim s As frmSema = Forms.frmSema
+                   s.Show()
+                   NovaSema(s)
+                   Dim g = s.DataGridView1
+                   For Each red In {0, 1}
+                       g.CurrentCell = g.Rows(red).Cells(0)
+                       g.BeginEdit(True)
+                       GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.EditingControl, {New KeyPressEventArgs("1"c)})
+                       Assert.True(s.DataGridKonto.Visible)
+                       s.DataGridKonto.Visible = False
+                       g.EndEdit()
+                   Next
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub Sema_ExportIImportIzmedjuFirmi()
         Ui.Run(Sub()
