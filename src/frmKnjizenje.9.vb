@@ -21,7 +21,6 @@ Partial Public Class frmKnjizenje
     Dim KomboKlik1 As Integer
     Dim RIJECKONTO As String
     Dim RIJECPARTNER As String
-    Dim IsHandleAdded As Boolean
 
     Dim KONTO_PR As String
 

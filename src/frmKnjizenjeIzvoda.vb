@@ -618,7 +618,6 @@ Public Class frmKnjizenjeIzvoda
         End If
 
     End Sub
-    Dim IsHandleAdded As Boolean
     Private Sub DataGridView1_EditingControlShowing1(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
 
         ' Each editing TextBox gets the KeyPress handler once: Mono's grid makes a new one for every
