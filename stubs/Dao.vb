@@ -1846,12 +1846,14 @@ Namespace Global.DAO
         End Function
     End Class
 
-    ' Text columns are declared COLLATE NOCASE; here NOCASE compares every letter without case (č = Č),
-    ' ordered as the invariant culture orders them.
+    ' Text columns are declared COLLATE NOCASE; here NOCASE compares every letter without case (č = Č)
+    ' and, as Jet's text comparison, without trailing blanks ('01 ' = '01'), ordered as the invariant
+    ' culture orders them.
     <Mono.Data.Sqlite.SqliteFunction(Name:="NOCASE", FuncType:=Mono.Data.Sqlite.FunctionType.Collation)>
     Friend Class NoCase
         Inherits Mono.Data.Sqlite.SqliteFunction
         Public Overrides Function Compare(ByVal a As String, ByVal b As String) As Integer
+            a = a.TrimEnd(" "c) : b = b.TrimEnd(" "c)
             If String.Equals(a, b, StringComparison.OrdinalIgnoreCase) Then Return 0
             Dim c As Integer = Globalization.CultureInfo.InvariantCulture.CompareInfo.Compare(a, b, Globalization.CompareOptions.IgnoreCase)
             If c = 0 Then c = String.Compare(a, b, StringComparison.OrdinalIgnoreCase)

@@ -1,4 +1,4 @@
-''' <summary>
+﻿''' <summary>
 ''' Posting vouchers: frmKnjizenje, its panels and windows, driven through the program's own forms on
 ''' the test company (TestData), then the rules the posting rests on.
 ''' </summary>
@@ -191,11 +191,19 @@ Public Class KnjizenjeTests
         Ui.Run(Sub()
                    Firma()
                    Partner()
-                   Dim db = New DAO.DBEngine().OpenDatabase(PUTANJA_SEME_KNIZENJA)
+                   ' The scheme of incoming invoices as the scheme window makes and saves it.
+                   Dim s As frmSema = Forms.frmSema
+                   s.Show()
+                   s.NovaToolStripMenuItem.PerformClick()
+                   s.ComboVrstaDok.SelectedIndex = 2
+                   s.ComboBox2.SelectedItem = "Veleprodaja" : s.ComboBox3.SelectedItem = "Bosna i Hercegovina"
+                   s.ComboBox4.SelectedItem = "Republika Srpska" : s.ComboBox5.SelectedItem = "Privredna organizacija"
+                   s.Button8.PerformClick()
                    For Each r In {({"1330", "Iznos bez PDV sa fakture", "0"}), ({"2700", "Iznos PDV sa fakture", "0"}), ({"4320", "0", "Iznos sa PDV sa fakture"})}
-                       db.Execute("insert into sema (dokument, vrstapj, drzava, entitet, vrstak, konto, iznosd, iznosp, nazivdok) values ('01', 'Veleprodaja', 'Bosna i Hercegovina', 'Republika Srpska', 'Privredna organizacija', '" & r(0) & "', '" & r(1) & "', '" & r(2) & "', 'UFR')")
+                       s.DataGridView1.Rows.Add(r(0), r(1), r(2), "UFR", "", "", "")
                    Next
-                   db.Close()
+                   s.SpremiToolStripMenuItem.PerformClick()
+                   s.Close()
                    Dim k = NoviNalog()
                    k.ToolStripButton1.Visible = True
                    k.ToolStripButton1.PerformClick()
