@@ -286,20 +286,17 @@ Partial Public Class frmKnjizenje
                          Rs.Fields(5).Value = TIPDOK
                          Rs.Fields(6).Value = BROJ_DOK
                          Rs.Fields(7).Value = If(Partnerski, TIP_DOK_UINO & "", "")
+                         ' Every line carries the partner, as KnjizenjeRucno writes it: the KUF/KIF book reads
+                         ' it, and the VAT that can't be deducted, from the VAT line.
                          Rs.Fields(8).Value = PARTNER_SIFRA
-                         ' The partner line carries the partner and the VAT of the KUF/KIF book.
-                         If Partnerski Then
-                             Rs.Fields(9).Value = PARTNER_NAZIV
-                             Rs.Fields(10).Value = PARTNER_ENTITET
-                             Rs.Fields(11).Value = PARTNER_MJESTO
-                             Rs.Fields(12).Value = PARTNER_JIB
-                             Rs.Fields(13).Value = PARTNER_PDV
-                             Rs.Fields(14).Value = PARTNER_TIP
-                             Rs.Fields(22).Value = PDVKojiSeMozeOdbiti
-                             Rs.Fields(23).Value = PDVKojiSeNeMozeOdbiti
-                         Else
-                             Rs.Fields(11).Value = ""
-                         End If
+                         Rs.Fields(9).Value = PARTNER_NAZIV
+                         Rs.Fields(10).Value = PARTNER_ENTITET
+                         Rs.Fields(11).Value = PARTNER_MJESTO
+                         Rs.Fields(12).Value = PARTNER_JIB
+                         Rs.Fields(13).Value = PARTNER_PDV
+                         Rs.Fields(14).Value = PARTNER_TIP
+                         If Partnerski Then Rs.Fields(22).Value = PDVKojiSeMozeOdbiti
+                         If Partnerski Or Konto = KONTO_PDV_ULAZNI Then Rs.Fields(23).Value = PDVKojiSeNeMozeOdbiti
                          Rs.Fields(15).Value = DATUM_PRIJEMA
                          Rs.Fields(16).Value = DATUM_DOKUMENTA
                          Rs.Fields(17).Value = DATUM_PRIJEMA

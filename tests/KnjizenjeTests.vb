@@ -222,6 +222,16 @@ Public Class KnjizenjeTests
                    Assert.Equal({"01 F-15 1330 100.00 0.00 100", "01 F-15 2700 17.00 0.00 100", "01 F-15 4320 0.00 117.00 100"},
                                 Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje, partnersifra from dnevnik order by id"))
                    Assert.Equal(3, k.DataGridView2.Rows.Count)
+                   ' Posted, the invoice is one row of its month's KUF and of the eKUF, with its supplier.
+                   k.TextBox6.Text = "Ulazne fakture"
+                   Odgovor(True)
+                   k.Button3_Click(Nothing, Nothing)
+                   Pump()
+                   KufKifTests.NewEpdv()
+                   Dim kuf = KufKifTests.OpenBooks(Redovi(Knj(), "select epdvporeski from dnevnik")(0))
+                   Assert.Equal({"Dobavljac d.o.o."}, kuf.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(5).Value)))
+                   kuf.Button1.PerformClick()
+                   Assert.Equal(1, Query(FIRMA_BAZA_EPDV, "select * from ekuf").RecordCount)
                End Sub)
     End Sub
 

@@ -1,4 +1,4 @@
-''' <summary>
+﻿''' <summary>
 ''' The VAT books: KUF/KIF reviewed and corrected for a month (frmKUFKIF), the voucher behind a line,
 ''' the ePDV records, and the VAT refunds to foreign citizens (frmPovratPDV), on posted vouchers.
 ''' </summary>
@@ -48,7 +48,7 @@ Public Class KufKifTests
     End Function
 
     ' The books for a month. The main window would make them its child; here it stays behind the licence check.
-    Private Shared Function OpenBooks(month As String) As frmKUFKIF
+    Friend Shared Function OpenBooks(month As String) As frmKUFKIF
         Dim k As frmKUFKIF = Forms.frmKUFKIF
         k.Show()
         k.ComboBox1.SelectedItem = month
@@ -126,7 +126,7 @@ Public Class KufKifTests
     End Sub
 
     ' The ePDV program's database of the company, as that program leaves it.
-    Private Shared Sub NewEpdv()
+    Friend Shared Sub NewEpdv()
         Dim dir = New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         Do Until IO.File.Exists(IO.Path.Combine(dir.FullName, "stubs", "ePDV.sql"))
             dir = dir.Parent
