@@ -272,9 +272,9 @@ Public Class frmDokumentiBL
     End Sub
 
     Private Sub DataGridView1_SelectionChanged(sender As Object, e As EventArgs) Handles DataGridView1.SelectionChanged
-        ' Shows the current row's item type. The resulting SelectedIndexChanged writes the same
-        ' value back to the row.
+        ' Shows the current row's item type and writes it back, so a new row gets the one shown.
         ComboBox1.SelectedIndex = DataGridView1.CurrentRow.Cells(5).Value
+        DataGridView1.CurrentRow.Cells(5).Value = ComboBox1.SelectedIndex
     End Sub
 
     Private Sub DataGridView1_Leave(sender As Object, e As EventArgs) Handles DataGridView1.Leave
@@ -287,6 +287,7 @@ Public Class frmDokumentiBL
 
     Private Sub DataGridView2_SelectionChanged(sender As Object, e As EventArgs) Handles DataGridView2.SelectionChanged
         ComboBox1.SelectedIndex = DataGridView2.CurrentRow.Cells(5).Value
+        DataGridView2.CurrentRow.Cells(5).Value = ComboBox1.SelectedIndex
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick

@@ -343,6 +343,35 @@ Public Class BlagajnaTests
                End Sub)
     End Sub
 
+    ' Types typed in with "Tip ARTIKLA" left as it shows: saved with it, the window opens them again.
+    <Fact>
+    Public Sub TypesKeepTheItemTypeShown()
+        Ui.Run(Sub()
+                   Dim f = CashBook(tipovi:=False)
+                   f.ToolStripButton11.PerformClick()
+                   Pump()
+                   Dim s As frmDokumentiBL = Forms.frmDokumentiBL
+                   For Each g In {s.DataGridView1, s.DataGridView2}
+                       s.TabControl1.SelectedIndex = If(g Is s.DataGridView1, 0, 1)
+                       Pump()
+                       For Each opis In {"Pazar", "Isplata akontacije"}
+                           EditCell(g, g.NewRowIndex, 1, opis)
+                       Next
+                       g.CurrentCell = g.Rows(g.NewRowIndex).Cells(1)
+                   Next
+                   s.Button1.PerformClick()
+                   s.Close()
+                   Assert.Equal({"001|0", "002|0", "101|0", "102|0"}, Rows(PUTANJA_SEME_KNIZENJA, "select tip, artikl from dokumentiblagajne order by id"))
+                   f.ToolStripButton11.PerformClick()
+                   Pump()
+                   s = Forms.frmDokumentiBL
+                   s.DataGridView1.CurrentCell = s.DataGridView1.Rows(1).Cells(1)
+                   s.TabControl1.SelectedIndex = 1
+                   Pump()
+                   Assert.Equal("0 - NIŠTA", s.ComboBox1.Text)
+               End Sub)
+    End Sub
+
     ' Rules: the balances (the day's carry-over, the voucher's balance that posting needs).
     <Fact>
     Public Sub BalancesCarryIntoTheNextDayAndBindThePosting()
