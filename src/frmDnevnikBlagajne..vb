@@ -274,7 +274,7 @@ Partial Public Class frmDnevnikBlagajne
         db1 = objDAO.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb")
 
         rs = db.OpenRecordset("dnevnikblagajne")
-        rs1 = db1.OpenRecordset("select ulaz, datum from dnevnikblagajne order by id ")
+        rs1 = db1.OpenRecordset("select ulaz, datum from dnevnikblagajne where vrsta = " & BLAGAJNAD & " order by id ")
 
         If rs1.RecordCount > 0 Then
             ' PS is the ulaz of the first row by id. Formatting to "0.00" and converting back
@@ -289,13 +289,13 @@ Partial Public Class frmDnevnikBlagajne
 
         ' Only days strictly before the picker's date count, compared as yyMMdd numbers, so the
         ' chosen day's own rows are left out.
-        rs1 = db1.OpenRecordset("select sum(ulaz) from dnevnikblagajne where tipdok <> '000' and val(right(datum,2) & mid(datum,4,2) & left(datum,2)) < " & Val(Format(DateTimePicker1.Value, "yyMMdd")))
+        rs1 = db1.OpenRecordset("select sum(ulaz) from dnevnikblagajne where tipdok <> '000' and vrsta = " & BLAGAJNAD & " and val(right(datum,2) & mid(datum,4,2) & left(datum,2)) < " & Val(Format(DateTimePicker1.Value, "yyMMdd")))
         If IsDBNull(rs1.Fields(0).Value) = False Then
             Ulazi = Format(rs1.Fields(0).Value, "0.00")
         Else
             Ulazi = 0.0
         End If
-        rs1 = db1.OpenRecordset("select sum(izlaz) from dnevnikblagajne where tipdok <> '000' and val(right(datum,2) & mid(datum,4,2) & left(datum,2)) < " & Val(Format(DateTimePicker1.Value, "yyMMdd")))
+        rs1 = db1.OpenRecordset("select sum(izlaz) from dnevnikblagajne where tipdok <> '000' and vrsta = " & BLAGAJNAD & " and val(right(datum,2) & mid(datum,4,2) & left(datum,2)) < " & Val(Format(DateTimePicker1.Value, "yyMMdd")))
 
 
         If IsDBNull(rs1.Fields(0).Value) = False Then
@@ -334,7 +334,7 @@ Partial Public Class frmDnevnikBlagajne
                     .Fields("GotUPDV").Value = 0
                     .Fields("brojracuna").Value = ""
                     .Fields("tipdok").Value = "000"
-                    .Fields("vrsta").Value = 0
+                    .Fields("vrsta").Value = BLAGAJNAD
                     .Fields("partnersifra").Value = ""
                     .Fields("partnernaziv").Value = ""
                     .Fields("partnermjesto").Value = ""

@@ -372,6 +372,36 @@ Public Class BlagajnaTests
                End Sub)
     End Sub
 
+    ' The foreign-currency book beside a saved domestic day, its carry-over taken from the cash book:
+    ' its first entry brings none of the domestic balance, and its day is saved once, as its own.
+    <Fact>
+    Public Sub ForeignCurrencyDayKeepsToItsOwnBalance()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   Dim main As frmMain = Forms.frmMain
+                   main.ComboBox3.Items.Add(PjJib & " - " & PjNaziv)
+                   main.ComboBox3.SelectedIndex = 0
+                   f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 4)
+                   Entry(f.ToolStripButton1, "001", "Pazar", 330.27D)
+                   NextDay(f, New Date(CInt(Godina), 3, 5))
+                   Dim ini As New IniFile(FIRMA_PATH & "\blagajna.ini")
+                   ini.PutINISetting("BLAGAJNA", "BLAGAJNA_DONOS_DA", "1")
+                   ini.PutINISetting("BLAGAJNA", "BLAGAJNA_DONOS_FIK", "0")
+                   main.StranaValuatToolStripMenuItem.PerformClick()
+                   Try
+                       f = Forms.frmDnevnikBlagajne
+                       f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 5)
+                       Entry(f.ToolStripButton1, "001", "Uplata EUR", 100.5D)
+                       Entry(f.ToolStripButton1, "102", "Isplata EUR", 40.25D, "77")
+                       f.ToolStripButton7.PerformClick()
+                       Assert.Equal({"04.03." & Godina & "|0|Pazar|330.27|0.00", "05.03." & Godina & "|1|Uplata EUR|100.50|0.00", "05.03." & Godina & "|1|Isplata EUR|0.00|40.25"},
+                                    Rows(Knj, "select datum, vrsta, opis, ulaz, izlaz from dnevnikblagajne order by id"))
+                   Finally
+                       BLAGAJNAD = 0
+                   End Try
+               End Sub)
+    End Sub
+
     ' Rules: the balances (the day's carry-over, the voucher's balance that posting needs).
     <Fact>
     Public Sub BalancesCarryIntoTheNextDayAndBindThePosting()
