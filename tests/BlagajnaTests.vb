@@ -343,6 +343,65 @@ Public Class BlagajnaTests
                End Sub)
     End Sub
 
+    ' Types typed in with "Tip ARTIKLA" left as it shows: saved with it, the window opens them again.
+    <Fact>
+    Public Sub TypesKeepTheItemTypeShown()
+        Ui.Run(Sub()
+                   Dim f = CashBook(tipovi:=False)
+                   f.ToolStripButton11.PerformClick()
+                   Pump()
+                   Dim s As frmDokumentiBL = Forms.frmDokumentiBL
+                   For Each g In {s.DataGridView1, s.DataGridView2}
+                       s.TabControl1.SelectedIndex = If(g Is s.DataGridView1, 0, 1)
+                       Pump()
+                       For Each opis In {"Pazar", "Isplata akontacije"}
+                           EditCell(g, g.NewRowIndex, 1, opis)
+                       Next
+                       g.CurrentCell = g.Rows(g.NewRowIndex).Cells(1)
+                   Next
+                   s.Button1.PerformClick()
+                   s.Close()
+                   Assert.Equal({"001|0", "002|0", "101|0", "102|0"}, Rows(PUTANJA_SEME_KNIZENJA, "select tip, artikl from dokumentiblagajne order by id"))
+                   f.ToolStripButton11.PerformClick()
+                   Pump()
+                   s = Forms.frmDokumentiBL
+                   s.DataGridView1.CurrentCell = s.DataGridView1.Rows(1).Cells(1)
+                   s.TabControl1.SelectedIndex = 1
+                   Pump()
+                   Assert.Equal("0 - NIŠTA", s.ComboBox1.Text)
+               End Sub)
+    End Sub
+
+    ' The foreign-currency book beside a saved domestic day, its carry-over taken from the cash book:
+    ' its first entry brings none of the domestic balance, and its day is saved once, as its own.
+    <Fact>
+    Public Sub ForeignCurrencyDayKeepsToItsOwnBalance()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   Dim main As frmMain = Forms.frmMain
+                   main.ComboBox3.Items.Add(PjJib & " - " & PjNaziv)
+                   main.ComboBox3.SelectedIndex = 0
+                   f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 4)
+                   Entry(f.ToolStripButton1, "001", "Pazar", 330.27D)
+                   NextDay(f, New Date(CInt(Godina), 3, 5))
+                   Dim ini As New IniFile(FIRMA_PATH & "\blagajna.ini")
+                   ini.PutINISetting("BLAGAJNA", "BLAGAJNA_DONOS_DA", "1")
+                   ini.PutINISetting("BLAGAJNA", "BLAGAJNA_DONOS_FIK", "0")
+                   main.StranaValuatToolStripMenuItem.PerformClick()
+                   Try
+                       f = Forms.frmDnevnikBlagajne
+                       f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 5)
+                       Entry(f.ToolStripButton1, "001", "Uplata EUR", 100.5D)
+                       Entry(f.ToolStripButton1, "102", "Isplata EUR", 40.25D, "77")
+                       f.ToolStripButton7.PerformClick()
+                       Assert.Equal({"04.03." & Godina & "|0|Pazar|330.27|0.00", "05.03." & Godina & "|1|Uplata EUR|100.50|0.00", "05.03." & Godina & "|1|Isplata EUR|0.00|40.25"},
+                                    Rows(Knj, "select datum, vrsta, opis, ulaz, izlaz from dnevnikblagajne order by id"))
+                   Finally
+                       BLAGAJNAD = 0
+                   End Try
+               End Sub)
+    End Sub
+
     ' Rules: the balances (the day's carry-over, the voucher's balance that posting needs).
     <Fact>
     Public Sub BalancesCarryIntoTheNextDayAndBindThePosting()
