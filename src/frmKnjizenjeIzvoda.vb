@@ -450,6 +450,9 @@ Public Class frmKnjizenjeIzvoda
         pdatabase.Close()
     End Sub
     Private Sub DataGridView1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DataGridView1.KeyPress
+        ' Mono's grid hands the key that starts an edit on to the editing TextBox, then raises its own
+        ' KeyPress for it too: the TextBox's has counted it.
+        If sender Is DataGridView1 And DataGridView1.IsCurrentCellInEditMode Then Exit Sub
         If e.KeyChar = Convert.ToChar(Keys.Escape) Then
             If DataGridView1.CurrentCell.ColumnIndex = 1 Then
 
@@ -644,6 +647,9 @@ Public Class frmKnjizenjeIzvoda
     End Sub
 
     Private Sub DataGridDOK_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridDOK.RowHeaderMouseClick
+        ' Mono's grid, left while its new line is edited, moves on to the next new line: the line
+        ' edited is the one above it.
+        If DataGridView1.CurrentRow.IsNewRow Then DataGridView1.CurrentCell = DataGridView1.Rows(DataGridView1.CurrentRow.Index - 1).Cells(1)
         DataGridView1.CurrentRow.Cells(1).Value = DataGridDOK.CurrentRow.Cells(2).Value 'VRSTA KNJIZENJA
 
         DataGridView1.CurrentRow.Cells(2).Value = DataGridDOK.CurrentRow.Cells(3).Value 'NASTAV.TIP
@@ -651,11 +657,15 @@ Public Class frmKnjizenjeIzvoda
 
 
         DataGridDOK.Visible = False
+        ' Mono gives the keyboard to no control once a click here has ended the grid's edit: the
+        ' grid takes it back, so that the next cell clicked takes what is typed.
+        DataGridView1.Focus()
         DataGridView1.CurrentRow.Cells(6).Selected = True
 
     End Sub
 
     Private Sub DataGridPart_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridPart.RowHeaderMouseClick
+        If DataGridView1.CurrentRow.IsNewRow Then DataGridView1.CurrentCell = DataGridView1.Rows(DataGridView1.CurrentRow.Index - 1).Cells(6)
 
         DataGridView1.CurrentRow.Cells(5).Value = DataGridPart.CurrentRow.Cells(1).Value 'SifraPart
         DataGridView1.CurrentRow.Cells(6).Value = DataGridPart.CurrentRow.Cells(2).Value 'NazivPart
@@ -667,6 +677,7 @@ Public Class frmKnjizenjeIzvoda
 
 
         DataGridPart.Visible = False
+        DataGridView1.Focus()
         DataGridView1.CurrentRow.Cells(6).Selected = True
 
     End Sub

@@ -193,27 +193,6 @@ Public Class ImportTests
         End Try
     End Sub
 
-    ' The look-up of the statement grid's partners answers in its third line as in the first.
-    <Fact>
-    Public Sub BankStatementLookUpAnswersInEveryLine()
-        Ui.Run(Sub()
-                   Company()
-                   NewVoucher().ToolStripButton20.PerformClick()
-                   Dim f As frmKnjizenjeIzvoda = Forms.frmKnjizenjeIzvoda
-                   Call New DAO.DBEngine().OpenDatabase(PARTNERI_A).Execute("insert into partneri (sifra, naziv, mjesto, entitet, tippartnera) values ('1', 'Kupac d.o.o.', 'Doboj', 'Republika Srpska', '0 - Registrovani PDV obveznik')")
-                   Dim g = f.DataGridView1
-                   g.Rows.Add() : g.Rows.Add() : g.Rows.Add()
-                   For Each red In {0, 2}
-                       g.CurrentCell = g.Rows(red).Cells(6)
-                       g.BeginEdit(True)
-                       GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.EditingControl, {New KeyPressEventArgs("K"c)})
-                       Assert.True(f.DataGridPart.Visible)
-                       ClickRowHeader(f.DataGridPart, 0)
-                       Assert.Equal("Kupac d.o.o.", g.Rows(red).Cells(6).Value)
-                   Next
-               End Sub)
-    End Sub
-
     <Fact>
     Public Sub ErkosDocumentsOfThePeriodAreBookedIntoTheVoucher()
         Ui.Run(Sub()
@@ -487,8 +466,9 @@ Public Class ImportTests
                              End Sub)
     End Sub
 
-    ' A statement's partner typed by name into its line and picked from the list; one amount cell of each
-    ' line left empty.
+    ' A statement's lines typed into the grid's new line with real key presses and clicks, as Mono hands
+    ' them on: the kind of booking and the partner found by part of their names and picked from the
+    ' look-ups; one amount cell of each line left empty.
     <Fact>
     Public Sub BankStatementWithCustomerAndSupplierPaymentsIsPosted()
         Ui.Run(Sub()
@@ -501,23 +481,26 @@ Public Class ImportTests
                    f.PodesavanjeToolStripMenuItem.PerformClick()
                    f.DataGridView2.Rows.Add("01", "Banka A", "2410", "", "", "")
                    f.Button1.PerformClick()
+                   f.TabControl2.SelectedTab = f.TabPage4
+                   f.DataGridView3.Rows.Add("N01", "Naplata od kupca", "2010", "Naplata", "1")
+                   f.DataGridView3.Rows.Add("I01", "Isplata dobavljacu", "4320", "Isplata", "1")
+                   f.DataGridView3.Rows.Add("P01", "Provizija banke", "5530", "Provizija", "1")
+                   f.Button2.PerformClick()
                    f.TabControl1.SelectedTab = f.TabPage1
                    f.ComboBox1.SelectedIndex = 0
                    f.TextBox1.Text = "9"
-                   For Each l In {({"Uplata", "2010", "Kup", "13", "117"}), ({"Isplata", "4320", "Dob", "12", "60"})}
-                       Dim r = f.DataGridView1.Rows.Add("", "", l(0), l(1))
-                       f.DataGridView1.Rows(r).Cells(CInt(l(3))).Value = CDec(l(4))
-                       f.DataGridView1.CurrentCell = f.DataGridView1.Rows(r).Cells(6)
-                       For Each c In l(2)
-                           GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {New KeyPressEventArgs(c)})
-                       Next
-                       Assert.True(f.DataGridPart.Visible)
-                       ClickRowHeader(f.DataGridPart, 0)
+                   Dim g = f.DataGridView1
+                   For Each l In {({"Napl", "Kup", "13", "117"}), ({"Ispl", "Dob", "12", "60"}), ({"Prov", "", "12", "2"})}
+                       Dim r = g.NewRowIndex
+                       ClickCellWindow(g, r, 1) : TypeKeys(f, l(0)) : ClickCellWindow(f.DataGridDOK, 0, -1)
+                       If l(1) <> "" Then ClickCellWindow(g, r, 6) : TypeKeys(f, l(1)) : ClickCellWindow(f.DataGridPart, 0, -1)
+                       ClickCellWindow(g, r, CInt(l(2))) : TypeKeys(f, l(3))
                    Next
-                   f.TextBox2.Text = "60" : f.TextBox3.Text = "117"
+                   g.EndEdit()
+                   f.TextBox2.Text = "62" : f.TextBox3.Text = "117"
                    f.SpremiToolStripMenuItem.PerformClick()
                    f.ProknjiziUFinansijskoKnjigovodstvoToolStripMenuItem.PerformClick()
-                   Assert.Equal({"2410 60.00 117.00 ", "2010 117.00 0.00 Kupac d.o.o.", "4320 0.00 60.00 Dobavljac d.o.o."},
+                   Assert.Equal({"2410 62.00 117.00 ", "2010 117.00 0.00 Kupac d.o.o.", "4320 0.00 60.00 Dobavljac d.o.o.", "5530 0.00 2.00 "},
                                 Rows(appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb", "select konto, duguje, potrazuje, partnernaziv from dnevnik order by id").Select(Function(x) x.Replace("|", " ")))
                End Sub)
     End Sub

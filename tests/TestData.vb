@@ -169,6 +169,36 @@ Public Module TestData
         ClickCell(g, row, -1)
     End Sub
 
+    ' A message to a control's window procedure, as Mono's X driver hands on a real key press or click.
+    Private Sub Send(c As Control, msg As Integer, wParam As Integer, lParam As Integer)
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {Message.Create(c.Handle, msg, New IntPtr(wParam), New IntPtr(lParam))})
+    End Sub
+
+    ' A real click on a grid's cell (column -1: its row header): the button pressed and released on the
+    ' grid's window, which moves the keyboard as Mono moves it.
+    Public Sub ClickCellWindow(g As DataGridView, row As Integer, column As Integer)
+        Dim r = g.GetCellDisplayRectangle(column, row, False)
+        Dim xy = (r.Y + r.Height \ 2) << 16 Or (r.X + r.Width \ 2)
+        Send(g, &H201, 1, xy) ' WM_LBUTTONDOWN
+        Send(g, &H202, 0, xy) ' WM_LBUTTONUP
+    End Sub
+
+    ' Real key presses: each key, pressed and then its character, goes to the control of the form that
+    ' has the keyboard, and nowhere while none has it.
+    Public Sub TypeKeys(f As Control, text As String)
+        For Each ch In text
+            Dim c = KeyboardControl(f)
+            If c Is Nothing Then Continue For
+            Send(c, &H100, AscW(Char.ToUpper(ch)), 0) ' WM_KEYDOWN
+            Send(c, &H102, AscW(ch), 0) ' WM_CHAR
+        Next
+    End Sub
+
+    Private Function KeyboardControl(c As Control) As Control
+        If c.Focused Then Return c
+        Return c.Controls.Cast(Of Control).Select(AddressOf KeyboardControl).FirstOrDefault(Function(x) x IsNot Nothing)
+    End Function
+
     ' The rows of a query, each row's fields joined with sep (amounts with two decimals, null as "").
     Public Function Rows(db As DAO.Database, sql As String, Optional sep As String = "|") As List(Of String)
         Dim l As New List(Of String)
