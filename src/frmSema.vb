@@ -822,6 +822,9 @@ Public Class frmSema
     End Sub
 
     Private Sub DataGridView1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DataGridView1.KeyPress
+        ' Mono's grid hands the key that starts an edit on to the editing TextBox, then raises its own
+        ' KeyPress for it too: the TextBox's has counted it.
+        If sender Is DataGridView1 And DataGridView1.IsCurrentCellInEditMode Then Exit Sub
 
         If (e.KeyChar = Convert.ToChar(Keys.Escape)) Then
 
@@ -997,11 +1000,16 @@ Public Class frmSema
 
     Private Sub DataGridKonto_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridKonto.RowHeaderMouseClick
         ' Copies the chosen account number into column 0 of the scheme row that was current when
-        ' the lookup opened.
+        ' the lookup opened. Mono's grid, left while its new line is edited, has moved on to the
+        ' next new line: the line edited is the one above it.
+        If DataGridView1.CurrentRow.IsNewRow Then DataGridView1.CurrentCell = DataGridView1.Rows(DataGridView1.CurrentRow.Index - 1).Cells(0)
         DataGridView1.CurrentRow.Cells(0).Value = DataGridKonto.CurrentRow.Cells(0).Value
 
         DataGridKonto.Visible = False
         Button1.Visible = False
+        ' Mono gives the keyboard to no control once a click here has ended the grid's edit: the
+        ' grid takes it back, so that the next cell clicked takes what is typed.
+        DataGridView1.Focus()
 
     End Sub
 

@@ -120,13 +120,15 @@ Public Class RegistriTests
                End Sub)
     End Sub
 
-    ' A new scheme for incoming invoices: the kind of document and unit, then its lines.
-    Private Shared Sub NovaSema(s As frmSema)
+    ' A new scheme for incoming invoices: the kind of document and unit, then its lines (none when not
+    ' given), saved.
+    Private Shared Sub NovaSema(s As frmSema, Optional redovi As Boolean = True)
         s.NovaToolStripMenuItem.PerformClick()
         s.ComboVrstaDok.SelectedIndex = 2
         s.ComboBox2.SelectedItem = "Veleprodaja" : s.ComboBox3.SelectedItem = "Bosna i Hercegovina"
         s.ComboBox4.SelectedItem = "Republika Srpska" : s.ComboBox5.SelectedItem = "Privredna organizacija"
         s.Button8.PerformClick()
+        If Not redovi Then Exit Sub
         s.DataGridView1.Rows.Add("1330", "Iznos bez PDV sa fakture", "0", "UFR", "", "", "")
         s.DataGridView1.Rows.Add("4320", "0", "Iznos sa PDV sa fakture", "UFR", "4340", "4330", "4320")
         s.SpremiToolStripMenuItem.PerformClick()
@@ -166,23 +168,21 @@ Public Class RegistriTests
                End Sub)
     End Sub
 
-    ' The account look-up of the scheme's grid answers in every line edited, as in the first.
+    ' A scheme's accounts typed into the grid's new line with real key presses and clicks, as Mono hands
+    ' them on, and picked from the look-up: each lands in its own line.
     <Fact>
-    Public Sub Sema_PretragaKontaUSvakomRedu()
+    Public Sub Sema_KontaUkucanaUNoviRedIIzabrana()
         Ui.Run(Sub()
                    NewData()
                    Dim s As frmSema = Forms.frmSema
                    s.Show()
-                   NovaSema(s)
+                   NovaSema(s, False)
                    Dim g = s.DataGridView1
-                   For Each red In {0, 1}
-                       g.CurrentCell = g.Rows(red).Cells(0)
-                       g.BeginEdit(True)
-                       GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.EditingControl, {New KeyPressEventArgs("1"c)})
-                       Assert.True(s.DataGridKonto.Visible)
-                       s.DataGridKonto.Visible = False
-                       g.EndEdit()
+                   For Each konto In {"133", "270", "432"}
+                       ClickCellWindow(g, g.NewRowIndex, 0) : TypeKeys(s, konto)
+                       ClickCellWindow(s.DataGridKonto, s.DataGridKonto.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = konto & "0").Index, -1)
                    Next
+                   Assert.Equal({"1330", "2700", "4320", Nothing}, g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
                End Sub)
     End Sub
 
