@@ -34,11 +34,11 @@ Partial Public Class frmKnjizenje
 
         DataGridKonto.Visible = False
         RIJECKONTO = ""
+        KONTO_PR = ""
         DataGridView4.Focus()
 
-        DataGridView4.CurrentCell = DataGridView4.CurrentRow.Cells(1)
-
         If Panel2.Visible Then
+            DataGridView4.CurrentCell = DataGridView4.CurrentRow.Cells(1)
 
 
             If RUCNO_KNJIZENJE = 0 Then
@@ -170,7 +170,9 @@ Partial Public Class frmKnjizenje
                 DataGridView2.CurrentRow.Cells(13).Value = Rst.Fields("pdv").Value
                 DataGridView2.CurrentRow.Cells(14).Value = Rst.Fields("tippartnera").Value
                 DataGridView2.CurrentCell = DataGridView2.CurrentRow.Cells(15)
-
+                ' The grid takes the focus from the list hidden below, as after an account is picked:
+                ' Mono leaves no window focused, and a click on the grid does not give it back.
+                DataGridView2.Focus()
             End If
 
             If Panel2.Visible Then DataGridView4.CurrentRow.Cells(6).Value = Rst.Fields("sifra").Value
@@ -312,6 +314,9 @@ Partial Public Class frmKnjizenje
 
         ' Amounts in 19-24 start as "0.00" and dates 15-17 come from the three date pickers.
         DataGridView2.CurrentRow.Cells(5).Value = ""
+        For i = 8 To 14
+            DataGridView2.CurrentRow.Cells(i).Value = ""
+        Next
         For i = 19 To 24
             DataGridView2.CurrentRow.Cells(i).Value = Format(0, "0.00")
         Next
@@ -320,6 +325,9 @@ Partial Public Class frmKnjizenje
         Next
         DataGridView2.CurrentRow.Cells(18).Value = ""
         DataGridView2.CurrentRow.Cells(33).Value = 0
+        DataGridView2.CurrentRow.Cells(36).Value = 0
+        DataGridView2.CurrentRow.Cells(37).Value = 0
+        DataGridView2.CurrentRow.Cells(39).Value = 0
         DataGridView2.CurrentRow.Cells(15).Value = DatePicker1.Value
         DataGridView2.CurrentRow.Cells(16).Value = DatePicker2.Value
         DataGridView2.CurrentRow.Cells(17).Value = DatePicker3.Value
@@ -499,6 +507,9 @@ Partial Public Class frmKnjizenje
     End Sub
 
     Private Sub DataGridView2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DataGridView2.KeyPress
+        ' The key that starts an edit is handed by Mono's grid to the new editing control and then
+        ' raised on the grid too; Windows' grid hands it to the editing control alone.
+        If sender Is DataGridView2 AndAlso DataGridView2.IsCurrentCellInEditMode Then Exit Sub
 
         If ColIndex = 8 Or ColIndex = 9 Then
             If e.KeyChar = Convert.ToChar(Keys.Right) Then
@@ -629,6 +640,9 @@ Partial Public Class frmKnjizenje
                 DataGridView2.CurrentRow.Cells(25).Value = Nalog4(25)
 
                 DataGridView2.CurrentRow.Cells(33).Value = 0
+                DataGridView2.CurrentRow.Cells(36).Value = 0
+                DataGridView2.CurrentRow.Cells(37).Value = 0
+                DataGridView2.CurrentRow.Cells(39).Value = 0
                 ' This dirty, EndEdit, clean sequence commits the values written into the new row,
                 ' so they are kept and a fresh blank row follows.
                 DataGridView2.NotifyCurrentCellDirty(True)

@@ -266,6 +266,8 @@ Public Class KnjizenjeTests
                                 Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje from dnevnik order by id"))
                End Sub)
     End Sub
+    ' Lines typed into the grid, each next one started with Enter: saved, opened again in the pop-up,
+    ' posted, then found in the KUF and, without a partner, by the partner check.
     <Fact>
     Public Sub ManualPostingInTheGrid()
         Ui.Run(Sub()
@@ -273,13 +275,61 @@ Public Class KnjizenjeTests
                    Dim k = NoviNalog()
                    k.ToolStripButton2.Visible = True
                    k.ToolStripButton2.PerformClick()
-                   Dim r = k.DataGridView2.CurrentRow
-                   r.Cells(5).Value = "01" : r.Cells(6).Value = "F-30" : r.Cells(18).Value = "1330" : r.Cells(19).Value = 100D
+                   Dim g = k.DataGridView2, period = Format(Now, "MM-yy")
+                   Dim r = g.CurrentRow
+                   r.Cells(5).Value = "01" : r.Cells(6).Value = "F-30" : r.Cells(38).Value = period
+                   r.Cells(8).Value = "100" : r.Cells(9).Value = "Dobavljac d.o.o." : r.Cells(12).Value = "4400000000009"
+                   For Each l In {({"4320", 0D, 117D}), ({"2700", 17D, 0D}), ({"1330", 50D, 0D}), ({"2010", 50D, 0D})}
+                       If l(0) <> "4320" Then GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+                       g.CurrentRow.Cells(18).Value = l(0) : g.CurrentRow.Cells(19).Value = l(1) : g.CurrentRow.Cells(20).Value = l(2)
+                   Next
+                   g.Rows(1).Cells(38).Value = period
                    Odgovor(False)
                    k.ToolStripButton7.PerformClick()
                    Pump()
                    Assert.Contains(Ui.Seen, Function(x) x.Contains("privremeno spremljen"))
-                   Assert.Equal({"U PRIPREMI 01 F-30 1330 100.00 0.00"}, Redovi(Tmp(), "select brojnaloga, tipdok, brojdok, konto, duguje, potrazuje from dnevnik"))
+                   Assert.Equal({"U PRIPREMI 01 F-30 4320 0.00 117.00", "U PRIPREMI 01 F-30 2700 17.00 0.00", "U PRIPREMI 01 F-30 1330 50.00 0.00", "U PRIPREMI 01 F-30 2010 50.00 0.00"},
+                                Redovi(Tmp(), "select brojnaloga, tipdok, brojdok, konto, duguje, potrazuje from dnevnik order by id"))
+                   ClickCell(g, 1, 18)
+                   k.ToolStripButton25.Visible = True
+                   k.ToolStripButton25.PerformClick()
+                   Assert.Equal("2700", CType(Forms.frmKnjizenjPOPUP, frmKnjizenjPOPUP).Label23.Text)
+                   CType(Forms.frmKnjizenjPOPUP, frmKnjizenjPOPUP).Close()
+                   k.TextBox6.Text = "Ulazne fakture"
+                   Odgovor(True)
+                   k.Button3_Click(Nothing, Nothing)
+                   Pump()
+                   Assert.Contains("F-30", KufKifTests.OpenBooks(period).DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells(6).Value)))
+                   Dim n As frmNeispravniPartneri = Forms.frmNeispravniPartneri
+                   n.Show()
+                   Assert.Equal({"2010"}, n.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells(9).Value)))
+               End Sub)
+    End Sub
+
+    ' Grid posting's look-ups with the keys and clicks of a user: a partner found by part of its name
+    ' after one click on its cell and picked, an account picked from its list, and the next look-up.
+    <Fact>
+    Public Sub GridLookUpsAnswerTheUsersKeysAndClicks()
+        Ui.Run(Sub()
+                   Firma()
+                   Partner()
+                   POMOC_KONTO = 1
+                   Try
+                       Dim k = NoviNalog()
+                       k.ToolStripButton2.Visible = True
+                       k.ToolStripButton2.PerformClick()
+                       Dim g = k.DataGridView2
+                       ClickCellWindow(g, 0, 9) : TypeKeys(k, "Dob")
+                       ClickCellWindow(k.DataGridPart, 0, 2)
+                       Assert.Equal("Dobavljac d.o.o.", g.Rows(0).Cells(9).Value)
+                       ClickCellWindow(g, 0, 18) : TypeKeys(k, "270")
+                       ClickCellWindow(k.DataGridKonto, 1, 0)
+                       Assert.Equal("2700", g.Rows(0).Cells(18).Value)
+                       ClickCellWindow(g, 0, 18) : TypeKeys(k, "133")
+                       Assert.True(k.DataGridKonto.Visible)
+                   Finally
+                       POMOC_KONTO = 0
+                   End Try
                End Sub)
     End Sub
 

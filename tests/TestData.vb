@@ -174,11 +174,11 @@ Public Module TestData
         GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {Message.Create(c.Handle, msg, New IntPtr(wParam), New IntPtr(lParam))})
     End Sub
 
-    ' A real click on a grid's cell (column -1: its row header): the button pressed and released on the
-    ' grid's window, which moves the keyboard as Mono moves it.
+    ' A real click on a grid's cell (column -1: its row header), on the start of its text: the button
+    ' pressed and released on the grid's window, which moves the keyboard as Mono moves it.
     Public Sub ClickCellWindow(g As DataGridView, row As Integer, column As Integer)
         Dim r = g.GetCellDisplayRectangle(column, row, False)
-        Dim xy = (r.Y + r.Height \ 2) << 16 Or (r.X + r.Width \ 2)
+        Dim xy = (r.Y + r.Height \ 2) << 16 Or (r.X + 6)
         Send(g, &H201, 1, xy) ' WM_LBUTTONDOWN
         Send(g, &H202, 0, xy) ' WM_LBUTTONUP
     End Sub
