@@ -470,6 +470,8 @@ Partial Public Class frmKnjizenje
 
 
     Private Sub datagridview4_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DataGridView4.KeyPress
+        ' The key that starts an edit reaches the editing control alone, as on Windows (see DataGridView2_KeyPress).
+        If sender Is DataGridView4 AndAlso DataGridView4.IsCurrentCellInEditMode Then Exit Sub
 
         ' Escape hides all three suggestion lists.
         If e.KeyChar = Convert.ToChar(27) Then

@@ -258,7 +258,9 @@ Public Class KnjizenjeTests
                    Dim g = k.DataGridView4
                    Upisi(g, "117") : Tab(g)
                    ClickCell(g, 1, 2) : Upisi(g, "17") : Tab(g)
-                   ClickCell(g, 2, 0) : Upisi(g, "6120") : Tab(g)
+                   ClickCellWindow(g, 2, 0) : TypeKeys(g, "60")
+                   Assert.True(k.DataGridKonto.Visible)
+                   Upisi(g, "6120") : Tab(g)
                    ClickCell(g, 2, 2) : Upisi(g, "100") : Tab(g)
                    k.Button17.PerformClick()
                    Pump()
