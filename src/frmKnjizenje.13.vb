@@ -258,10 +258,11 @@ Partial Public Class frmKnjizenje
             Dim heighestRow As Single = 0
 
             For Each cell As DataGridViewCell In row.Cells
+                If Not cell.Visible Then Continue For ' the hidden columns stay off the page
                 Dim rect As New RectangleF(nextLeft, nextTop, cell.Size.Width, cell.Size.Height)
                 e.Graphics.DrawRectangle(Pens.Black, rect.Left, rect.Top, rect.Width, rect.Height)
-                ' While newpage is set, the row's cell sizes frame the column headers instead of
-                ' its values, and mRow still advances past that row.
+                ' While newpage is set, the row's cell sizes frame the column headers, and the row
+                ' itself follows below them.
                 If newpage = True Then		 'If the newpage variable then draw the headings
                     e.Graphics.DrawString(DataGridSelekt.Columns(cell.ColumnIndex).HeaderText, gridview.Font, Brushes.Black, rect, cellFormat)
                 Else		                  'Print the data not the headings
@@ -272,17 +273,15 @@ Partial Public Class frmKnjizenje
                 heighestRow = Math.Max(heighestRow, rect.Height)
             Next
 
+            If newpage = False Then mRow += 1
             newpage = False
             nextTop += heighestRow
-            mRow += 1
 
             ' Breaks the page when another row of the same height would not fit above the bottom
-            ' margin. mRow steps back one because the next page draws its headers in that row's
-            ' cell sizes and then advances past it.
+            ' margin; the next page starts with the headings.
             If heighestRow + nextTop > e.MarginBounds.Bottom Then
                 e.HasMorePages = True 'Determines whether to print another page
 
-                mRow -= 1
                 newpage = True
 
                 Exit Sub

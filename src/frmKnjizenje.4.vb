@@ -369,7 +369,11 @@ Partial Public Class frmKnjizenje
         ' A copy of each DataGridView2 column is added to DataGridSelekt on every call, giving it
         ' the same layout.
         For Each column As DataGridViewColumn In DataGridView2.Columns
-            DataGridSelekt.Columns.Add(column.Clone())
+            ' Mono's copy keeps the display place of the column copied: it takes the next one, as
+            ' in Windows.
+            Dim kopija As DataGridViewColumn = column.Clone()
+            kopija.DisplayIndex = DataGridSelekt.Columns.Count
+            DataGridSelekt.Columns.Add(kopija)
         Next
         Button15.Enabled = False
         Timer3.Enabled = True

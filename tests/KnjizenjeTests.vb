@@ -1,4 +1,4 @@
-﻿''' <summary>
+''' <summary>
 ''' Posting vouchers: frmKnjizenje, its panels and windows, driven through the program's own forms on
 ''' the test company (TestData), then the rules the posting rests on.
 ''' </summary>
@@ -499,6 +499,41 @@ Public Class KnjizenjeTests
                    k.ToolStripButton24.PerformClick()
                    Assert.Equal("117,00", k.Label18.Text)
                    Assert.Equal("ZBIR IZABRANIH STAVKI", k.GroupBox3.Text)
+               End Sub)
+    End Sub
+
+    ' "Štampaj odabrano": the lines the filter chose are shown in their columns, and their preview, at
+    ' its real size, draws each of them under the headings, without the hidden columns, and again so.
+    <Fact>
+    Public Sub SelectedLinesAreShownAndPreviewed()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
+                   k.ComboKolona.SelectedIndex = k.ComboKolona.Items.IndexOf("Tip dokumenta")
+                   k.ComboVrijednost.Text = "01"
+                   k.ButtonFilter.PerformClick()
+                   Dim g = k.DataGridSelekt
+                   Assert.Equal(Enumerable.Range(0, g.ColumnCount), g.Columns.Cast(Of DataGridViewColumn).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.Index))
+                   Dim page = Function()
+                                  Dim png As New IO.MemoryStream()
+                                  Ui.OnDialog = Sub(d)
+                                                    Ui.OnDialog = Nothing
+                                                    Dim p = CType(d, PrintPreviewDialog).PrintPreviewControl
+                                                    p.Zoom = 1
+                                                    Dim b As New Bitmap(p.Width, p.Height)
+                                                    p.DrawToBitmap(b, New Rectangle(0, 0, p.Width, p.Height))
+                                                    b.Save(png, Imaging.ImageFormat.Png)
+                                                    d.Close()
+                                                End Sub
+                                  k.Button16.PerformClick()
+                                  Return png.ToArray()
+                              End Function
+                   Dim first = page()
+                   Assert.Equal(first, page())
+                   g.Rows(1).Cells(2).Value = "X" ' a hidden column
+                   Assert.Equal(first, page())
+                   g.Rows(0).Cells(6).Value = "F-99" ' the first line
+                   Assert.NotEqual(first, page())
                End Sub)
     End Sub
 

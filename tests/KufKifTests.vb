@@ -1,4 +1,4 @@
-﻿''' <summary>
+''' <summary>
 ''' The VAT books: KUF/KIF reviewed and corrected for a month (frmKUFKIF), the voucher behind a line,
 ''' the ePDV records, and the VAT refunds to foreign citizens (frmPovratPDV), on posted vouchers.
 ''' </summary>

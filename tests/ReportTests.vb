@@ -272,43 +272,6 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub SelectedVoucherLinesArePreviewedWithTheirHeadings()
-        Ui.Run(Sub()
-                   Company()
-                   Dim k As frmKnjizenje = Global.quaviria.My.MyProject.Forms.frmKnjizenje
-                   k.Show()
-                   Dim t As New DataTable()
-                   t.Columns.Add("konto") : t.Columns.Add("partnernaziv") : t.Columns.Add("duguje")
-                   t.Rows.Add("2020", "Bor", "300.00") : t.Rows.Add("6120", "Lipa", "0.00")
-                   k.TabControl1.SelectedIndex = 1 : k.DataGridSelekt.Visible = True
-                   k.DataGridSelekt.DataSource = t
-                   Application.DoEvents()
-                   Assert.Equal(2, k.DataGridSelekt.RowCount)
-                   ' "Štampaj odabrano": the page its preview shows, at its real size.
-                   Dim shown = Function()
-                                   Dim page As New IO.MemoryStream()
-                                   Ui.OnDialog = Sub(d)
-                                                     Ui.OnDialog = Nothing
-                                                     Dim p = CType(d, PrintPreviewDialog).PrintPreviewControl
-                                                     p.Zoom = 1
-                                                     Dim b As New Bitmap(p.Width, p.Height)
-                                                     p.DrawToBitmap(b, New Rectangle(0, 0, p.Width, p.Height))
-                                                     b.Save(page, Imaging.ImageFormat.Png)
-                                                     d.Close()
-                                                 End Sub
-                                   k.Button16.PerformClick()
-                                   Return page.ToArray()
-                               End Function
-                   ' Shown again, the page has its headings again; another line's text changes it.
-                   Dim first = shown()
-                   Assert.Equal(first, shown())
-                   t.Rows(1)(1) = "Hrast"
-                   Assert.NotEqual(first, shown())
-                   Assert.Empty(Ui.Seen.Where(Function(x) x.Contains("Object reference")))
-               End Sub)
-    End Sub
-
-    <Fact>
     Public Sub OpenItemStatementsArePreviewedPrintedAndExported()
         Ui.Run(Sub()
                    Company()
