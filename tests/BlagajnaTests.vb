@@ -17,6 +17,13 @@ Public Class BlagajnaTests
         Return Rows(db, "select konto, duguje, potrazuje from " & table & " " & where & " order by id")
     End Function
 
+    ' The cash book's settings (Podešavanja), opened from its toolbar, after their first tick.
+    Private Shared Function Podesavanja(f As frmDnevnikBlagajne) As frmDokumentiBL
+        f.ToolStripButton11.PerformClick()
+        Pump()
+        Return Forms.frmDokumentiBL
+    End Function
+
     ' A company at the start (its tables made as the start makes them), with the cash book's
     ' settings (blagajna.ini), a receipt type and two payment types (a deposit to the bank, a
     ' supplier payment), a supplier from the Federation, and the cash book opened from Dokumenti ›
@@ -312,9 +319,7 @@ Public Class BlagajnaTests
     Public Sub NewCompanyGetsItsFirstDocumentTypes()
         Ui.Run(Sub()
                    Dim f = CashBook(tipovi:=False)
-                   f.ToolStripButton11.PerformClick()
-                   Pump()
-                   Dim s As frmDokumentiBL = Forms.frmDokumentiBL
+                   Dim s = Podesavanja(f)
                    For Each t In {"Uplatnica|2430|1", "Pazar karticom|2433|3"}
                        Dim r = s.DataGridView1.NewRowIndex
                        EditCell(s.DataGridView1, r, 1, t.Split("|"c)(0))
@@ -335,9 +340,7 @@ Public Class BlagajnaTests
                    s.Close()
                    Assert.Equal({"001|Uplatnica|0|2430||1", "002|Pazar karticom|0|2433||3", "101|Polog pazara|1||2430|8", "102|Isplata dobavljacu|1||2430|1"},
                                 Rows(PUTANJA_SEME_KNIZENJA, "select tip, opis, grupa, kontod, kontop, artikl from dokumentiblagajne order by id"))
-                   f.ToolStripButton11.PerformClick()
-                   Pump()
-                   s = Forms.frmDokumentiBL
+                   s = Podesavanja(f)
                    Assert.Equal({"Uplatnica", "Pazar karticom", Nothing}, s.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
                    Assert.Equal({"Polog pazara", "Isplata dobavljacu", Nothing}, s.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
                End Sub)
@@ -348,9 +351,7 @@ Public Class BlagajnaTests
     Public Sub TypesKeepTheItemTypeShown()
         Ui.Run(Sub()
                    Dim f = CashBook(tipovi:=False)
-                   f.ToolStripButton11.PerformClick()
-                   Pump()
-                   Dim s As frmDokumentiBL = Forms.frmDokumentiBL
+                   Dim s = Podesavanja(f)
                    For Each g In {s.DataGridView1, s.DataGridView2}
                        s.TabControl1.SelectedIndex = If(g Is s.DataGridView1, 0, 1)
                        Pump()
@@ -362,9 +363,7 @@ Public Class BlagajnaTests
                    s.Button1.PerformClick()
                    s.Close()
                    Assert.Equal({"001|0", "002|0", "101|0", "102|0"}, Rows(PUTANJA_SEME_KNIZENJA, "select tip, artikl from dokumentiblagajne order by id"))
-                   f.ToolStripButton11.PerformClick()
-                   Pump()
-                   s = Forms.frmDokumentiBL
+                   s = Podesavanja(f)
                    s.DataGridView1.CurrentCell = s.DataGridView1.Rows(1).Cells(1)
                    s.TabControl1.SelectedIndex = 1
                    Pump()
