@@ -519,6 +519,7 @@ Public Class KnjizenjeTests
                                   Ui.OnDialog = Sub(d)
                                                     Ui.OnDialog = Nothing
                                                     Dim p = CType(d, PrintPreviewDialog).PrintPreviewControl
+                                                    d.Size = New Size(900, 1200)
                                                     p.Zoom = 1
                                                     Dim b As New Bitmap(p.Width, p.Height)
                                                     p.DrawToBitmap(b, New Rectangle(0, 0, p.Width, p.Height))
@@ -534,6 +535,14 @@ Public Class KnjizenjeTests
                    Assert.Equal(first, page())
                    g.Rows(0).Cells(6).Value = "F-99" ' the first line
                    Assert.NotEqual(first, page())
+                   ' The page keeps the widths the user gives the selection's columns: narrowed, the
+                   ' columns before the account leave room for the account, debit and credit.
+                   For Each c As DataGridViewColumn In g.Columns
+                       If c.Index < 18 Then c.Width = 30
+                   Next
+                   Dim narrow = page()
+                   g.Rows(2).Cells(20).Value = 118D ' the last line's credit
+                   Assert.NotEqual(narrow, page())
                End Sub)
     End Sub
 
