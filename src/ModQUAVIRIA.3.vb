@@ -253,7 +253,8 @@ Partial Module ModQUAVIRIA
 
     ' Mono's DataGridView raises no RowHeaderMouseClick or RowHeaderMouseDoubleClick, and a click on a
     ' row's header only selects the row: the grids whose row headers pick a row get both from the mouse
-    ' clicks on a row's header, as on Windows, where the row also becomes current.
+    ' clicks on a row's header, as on Windows, where the row also becomes current; a click with Ctrl or
+    ' Shift keeps the lines they select, which Mono's grid drops when its current cell is set.
     Public Sub ZaglavljaRedova(ByVal ParamArray Grids() As DataGridView)
         For Each G In Grids
             AddHandler G.MouseClick, Sub(s, e) KlikNaZaglavlje(G, e, "OnRowHeaderMouseClick")
@@ -264,7 +265,7 @@ Partial Module ModQUAVIRIA
     Private Sub KlikNaZaglavlje(ByVal G As DataGridView, ByVal e As MouseEventArgs, ByVal Dogadjaj As String)
         Dim H As DataGridView.HitTestInfo = G.HitTest(e.X, e.Y)
         If H.Type <> DataGridViewHitTestType.RowHeader Then Exit Sub
-        G.CurrentCell = G.Rows(H.RowIndex).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        If Control.ModifierKeys = Keys.None Then G.CurrentCell = G.Rows(H.RowIndex).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
         GetType(DataGridView).GetMethod(Dogadjaj, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {New DataGridViewCellMouseEventArgs(-1, H.RowIndex, e.X, e.Y, e)})
     End Sub
 

@@ -445,6 +445,8 @@ Partial Public Class frmKnjizenje
                 If Not brisanje.Cancel Then CType(red.DataBoundItem, DataRowView).Delete()
             Next
             DataGridView2.ClearSelection()
+            ' Mono leaves the keyboard with no control once the question is answered: the grid takes it back.
+            DataGridView2.Focus()
         End If
     End Sub
 

@@ -465,6 +465,43 @@ Public Class KnjizenjeTests
                End Sub)
     End Sub
 
+    ' A click on a line's header and a Ctrl+click on another's choose both: they are summed, and Del
+    ' asks about and removes each.
+    <Fact>
+    Public Sub CtrlClickOnRowHeadersChoosesSeveralLines()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
+                   Dim g = k.DataGridView2
+                   ClickCellWindow(g, 0, -1)
+                   HoldingCtrl(Sub() ClickCellWindow(g, 2, -1))
+                   k.ToolStripButton24.PerformClick()
+                   Assert.Equal({"100,00", "117,00"}, {k.Label18.Text, k.Label19.Text})
+                   PressKey(k, Keys.Delete)
+                   Pump()
+                   Assert.Equal(2, Ui.Seen.Where(Function(x) x.Contains("izbrisati ovu stavku")).Count())
+                   Assert.Equal({"2700"}, Redovi(Tmp(), "select konto from dnevnik"))
+                   Assert.Equal({"17,00", "0,00"}, {k.Label18.Text, k.Label19.Text})
+               End Sub)
+    End Sub
+
+    ' Once a line is deleted with Del, the grid keeps the keyboard: a click on another line's header and
+    ' Del again remove that line.
+    <Fact>
+    Public Sub DelAgainAfterALineIsDeleted()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog({"1330", 100D, 0D}, {"2700", 17D, 0D}, {"4320", 0D, 117D})
+                   Dim g = k.DataGridView2
+                   For Each konto In {"1330", "4320"}
+                       ClickCellWindow(g, g.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(18).Value = konto).Index, -1)
+                       PressKey(k, Keys.Delete)
+                       Pump()
+                   Next
+                   Assert.Equal({"2700"}, Redovi(Tmp(), "select konto from dnevnik"))
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub PickTheVoucherNumber()
         Ui.Run(Sub()

@@ -194,6 +194,25 @@ Public Module TestData
         Next
     End Sub
 
+    ' A key that types no character (Del), pressed where the keyboard is, as TypeKeys types.
+    Public Sub PressKey(f As Control, k As Keys)
+        Dim c = KeyboardControl(f)
+        If c IsNot Nothing Then Send(c, &H100, k, 0) ' WM_KEYDOWN
+    End Sub
+
+    ' Ctrl held down while the body runs, as Mono's X driver notes a key that is held.
+    Public Sub HoldingCtrl(body As Action)
+        Dim driver = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11")
+        Dim keyboard = driver.GetField("Keyboard", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Dim held As Byte() = keyboard.GetType().GetField("key_state_table", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(keyboard)
+        held(Keys.ControlKey) = &H80
+        Try
+            body()
+        Finally
+            held(Keys.ControlKey) = 0
+        End Try
+    End Sub
+
     Private Function KeyboardControl(c As Control) As Control
         If c.Focused Then Return c
         Return c.Controls.Cast(Of Control).Select(AddressOf KeyboardControl).FirstOrDefault(Function(x) x IsNot Nothing)
