@@ -993,6 +993,12 @@ Public Class frmSema
 
     End Sub
 
+    Private Sub DataGridKonto_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridKonto.CellClick
+        ' Mono gives the list no keyboard when a click on its row ends the scheme grid's edit: it
+        ' takes it, so that Enter picks the row.
+        DataGridKonto.Focus()
+    End Sub
+
     Private Sub DataGridKonto_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridKonto.RowEnter
 
 
@@ -1016,12 +1022,8 @@ Public Class frmSema
     Private Sub DataGridKonto_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridKonto.KeyDown
 
 
-        If e.KeyCode = Keys.Enter Then
-
-            DataGridView1.CurrentRow.Cells(0).Value = DataGridKonto.CurrentRow.Cells(0).Value
-            DataGridKonto.Visible = False
-            Button1.Visible = False
-        End If
+        ' Enter picks the row as a click on its header does.
+        If e.KeyCode = Keys.Enter Then DataGridKonto_RowHeaderMouseClick(sender, Nothing)
 
     End Sub
 

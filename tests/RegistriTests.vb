@@ -186,6 +186,26 @@ Public Class RegistriTests
                End Sub)
     End Sub
 
+    ' The same accounts, each picked with a click on its row and Enter, land in their own lines and are saved.
+    <Fact>
+    Public Sub Sema_KontaIzabranaKlikomIEnterom()
+        Ui.Run(Sub()
+                   NewData()
+                   Dim s As frmSema = Forms.frmSema
+                   s.Show()
+                   NovaSema(s, False)
+                   Dim g = s.DataGridView1
+                   For Each konto In {"133", "270", "432"}
+                       ClickCellWindow(g, g.NewRowIndex, 0) : TypeKeys(s, konto)
+                       ClickCellWindow(s.DataGridKonto, s.DataGridKonto.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = konto & "0").Index, 0)
+                       TypeKeys(s, vbCr)
+                       g.CurrentRow.Cells(3).Value = "UFR"
+                   Next
+                   s.SpremiToolStripMenuItem.PerformClick()
+                   Assert.Equal({"1330", "2700", "4320"}, Rows(PUTANJA_SEME_KNIZENJA, "select konto from sema order by id"))
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub Sema_ExportIImportIzmedjuFirmi()
         Ui.Run(Sub()
