@@ -38,6 +38,9 @@ Partial Public Class frmKnjizenje
         DataGridView4.Focus()
 
         If Panel2.Visible Then
+            ' Mono's grid, left while its new line is edited, has moved on to the next new line: the
+            ' line edited is the one above it.
+            If DataGridView4.CurrentRow.IsNewRow Then DataGridView4.CurrentCell = DataGridView4.Rows(DataGridView4.CurrentRow.Index - 1).Cells(1)
             DataGridView4.CurrentCell = DataGridView4.CurrentRow.Cells(1)
 
 

@@ -268,6 +268,37 @@ Public Class KnjizenjeTests
                                 Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje from dnevnik order by id"))
                End Sub)
     End Sub
+
+    ' Other documents in semi-automatic posting: accounts typed as first digits into the new line and
+    ' picked with a click in the list land in their own lines and are posted with them.
+    <Fact>
+    Public Sub SemiAutomaticAccountsPickedFromTheList()
+        Ui.Run(Sub()
+                   Firma()
+                   Dim k = NoviNalog()
+                   k.ToolStripButton3.Visible = True
+                   k.ToolStripButton3.PerformClick()
+                   k.Combo3.Focus()
+                   k.Combo3.SelectedIndex = 3 ' Troskovi
+                   Tipka(k.Combo3, Keys.Enter)
+                   k.TextBox20.Text = "T-1"
+                   Tipka(k.TextBox20, Keys.Enter)
+                   Dim g = k.DataGridView4
+                   ' Each account and its amount, the credit after a Tab.
+                   For Each l In {({"133", "100"}), ({"270", "17"}), ({"432", vbTab & "117"})}
+                       ClickCellWindow(g, g.NewRowIndex, 0) : TypeKeys(g, l(0))
+                       ClickCellWindow(k.DataGridKonto, k.DataGridKonto.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = l(0) & "0").Index, 0)
+                       If l(1).StartsWith(vbTab) Then Tab(g)
+                       TypeKeys(g, l(1).Trim())
+                   Next
+                   ClickCellWindow(g, g.NewRowIndex, 0)
+                   k.Button17.PerformClick()
+                   Pump()
+                   Assert.Equal({"23 T-1 1330 100.00 0.00", "23 T-1 2700 17.00 0.00", "23 T-1 4320 0.00 117.00"},
+                                Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje from dnevnik order by id"))
+               End Sub)
+    End Sub
+
     ' Lines typed into the grid, each next one started with Enter: saved, opened again in the pop-up,
     ' posted, then found in the KUF and, without a partner, by the partner check.
     <Fact>
