@@ -507,6 +507,8 @@ Partial Public Class frmKnjizenje
                 If RUCNO_KNJIZENJE = 0 Then
                     DataGridView1.CurrentRow.Cells(0).Value = DataGridKonto.CurrentRow.Cells(0).Value
                 Else
+                    ' Mono's grid, left while its new line is edited, has moved on to the next new line.
+                    If DataGridView4.CurrentRow.IsNewRow Then DataGridView4.CurrentCell = DataGridView4.Rows(DataGridView4.CurrentRow.Index - 1).Cells(0)
                     DataGridView4.CurrentRow.Cells(0).Value = DataGridKonto.CurrentRow.Cells(0).Value
                     DataGridView4.Focus()
 
