@@ -169,9 +169,12 @@ Public Class RegistriTests
     End Sub
 
     ' A scheme's accounts typed into the grid's new line with real key presses and clicks, as Mono hands
-    ' them on, and picked from the look-up: each lands in its own line.
-    <Fact>
-    Public Sub Sema_KontaUkucanaUNoviRedIIzabrana()
+    ' them on, and picked from the look-up with a click on the row's header (column -1), or on the row
+    ' and Enter: each lands in its own line and is saved.
+    <Theory>
+    <InlineData(-1)>
+    <InlineData(0)>
+    Public Sub Sema_KontaUkucanaUNoviRedIIzabrana(kolona As Integer)
         Ui.Run(Sub()
                    NewData()
                    Dim s As frmSema = Forms.frmSema
@@ -180,27 +183,11 @@ Public Class RegistriTests
                    Dim g = s.DataGridView1
                    For Each konto In {"133", "270", "432"}
                        ClickCellWindow(g, g.NewRowIndex, 0) : TypeKeys(s, konto)
-                       ClickCellWindow(s.DataGridKonto, s.DataGridKonto.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = konto & "0").Index, -1)
-                   Next
-                   Assert.Equal({"1330", "2700", "4320", Nothing}, g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
-               End Sub)
-    End Sub
-
-    ' The same accounts, each picked with a click on its row and Enter, land in their own lines and are saved.
-    <Fact>
-    Public Sub Sema_KontaIzabranaKlikomIEnterom()
-        Ui.Run(Sub()
-                   NewData()
-                   Dim s As frmSema = Forms.frmSema
-                   s.Show()
-                   NovaSema(s, False)
-                   Dim g = s.DataGridView1
-                   For Each konto In {"133", "270", "432"}
-                       ClickCellWindow(g, g.NewRowIndex, 0) : TypeKeys(s, konto)
-                       ClickCellWindow(s.DataGridKonto, s.DataGridKonto.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = konto & "0").Index, 0)
-                       TypeKeys(s, vbCr)
+                       ClickCellWindow(s.DataGridKonto, s.DataGridKonto.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = konto & "0").Index, kolona)
+                       If kolona = 0 Then TypeKeys(s, vbCr)
                        g.CurrentRow.Cells(3).Value = "UFR"
                    Next
+                   Assert.Equal({"1330", "2700", "4320", Nothing}, g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value))
                    s.SpremiToolStripMenuItem.PerformClick()
                    Assert.Equal({"1330", "2700", "4320"}, Rows(PUTANJA_SEME_KNIZENJA, "select konto from sema order by id"))
                End Sub)
