@@ -297,6 +297,8 @@ Partial Public Class frmKnjizenje
                          Rs.Fields(14).Value = PARTNER_TIP
                          If Partnerski Then Rs.Fields(22).Value = PDVKojiSeMozeOdbiti
                          If Partnerski Or Konto = KONTO_PDV_ULAZNI Then Rs.Fields(23).Value = PDVKojiSeNeMozeOdbiti
+                         ' The VAT line carries the invoice's net, the base the KUF and KIF read from it, as the pop-up writes it.
+                         If Strings.Left(Konto, 2) = Strings.Left(KONTO_PDV_ULAZNI, 2) Or Strings.Left(Konto, 2) = Strings.Left(KONTO_PDV_IZLAZNI, 2) Then Rs.Fields("osnovicapdv").Value = IznosSaPDV - IznosPDV - OstaliIznos
                          Rs.Fields(15).Value = DATUM_PRIJEMA
                          Rs.Fields(16).Value = DATUM_DOKUMENTA
                          Rs.Fields(17).Value = DATUM_PRIJEMA

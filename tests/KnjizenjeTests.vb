@@ -214,24 +214,26 @@ Public Class KnjizenjeTests
                    Assert.Equal("Doboj", k.Label59.Text)
                    k.TextBox10.Text = "F-15"
                    k.CheckBox1.Checked = True
-                   k.TextBox1.Text = "100"
+                   k.TextBox1.Text = "120,50"
                    Napusti(k.TextBox1)
-                   Assert.Equal("117,00", k.TextBox3.Text)
+                   Assert.Equal("140,99", k.TextBox3.Text)
                    k.Button4.PerformClick()
                    Pump()
-                   Assert.Equal({"01 F-15 1330 100.00 0.00 100", "01 F-15 2700 17.00 0.00 100", "01 F-15 4320 0.00 117.00 100"},
-                                Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje, partnersifra from dnevnik order by id"))
+                   ' The VAT line carries the net as its base.
+                   Assert.Equal({"01 F-15 1330 120.50 0.00 100 0.00", "01 F-15 2700 20.49 0.00 100 120.50", "01 F-15 4320 0.00 140.99 100 0.00"},
+                                Redovi(Tmp(), "select tipdok, brojdok, konto, duguje, potrazuje, partnersifra, osnovicapdv from dnevnik order by id"))
                    Assert.Equal(3, k.DataGridView2.Rows.Count)
-                   ' Posted, the invoice is one row of its month's KUF and of the eKUF, with its supplier.
+                   ' Posted, the invoice is one row of its month's KUF and of the eKUF, with its supplier, net and gross
+                   ' (not the net of 17 % that the VAT alone gives, 120,53).
                    k.TextBox6.Text = "Ulazne fakture"
                    Odgovor(True)
                    k.Button3_Click(Nothing, Nothing)
                    Pump()
                    KufKifTests.NewEpdv()
                    Dim kuf = KufKifTests.OpenBooks(Redovi(Knj(), "select epdvporeski from dnevnik")(0))
-                   Assert.Equal({"Dobavljac d.o.o."}, kuf.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(5).Value)))
+                   Assert.Equal({"Dobavljac d.o.o. 120,50 20,49 140,99"}, kuf.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(5).Value & Format(r.Cells(7).Value, " 0.00") & Format(r.Cells(8).Value, " 0.00") & Format(r.Cells(9).Value, " 0.00")))
                    kuf.Button1.PerformClick()
-                   Assert.Equal(1, Query(FIRMA_BAZA_EPDV, "select * from ekuf").RecordCount)
+                   Assert.Equal({"120.50 140.99"}, Rows(New DAO.DBEngine().OpenDatabase(FIRMA_BAZA_EPDV), "select iznosbezpdv, iznossapdv from ekuf", " "))
                End Sub)
     End Sub
 
