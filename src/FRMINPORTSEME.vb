@@ -32,17 +32,24 @@ Public Class frmInportseme
         Dim rs2 As DAO.Recordset
 
         db = dbe.OpenDatabase(PATH_GLAVNA_BAZA)
+        Try
 
         ' The first 13 characters of the selected item are taken as the company's jib, so this
         ' works only while list items begin with the full 13-character jib. Single quotes are
         ' doubled to keep the SQL literal intact.
         rs2 = db.OpenRecordset("select * from firme where jib ='" & Replace(Microsoft.VisualBasic.Left(ComboBox1.Text, 13), "'", "''") & "'")
+        If rs2.EOF Then
+            MsgBox("Izaberite firmu")
+            Exit Sub
+        End If
         BazaDestinacijaSema = rs2.Fields("BazaSema").Value
 
 
         rs1 = db.OpenRecordset("select * from firme where jib ='" & Replace(FIRMA_SIFRA, "'", "''") & "'")
         BazaFirmaSema = rs1.Fields("BazaSema").Value
-        db.Close()
+        Finally
+            db.Close()
+        End Try
 
         If System.IO.File.Exists(BazaFirmaSema) Then
 
@@ -99,6 +106,11 @@ Public Class frmInportseme
         Dim BazaDestinacijaSema As String
         db1 = dbe.OpenDatabase(PATH_GLAVNA_BAZA)
         rs1 = db1.OpenRecordset("select * from firme where jib ='" & Replace(Microsoft.VisualBasic.Left(ComboBox1.Text, 13), "'", "''") & "'")
+        If rs1.EOF Then
+            db1.Close()
+            MsgBox("Izaberite firmu")
+            Exit Sub
+        End If
         BazaFirmaSema = rs1.Fields("BazaSema").Value
         rsex = db1.OpenRecordset("select * from firme where jib ='" & Replace(FIRMA_SIFRA, "'", "''") & "'")
         BazaDestinacijaSema = rsex.Fields("BazaSema").Value
