@@ -79,7 +79,9 @@ Partial Module ModQUAVIRIA
         Dim rs As Recordset
         rs = db1p.OpenRecordset("select * from firme order by naziv")
 
+        If Not rs.EOF Then rs.MoveLast()
         BrojFirmi = rs.RecordCount
+        If BrojFirmi > 0 Then rs.MoveFirst()
 
         Do While rs.EOF = False
             ' Each entry joins fields 1 and 3 with " - ".
