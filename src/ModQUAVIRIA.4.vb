@@ -209,6 +209,9 @@ Partial Module ModQUAVIRIA
 
         WS.Close()
         FIKDb.Close()
+        If BAZA_IZVOR <> "" Then
+            FIKDbGODINA.Close()
+        End If
         OtvoriNalog(BROJNALOGA1)
         Return Kaj
 
@@ -231,6 +234,7 @@ Partial Module ModQUAVIRIA
             Kaj = LTrim(CInt(WS1.Fields(0).Value + 1).ToString())
         End If
 
+        WS.Close()
         Return Kaj
 
     End Function
