@@ -43,6 +43,7 @@ Partial Module ModQUAVIRIA
         Dim ad As DAO.Recordset
 
         Dim dt As DateTime
+        Try
         ad = DB.OpenRecordset(SQLString)
 
         While (Not ad.EOF)
@@ -86,7 +87,7 @@ Partial Module ModQUAVIRIA
             dt = CDate(Format(CDate(ad.Fields("datumknjizenja").Value), "yyyy-MM-dd"))
 
 
-            Dim request As HttpWebRequest = WebRequest.Create(New Uri(WEB_URL + "/dodajstavke.php?idf=" & FIRMA_SIFRA & "&pg=" & POSLOVNA_GODINA & "&id=" & ad.Fields("id").Value & "&nal=" & BrojNaloga & "&dat=" & dt & "&opis=" & ad.Fields("nazivdok").Value & " br. " & ad.Fields("brojdok").Value & "&ps=" & ad.Fields("partnersifra").Value & "&pn=" & ad.Fields("partnernaziv").Value & "&pa=" & partnersifra & "&pm=" & ad.Fields("partnermjesto").Value & "&pjib=" & ad.Fields("partenrjib").Value & "&pt=" & parternatel & "&pe=" & parterenmail & "&konto=" & ad.Fields("konto").Value & "&kn=" & ad.Fields("nazivkonta").Value & "&dug=" & ad.Fields("duguje").Value & "&pot=" & ad.Fields("potrazuje").Value & "&sld=" & ad.Fields("saldo").Value & "&pj=" & ad.Fields("SIFRAPJ").Value))
+            Dim request As HttpWebRequest = WebRequest.Create(New Uri(WEB_URL + "/dodajstavke.php?idf=" & FIRMA_SIFRA & "&pg=" & POSLOVNA_GODINA & "&id=" & ad.Fields("id").Value & "&nal=" & BrojNaloga & "&dat=" & dt & "&opis=" & WebVrijednost(ad.Fields("nazivdok").Value & " br. " & ad.Fields("brojdok").Value) & "&ps=" & ad.Fields("partnersifra").Value & "&pn=" & WebVrijednost(ad.Fields("partnernaziv").Value) & "&pa=" & WebVrijednost(partnersifra) & "&pm=" & WebVrijednost(ad.Fields("partnermjesto").Value) & "&pjib=" & ad.Fields("partenrjib").Value & "&pt=" & WebVrijednost(parternatel) & "&pe=" & WebVrijednost(parterenmail) & "&konto=" & ad.Fields("konto").Value & "&kn=" & WebVrijednost(ad.Fields("nazivkonta").Value) & "&dug=" & ad.Fields("duguje").Value & "&pot=" & ad.Fields("potrazuje").Value & "&sld=" & ad.Fields("saldo").Value & "&pj=" & ad.Fields("SIFRAPJ").Value))
             request.Method = "GET"
             Dim response As HttpWebResponse = request.GetResponse()
 
@@ -110,6 +111,10 @@ Partial Module ModQUAVIRIA
             frmMain.ProgressBar1.Value = ad.PercentPosition
             ad.MoveNext()
         End While
+        Finally
+            If ad IsNot Nothing Then ad.Close()
+            DB.Close()
+        End Try
         frmMain.ProgressBar1.Visible = False
 
         ' The success message appears only for a full run, where the caller passed an empty
@@ -118,6 +123,12 @@ Partial Module ModQUAVIRIA
             MsgBox("Prenos na web je uspjesno izvrsen")
         End If
     End Sub
+
+    ' Escapes the characters that would end or split one query string value (% & # +); New Uri
+    ' escapes the rest as before. A null is sent as an empty string.
+    Private Function WebVrijednost(ByVal Vrijednost As Object) As String
+        Return Replace(Replace(Replace(Replace("" & Vrijednost, "%", "%25"), "&", "%26"), "#", "%23"), "+", "%2B")
+    End Function
 
     Public Sub BrisanjeNaloga(ByVal BrojNaloga As String)
         '-----------------------------------------------------------------------------
@@ -165,6 +176,7 @@ Partial Module ModQUAVIRIA
         Dim DB As DAO.Database = DbE.OpenDatabase(PATH_GLAVNA_BAZA)
 
         Dim ad As DAO.Recordset
+        Try
         ad = DB.OpenRecordset(SQLString)
 
         While (Not ad.EOF)
@@ -174,13 +186,13 @@ Partial Module ModQUAVIRIA
             Dim adresa As String
             Dim mjesto As String
 
-            ' These columns are assigned to String, so a null in any of them raises an error.
-            naziv = ad.Fields("naziv").Value
-            adresa = ad.Fields("adresa").Value
-            mjesto = ad.Fields("mjesto").Value
+            ' A null in any of these columns is sent as an empty string.
+            naziv = "" & ad.Fields("naziv").Value
+            adresa = "" & ad.Fields("adresa").Value
+            mjesto = "" & ad.Fields("mjesto").Value
 
 
-            Dim request As HttpWebRequest = WebRequest.Create(New Uri(WEB_URL + "/dodajpj.php?idf=" & FIRMA_SIFRA & "&pjib=" & ad.Fields("jib").Value & "&pjn=" & naziv & "&pja=" + adresa + "&pjm=" + mjesto))
+            Dim request As HttpWebRequest = WebRequest.Create(New Uri(WEB_URL + "/dodajpj.php?idf=" & FIRMA_SIFRA & "&pjib=" & ad.Fields("jib").Value & "&pjn=" & WebVrijednost(naziv) & "&pja=" + WebVrijednost(adresa) + "&pjm=" + WebVrijednost(mjesto)))
             request.Method = "GET"
             Dim response As HttpWebResponse = request.GetResponse()
 
@@ -198,6 +210,10 @@ Partial Module ModQUAVIRIA
             frmMain.ProgressBar1.Value = ad.PercentPosition
             ad.MoveNext()
         End While
+        Finally
+            If ad IsNot Nothing Then ad.Close()
+            DB.Close()
+        End Try
         frmMain.ProgressBar1.Visible = False
         MsgBox("Prenos na web je uspjesno izvrsen")
 
@@ -220,7 +236,6 @@ Partial Module ModQUAVIRIA
     End Sub
 
     Public Sub SlanjeNaWEBPART()
-        On Error Resume Next
 
         frmMain.ProgressBar1.Visible = True
 
@@ -233,6 +248,7 @@ Partial Module ModQUAVIRIA
         Dim DB As DAO.Database = DbE.OpenDatabase(PARTNERI_A)
 
         Dim ad As DAO.Recordset
+        Try
         ad = DB.OpenRecordset(SQLString)
 
         While (Not ad.EOF)
@@ -242,13 +258,13 @@ Partial Module ModQUAVIRIA
             naziv = ad.Fields("naziv").Value
 
             Dim parteradresa As String
-            parteradresa = ad.Fields("adresa").Value
+            parteradresa = "" & ad.Fields("adresa").Value
 
             Dim partnermjesto As String
-            partnermjesto = ad.Fields("mjesto").Value
+            partnermjesto = "" & ad.Fields("mjesto").Value
 
 
-            Dim request As HttpWebRequest = WebRequest.Create(New Uri(WEB_URL + "/dodajpart.php?idf=" & FIRMA_SIFRA & "&ps=" & ad.Fields("sifra").Value & "&pn=" & ad.Fields("naziv").Value & "&pa=" & parteradresa & "&pm=" & partnermjesto & "&pt=" & ad.Fields("email").Value & "&pe=" & ad.Fields("web").Value))
+            Dim request As HttpWebRequest = WebRequest.Create(New Uri(WEB_URL + "/dodajpart.php?idf=" & FIRMA_SIFRA & "&ps=" & ad.Fields("sifra").Value & "&pn=" & WebVrijednost(ad.Fields("naziv").Value) & "&pa=" & WebVrijednost(parteradresa) & "&pm=" & WebVrijednost(partnermjesto) & "&pt=" & WebVrijednost(ad.Fields("email").Value) & "&pe=" & WebVrijednost(ad.Fields("web").Value)))
             request.Method = "GET"
             Dim response As HttpWebResponse = request.GetResponse()
 
@@ -266,6 +282,10 @@ Partial Module ModQUAVIRIA
             frmMain.ProgressBar1.Value = ad.PercentPosition
             ad.MoveNext()
         End While
+        Finally
+            If ad IsNot Nothing Then ad.Close()
+            DB.Close()
+        End Try
         frmMain.ProgressBar1.Visible = False
 
         MsgBox("Prenos na web je uspjesno izvrsen")
@@ -301,13 +321,14 @@ Partial Module ModQUAVIRIA
         Dim DB As DAO.Database = DbE.OpenDatabase(KONTA_A)
 
         Dim ad As DAO.Recordset
+        Try
         ad = DB.OpenRecordset(SQLString)
 
         While (Not ad.EOF)
             System.Windows.Forms.Application.DoEvents()
 
 
-            Dim request As HttpWebRequest = WebRequest.Create(New Uri(WEB_URL + "/dodajkonta.php?idf=" & FIRMA_SIFRA & "&kk=" & ad.Fields("konto").Value & "&kn=" & ad.Fields("nazivkonta").Value))
+            Dim request As HttpWebRequest = WebRequest.Create(New Uri(WEB_URL + "/dodajkonta.php?idf=" & FIRMA_SIFRA & "&kk=" & ad.Fields("konto").Value & "&kn=" & WebVrijednost(ad.Fields("nazivkonta").Value)))
             request.Method = "GET"
             Dim response As HttpWebResponse = request.GetResponse()
 
@@ -325,6 +346,10 @@ Partial Module ModQUAVIRIA
             frmMain.ProgressBar1.Value = ad.PercentPosition
             ad.MoveNext()
         End While
+        Finally
+            If ad IsNot Nothing Then ad.Close()
+            DB.Close()
+        End Try
         frmMain.ProgressBar1.Visible = False
 
         MsgBox("Prenos na web je uspjesno izvrsen")
@@ -362,6 +387,7 @@ Partial Module ModQUAVIRIA
         Dim DB As DAO.Database = DbE.OpenDatabase(PATH_GLAVNA_BAZA)
 
         Dim ad As DAO.Recordset
+        Try
         ad = DB.OpenRecordset(SQLString)
 
         While (Not ad.EOF)
@@ -376,7 +402,7 @@ Partial Module ModQUAVIRIA
             mjesto = ad.Fields("mjesto").Value
 
 
-            Dim request As HttpWebRequest = WebRequest.Create(New Uri(WEB_URL + "/dodajfirme.php?idf=" & ad.Fields("jib").Value & "&fjib=" & ad.Fields("jib").Value & "&fn=" & naziv & "&fa=" & adresa & "&fm=" & mjesto & "&ft=" & ad.Fields("telefon").Value & "&fe=" & ad.Fields("email").Value))
+            Dim request As HttpWebRequest = WebRequest.Create(New Uri(WEB_URL + "/dodajfirme.php?idf=" & ad.Fields("jib").Value & "&fjib=" & ad.Fields("jib").Value & "&fn=" & WebVrijednost(naziv) & "&fa=" & WebVrijednost(adresa) & "&fm=" & WebVrijednost(mjesto) & "&ft=" & WebVrijednost(ad.Fields("telefon").Value) & "&fe=" & WebVrijednost(ad.Fields("email").Value)))
             request.Method = "GET"
             Dim response As HttpWebResponse = request.GetResponse()
 
@@ -396,6 +422,10 @@ Partial Module ModQUAVIRIA
             frmMain.ProgressBar1.Value = ad.PercentPosition
             ad.MoveNext()
         End While
+        Finally
+            If ad IsNot Nothing Then ad.Close()
+            DB.Close()
+        End Try
         frmMain.ProgressBar1.Visible = False
 
 
@@ -440,8 +470,10 @@ Partial Module ModQUAVIRIA
             End If
         Next
         Db.Close()
+        Db = Nothing
 
 Izlaz:
+        If Db IsNot Nothing Then Db.Close()
     End Function
     Public Sub AddFieldToTableInt(strTable As String, strField As String, nFieldType As Integer, strDatabase As String, fieldSize As Integer, defaultVrijednost As Integer)
 
@@ -489,5 +521,6 @@ ErrorHandler:
         ' Every failure, including a column that already exists, ends here with the same message,
         ' whatever database was named.
         MsgBox("Greska u otvaranju novog fielda u glavnoj bazi")
+        If Db IsNot Nothing Then Db.Close()
     End Sub
 End Module
