@@ -46,6 +46,7 @@ Partial Module ModQUAVIRIA
         Exit Sub
 Error_add:
 1:
+        If db IsNot Nothing Then db.Close()
 
     End Sub
 
@@ -70,6 +71,7 @@ Error_add:
             Debug.Print("compact done")
         Catch ex As Exception
             Debug.Print(Err.Description)
+            GoTo compact_error_be
         End Try
 
         ' If FILEEXIST reports 0 for the compacted file, the original is left as it was. Every
@@ -279,6 +281,8 @@ compact_error_be:
         ' exist or when the line counts differ.
         If RsDnevnik_Last.RecordCount = 0 Then
             NalogProknjizen = 1
+            dbMain.Close()
+            db.Close()
             Exit Function
         End If
 
@@ -301,15 +305,24 @@ compact_error_be:
 
         Dim RecordCntBook As Integer
 
+        If RsDnevnik_Book.RecordCount > 0 Then
+            RsDnevnik_Book.MoveLast()
+            RsDnevnik_Book.MoveFirst()
+        End If
+
         RecordCntBook = RsDnevnik_Book.RecordCount
 
         If RsDnevnik_Book.RecordCount = 0 Then
             NalogProknjizen = 0
+            dbMain.Close()
+            db.Close()
             Exit Function
         End If
 
         If RecordCntBook <> RecordCntMainTemp Then
             NalogProknjizen = 0
+            dbMain.Close()
+            db.Close()
             Exit Function
         End If
 
@@ -330,6 +343,9 @@ compact_error_be:
 
                 If IsDBNull(RsDnevnik_Book.Fields(brPolja).Value) And IsDBNull(RsDnevnik_Last.Fields(brPolja).Value) Then
 
+                ElseIf IsDBNull(RsDnevnik_Book.Fields(brPolja).Value) Or IsDBNull(RsDnevnik_Last.Fields(brPolja).Value) Then
+                    NalogProknjizen = 0
+                    Exit Function
                 Else
                     If RsDnevnik_Book.Fields(brPolja).Value <> RsDnevnik_Last.Fields(brPolja).Value Then
                         NalogProknjizen = 0
