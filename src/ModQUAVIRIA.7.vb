@@ -83,7 +83,7 @@ Partial Module ModQUAVIRIA
                 Application.DoEvents()
                 ' Appending "" turns a Null tipknj into an empty string before Replace. Doubling
                 ' single quotes keeps the value inside the SQL string literal.
-                Baza.Execute("update nalozi set tipknj = '" & Replace(rsNLZ.Fields("tipknj").Value & "", "'", "''") & "'")
+                Baza.Execute("update nalozi set tipknj = '" & Replace(rsNLZ.Fields("tipknj").Value & "", "'", "''") & "' where brojnaloga = '" & Replace(rsNLZ.Fields("brojnaloga").Value & "", "'", "''") & "'")
                 rsNLZ.MoveNext()
             Loop
 
