@@ -24,8 +24,11 @@ Partial Module ModQUAVIRIA
             db = dbEngine.OpenDatabase(FirmaPath & "\" & PoslovnaGod & "\" & "knjizenja.mdb")
             ' Jet raises an error if dnevnikblagajne already exists. Keep this column list the
             ' same as the one in KreirajTabeluDnevnikBLTMP.
-            db.Execute("CREATE TABLE dnevnikblagajne (ID AutoIncrement, pj text, datum text, rbr text,tem1 text, tem2 text, opis text, ulaz currency, izlaz currency, brojracuna text , tipdok text, vrsta integer, partnersifra text, partnernaziv text, partnermjesto text, partnerentitet text, partnertip text,kartica currency, virman currency,kontod text ,kontop text ,artikl integer ,brojnaloga text, karticap currency, karticau currency, virmanp currency, virmanu currency, GotPDV currency, KukPDV currency, KPPDV currency, KUPDV currency, VukPDV currency,VPPDV currency, VUPDV currency, GotP currency, GotU currency, GotPPDV currency, GotUPDV currency, opisd text)")
-            db.Close()
+            Try
+                db.Execute("CREATE TABLE dnevnikblagajne (ID AutoIncrement, pj text, datum text, rbr text,tem1 text, tem2 text, opis text, ulaz currency, izlaz currency, brojracuna text , tipdok text, vrsta integer, partnersifra text, partnernaziv text, partnermjesto text, partnerentitet text, partnertip text,kartica currency, virman currency,kontod text ,kontop text ,artikl integer ,brojnaloga text, karticap currency, karticau currency, virmanp currency, virmanu currency, GotPDV currency, KukPDV currency, KPPDV currency, KUPDV currency, VukPDV currency,VPPDV currency, VUPDV currency, GotP currency, GotU currency, GotPPDV currency, GotUPDV currency, opisd text)")
+            Finally
+                db.Close()
+            End Try
         End If
 
     End Sub
@@ -43,7 +46,7 @@ Partial Module ModQUAVIRIA
         dbEngine = New DAO.DBEngine
         db = dbEngine.OpenDatabase(PutanjaSeme)
 
-        If Not TableExist("redoslijed", appPath & "\template\seme.mdb") Then
+        If Not TableExist("redoslijed", "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & PutanjaSeme) Then
             db.Execute("CREATE TABLE redoslijed (ID AutoIncrement, IDDOK Text, Konto Text, Duguje BIT, Potrazuje BIT)")
         End If
 
@@ -156,8 +159,11 @@ Partial Module ModQUAVIRIA
             dbEngine = New DAO.DBEngine
             db = dbEngine.OpenDatabase(PutanjaSeme)
             ' Jet raises an error if dokumentiblagajne already exists in the scheme database.
-            db.Execute("CREATE TABLE dokumentiblagajne (ID AutoIncrement, tip text, opis text, grupa Integer,kontod text, kontop text, artikl Integer  )")
-            db.Close()
+            Try
+                db.Execute("CREATE TABLE dokumentiblagajne (ID AutoIncrement, tip text, opis text, grupa Integer,kontod text, kontop text, artikl Integer  )")
+            Finally
+                db.Close()
+            End Try
         End If
 
     End Sub
@@ -182,7 +188,7 @@ Partial Module ModQUAVIRIA
 
         End If
 
-        db.Execute("Update firme set bazasema = '" & Replace(NovaBazaSema, "'", "''") & "'")
+        db.Execute("Update firme set bazasema = '" & Replace(NovaBazaSema, "'", "''") & "' where jib ='" & Replace(FirmaSifra, "'", "''") & "'")
         db.Close()
 
     End Sub
@@ -352,6 +358,7 @@ Partial Module ModQUAVIRIA
 
                 ' This runs only when the temporary database has no matching row. It continues the
                 ' sequence from the yearly knjizenja.mdb and ignores rows whose TIPDOK is '000'.
+                db.Close()
                 db = dbEngine.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\" & "knjizenja.mdb")
                 rs = db.OpenRecordset("select tem1 from dnevnikblagajne where TIPDOK <> '000' AND vrsta = " & BLAGAJNAD & " and left(tipdok,1) = '" & Replace(Left(TipD, 1), "'", "''") & "' order by val(tem1) desc")
                 If rs.RecordCount > 0 Then
