@@ -81,13 +81,22 @@ Public Class Printer
         Dim ypos = e.PageSettings.HardMarginY
 
         While Lines.Count > 0
-            Dim line = Lines.Dequeue()
-            Dim size = e.Graphics.MeasureString(line, _myfont, e.PageSettings.Bounds.Size, printMeasure)
+            Dim line = Lines.Peek()
+            Dim size = e.Graphics.MeasureString(line, _myfont, New SizeF(e.PageBounds.Width - (e.PageSettings.HardMarginX * 2),
+                                   e.PageBounds.Height - (e.PageSettings.HardMarginY * 2)), printMeasure)
             Dim rectToPrintInto =
                     New RectangleF(e.PageSettings.HardMarginX, ypos, e.PageBounds.Width - (e.PageSettings.HardMarginX * 2),
                                    e.PageBounds.Height - (e.PageSettings.HardMarginY * 2))
 
+            ' A line that would not fit below stays queued for the next page.
+            If ypos > e.PageSettings.HardMarginY AndAlso
+                    ypos + size.Height > e.PageSettings.Bounds.Height - (e.PageSettings.HardMarginY * 2) Then
+                e.HasMorePages = True
+                Return
+            End If
+
             e.Graphics.DrawString(line, _myfont, Brushes.Black, rectToPrintInto)
+            Lines.Dequeue()
             ypos += size.Height
 
             ' Checked after each line is drawn. Once past the bottom, the remaining lines stay
