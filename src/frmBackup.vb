@@ -95,10 +95,23 @@ Public Class frmBackup
 
         Me.Cursor = Cursors.WaitCursor
 
-        ' ExtractToDirectory does not overwrite existing files, so the data folder is removed
-        ' completely before the archive is unpacked into it.
+        ' ExtractToDirectory does not overwrite existing files, so the archive is unpacked into a
+        ' separate folder first and the data folder is removed completely only after that succeeds.
+        Dim tmp As String = DIR_DATA_FOLDER.TrimEnd("\"c) & "_vracanje"
+        Try
+            DeleteDirectory(tmp)
+            ZipFile.ExtractToDirectory(TextBox5.Text, tmp)
+        Catch ex As Exception
+            Try
+                DeleteDirectory(tmp)
+            Catch
+            End Try
+            Me.Cursor = Cursors.Default
+            MsgBox("Vraćanje podataka nije uspjelo:" & vbCrLf & vbCrLf & ex.Message)
+            Exit Sub
+        End Try
         DeleteDirectory(DIR_DATA_FOLDER)
-        ZipFile.ExtractToDirectory(TextBox5.Text, DIR_DATA_FOLDER)
+        Directory.Move(tmp, DIR_DATA_FOLDER.TrimEnd("\"c))
         Me.Cursor = Cursors.Default
         MsgBox("Vraćanje podataka je završeno")
         Me.Close()
