@@ -58,6 +58,8 @@ Partial Public Class frmDnevnikBlagajne
         rs3 = db1.OpenRecordset("select * from dnevnikblagajne order by val(right(datum,2) & mid(datum,4,2) & left(datum,2)) desc")
         ' If the ledger journal has no rows, nothing is imported, not even the day's receipts.
         If rs3.RecordCount = 0 Then
+            db.Close()
+            db1.Close()
             Exit Sub
         End If
         DatumPretraga = rs3.Fields("datum").Value
@@ -196,6 +198,9 @@ Partial Public Class frmDnevnikBlagajne
             db.Close()
             db1.Close()
             Datagrid1REFRESH()
+        Else
+            db.Close()
+            db1.Close()
         End If
     End Sub
     Private Sub ToolStripButton14_Click(sender As Object, e As EventArgs) Handles ToolStripButton14.Click
@@ -361,6 +366,8 @@ Partial Public Class frmDnevnikBlagajne
 
             End If
         End If
+        db.Close()
+        db1.Close()
     End Sub
     Private Sub TabPage1_Click(sender As Object, e As EventArgs) Handles TabPage1.Click
 
