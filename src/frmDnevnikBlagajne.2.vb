@@ -74,15 +74,15 @@ Partial Public Class frmDnevnikBlagajne
 
         ' Opening totals are the debit and credit sums of ledger entries whose order number is
         ' below this one.
-        Dim rstZU As DAO.Recordset = DB.OpenRecordset("select sum(duguje), sum(potrazuje) from dnevnik where val(brojnaloga) < " & "'" & Replace(BrNaloga, "'", "''") & "'")
+        Dim rstZU As DAO.Recordset = DB.OpenRecordset("select sum(duguje), sum(potrazuje) from dnevnik where val(brojnaloga) < val(" & "'" & Replace(BrNaloga, "'", "''") & "')")
 
         ' A sum over no rows is null, so with no earlier entries the opening totals start at zero.
-        If IsDBNull(rstZU.Fields(0).Value) And IsDBNull(rstZU.Fields(0).Value) Then
+        If IsDBNull(rstZU.Fields(0).Value) And IsDBNull(rstZU.Fields(1).Value) Then
             ZagUk = 0
             ZagUkP = 0
         Else
-            ZagUk = rstZU.Fields(0).Value
-            ZagUkP = rstZU.Fields(1).Value
+            If Not IsDBNull(rstZU.Fields(0).Value) Then ZagUk = rstZU.Fields(0).Value
+            If Not IsDBNull(rstZU.Fields(1).Value) Then ZagUkP = rstZU.Fields(1).Value
         End If
 
         ' Example: opening debit 1000 and credit 400 give balance 600. Current debit 200 and
@@ -181,6 +181,7 @@ Partial Public Class frmDnevnikBlagajne
 
         ' One copy, uncollated. Start and end page 0 print all pages.
         Dok.PrintToPrinter(1, False, 0, 0)
+        DBTmp.Close()
 
     End Sub
 
@@ -244,6 +245,7 @@ Partial Public Class frmDnevnikBlagajne
         ' An empty journal leaves the ledger untouched.
         If SecRsTmp.RecordCount = 0 Then
             Me.Cursor = Cursors.Default
+            DBTmp.Close()
             MsgBox("Dnevnik je prazan.")
             Exit Sub
         End If
@@ -305,6 +307,7 @@ Partial Public Class frmDnevnikBlagajne
 
         DBTmp.Execute("delete * from dnevnikblagajne")
         DBTmp.Execute("delete * from dnevniktmpbl")
+        DBTmp.Close()
 
 
         ' The grids are reloaded on the next timer tick, not here.
@@ -420,6 +423,7 @@ Partial Public Class frmDnevnikBlagajne
     End Sub
 
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim i As Integer = MsgBox("Da li ste sigurni da zelite da izbrisete stavku pod rednim brojem " & DataGridView1.CurrentRow.Cells(3).Value, MsgBoxStyle.YesNo)
         If i = vbNo Then Exit Sub
         Dim Appw As New DAO.DBEngine
