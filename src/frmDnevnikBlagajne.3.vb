@@ -12,6 +12,7 @@ Partial Public Class frmDnevnikBlagajne
 
         ' If both cell 7 and cell 8 are non-zero, the second check wins (NALOGB = 2, order from
         ' cell 5). If both are zero, NALOGB and TEMELJNICA keep whatever values they held before.
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         If DataGridView1.CurrentRow.Cells(7).Value <> 0 Then
             NALOGB = 1
             TEMELJNICA = DataGridView1.CurrentRow.Cells(4).Value
@@ -60,6 +61,12 @@ Partial Public Class frmDnevnikBlagajne
         dbConnection.Open()
 
         da.Fill(ds, "dnevnik")
+        If Err.Number <> 0 Then
+            Me.Cursor = Cursors.Default
+            MsgBox(Err.Description, MsgBoxStyle.Critical)
+            dbConnection.Close()
+            Exit Sub
+        End If
         DataGridView2.DataSource = ds.Tables("dnevnik")
 
 
