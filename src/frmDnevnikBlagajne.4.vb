@@ -35,6 +35,7 @@ Partial Public Class frmDnevnikBlagajne
         ' The temp database is per company and business year. The file must already exist under
         ' appPath, since both DnevnikTMPBL and dnevnikblagajne are read from this one database.
         dbsDefault = dbeDefault.OpenDatabase(appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb")
+        Try
         ' Emptying the table first makes each run replace the previous preparation instead of
         ' appending to it.
         dbsDefault.Execute("delete * from DnevnikTMPBL")
@@ -322,10 +323,10 @@ Partial Public Class frmDnevnikBlagajne
         'GOTOVINSKE KARTICE
         Dim rsKartice As DAO.Recordset
 
-        ' Sum returns Null when the table has no rows or the column is Null in every row. The
-        ' Decimal conversion here expects a number, and the later totals share that expectation.
+        ' Sum returns Null when the table has no rows or the column is Null in every row. Null is
+        ' read as 0 here and in the later totals.
         rsKartice = dbsDefault.OpenRecordset("select sum(kartica) from dnevnikblagajne")
-        Dim iznosBK As Decimal = rsKartice.Fields(0).Value
+        Dim iznosBK As Decimal = ZbirIliNula(rsKartice.Fields(0).Value)
         ' A zero total writes no card entry. Every summary block below skips on zero in the same
         ' way, except the last one.
         If iznosBK <> 0 Then
@@ -411,7 +412,7 @@ Partial Public Class frmDnevnikBlagajne
 
         rsVirmani = dbsDefault.OpenRecordset("select sum(virman) from dnevnikblagajne")
 
-        Dim iznosBV As Decimal = rsVirmani.Fields(0).Value
+        Dim iznosBV As Decimal = ZbirIliNula(rsVirmani.Fields(0).Value)
         If iznosBV <> 0 Then
 
 
@@ -492,7 +493,7 @@ Partial Public Class frmDnevnikBlagajne
         ' row, the whole expression is Null. The total is posted as izlaz on KONTO_PDV_IZLAZNI.
         rsPdv = dbsDefault.OpenRecordset("select sum(gotpdv)  + sum(kukpdv) + sum(vukpdv) from dnevnikblagajne")
 
-        Dim iznosBPDV As Decimal = rsPdv.Fields(0).Value
+        Dim iznosBPDV As Decimal = ZbirIliNula(rsPdv.Fields(0).Value)
         If iznosBPDV <> 0 Then
 
 
@@ -580,7 +581,7 @@ Partial Public Class frmDnevnikBlagajne
         ' the rest 0, give 650.
         rsGot = dbsDefault.OpenRecordset("select sum(ulaz + kartica + virman)  - sum(gotp + gotu + karticap + karticau + virmanp+ virmanu)  from dnevnikblagajne where  artikl = 1")
 
-        Dim iznosBG As Decimal = rsGot.Fields(0).Value
+        Dim iznosBG As Decimal = ZbirIliNula(rsGot.Fields(0).Value)
         If iznosBG <> 0 Then
 
 
@@ -664,7 +665,7 @@ Partial Public Class frmDnevnikBlagajne
         ' PDV part of the same artikl 1 rows, and rows holding a Null drop out here too.
         rsGot = dbsDefault.OpenRecordset("select sum(gotpdv + kukpdv + vukpdv) -sum(gotppdv+ gotupdv + kppdv +kupdv +vppdv+ vupdv) from dnevnikblagajne where artikl = 1")
 
-        Dim iznosBPDVP As Decimal = rsGot.Fields(0).Value
+        Dim iznosBPDVP As Decimal = ZbirIliNula(rsGot.Fields(0).Value)
         ' Net cash without PDV: gross 650 with PDV 110 gives 540.
         Dim razliku As Decimal = iznosBG - iznosBPDVP
         ' The net amount is booked twice, as ulaz on KONTOBL_NVR here and as izlaz on KONTOBL_PPVR
@@ -907,12 +908,12 @@ Partial Public Class frmDnevnikBlagajne
         rsGotP = dbsDefault.OpenRecordset("select sum(gotp + karticap + virmanp)  from dnevnikblagajne")
 
 
-        Dim iznosGotP As Decimal = rsGotP.Fields(0).Value
+        Dim iznosGotP As Decimal = ZbirIliNula(rsGotP.Fields(0).Value)
 
         rsGotP = dbsDefault.OpenRecordset("select sum(gotp + karticap + virmanp)  - sum(gotppdv + kppdv + vppdv)  from dnevnikblagajne")
 
 
-        Dim iznosGotPP As Decimal = rsGotP.Fields(0).Value
+        Dim iznosGotPP As Decimal = ZbirIliNula(rsGotP.Fields(0).Value)
 
         ' Gross is posted as izlaz on KONTOBL_SKLPR. The next three entries are net as ulaz on
         ' KONTOBL_TRPR, net as izlaz on KONTOBL_PRP, and the difference as ulaz on KONTOBL_PDVPR.
@@ -1224,7 +1225,7 @@ Partial Public Class frmDnevnikBlagajne
         ' Only the net payment amount is posted, as izlaz on KONTOBL_PRU; payments get no gross or
         ' PDV entry.
         rsGotU = dbsDefault.OpenRecordset("select sum(gotu + karticau + virmanu)  - sum(gotupdv + kupdv + vupdv)  from dnevnikblagajne")
-        Dim iznosGotU As Decimal = rsGotU.Fields(0).Value
+        Dim iznosGotU As Decimal = ZbirIliNula(rsGotU.Fields(0).Value)
         If iznosGotU <> 0 Then
 
 
@@ -1398,7 +1399,15 @@ Partial Public Class frmDnevnikBlagajne
 
         ' Starts the follow-up step only once DnevnikTMPBL is complete.
         Timer4.Enabled = True
+        Finally
+            dbsDefault.Close()
+        End Try
 
     End Sub
+
+    Private Function ZbirIliNula(vrijednost As Object) As Decimal
+        If IsDBNull(vrijednost) Then Return 0
+        Return CDec(vrijednost)
+    End Function
 
 End Class
