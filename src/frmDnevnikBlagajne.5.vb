@@ -77,6 +77,9 @@ Partial Public Class frmDnevnikBlagajne
 
         NazivDok = rsDok.Fields("opis").Value
 
+        rsDok.Close()
+        dbDok.Close()
+
     End Function
     Private Sub Timer4_Tick_1(sender As Object, e As EventArgs) Handles Timer4.Tick
         ' The timer is disabled first so the refresh runs only once per start.
@@ -154,23 +157,25 @@ Partial Public Class frmDnevnikBlagajne
 
         ' An empty DNEVNIKtmpbl gives Null sums. Both totals then show 0.00, the result stays 1,
         ' and button visibility is left unchanged.
-        If IsDBNull(rsVP.Fields(0).Value) And IsDBNull(rsVP.Fields(0).Value) Then
+        If IsDBNull(rsVP.Fields(0).Value) And IsDBNull(rsVP.Fields(1).Value) Then
             Label18.Text = Format(0, "0.00")
             Label19.Text = Format(0, "0.00")
             NEMAZBIR = 1
         Else
+            Dim dug As Decimal = If(IsDBNull(rsVP.Fields(0).Value), 0D, CDec(rsVP.Fields(0).Value))
+            Dim pot As Decimal = If(IsDBNull(rsVP.Fields(1).Value), 0D, CDec(rsVP.Fields(1).Value))
             ' The result is 0 when the debit and credit sums differ. Saving (ToolStripButton13) is
             ' hidden until they match.
-            If rsVP.Fields(0).Value <> rsVP.Fields(1).Value Then
+            If dug <> pot Then
 
-                Label18.Text = Format(rsVP.Fields(0).Value, "0.00")
-                Label19.Text = Format(rsVP.Fields(1).Value, "0.00")
+                Label18.Text = Format(dug, "0.00")
+                Label19.Text = Format(pot, "0.00")
                 NEMAZBIR = 0
                 ToolStripButton4.Visible = True
                 ToolStripButton13.Visible = False
             Else
-                Label18.Text = Format(rsVP.Fields(0).Value, "0.00")
-                Label19.Text = Format(rsVP.Fields(1).Value, "0.00")
+                Label18.Text = Format(dug, "0.00")
+                Label19.Text = Format(pot, "0.00")
                 NEMAZBIR = 1
                 ToolStripButton4.Visible = True
                 ToolStripButton13.Visible = True
@@ -289,6 +294,7 @@ Partial Public Class frmDnevnikBlagajne
         ' This UPDATE has no WHERE, so every row of dnevnikblagajne in the TMP database gets the
         ' new order number.
         dbVP.Execute("update dnevnikblagajne set brojnaloga = '" & BrNaloga & "'")
+        dbVP.Close()
 
         Dim msg1 As New MessageBox(0, Me.Text, "Nalog je uspjesno spremljen pod brojem " + Label3.Text, "Da", "Ne")
         Dim dlg1 As DialogResult
