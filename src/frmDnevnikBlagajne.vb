@@ -241,6 +241,7 @@ Partial Public Class frmDnevnikBlagajne
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         ' A current row is required. With an empty grid CurrentRow is Nothing.
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         ID_STAVKE_DB = DataGridView1.CurrentRow.Cells(0).Value
         frmStavkaBlagajne.Show(frmMain)
     End Sub
@@ -376,14 +377,16 @@ Partial Public Class frmDnevnikBlagajne
         rs1 = db1.OpenRecordset("nalozi")
         DugujePP = 0
         PotrazujePP = 0
-        rsLocalSum = db2.OpenRecordset("select sum(duguje), sum(potrazuje) from dnevnik where val(brojnaloga) < '" & BrojNaloga & "'")
+        ' "U PRIPREMI" has no number (Val gives 0), so the pending order gets no prior totals, as in
+        ' frmKnjizenje's pending header; the working dnevnik holds only the order being prepared.
+        rsLocalSum = db2.OpenRecordset("select sum(duguje), sum(potrazuje) from dnevnik where val(brojnaloga) < val('" & BrojNaloga & "')")
 
         If IsDBNull(rsLocalSum.Fields(0).Value) And IsDBNull(rsLocalSum.Fields(0).Value) Then
             DugujePP = 0
             PotrazujePP = 0
         Else
-            DugujePP = rsLocalSum.Fields(0).Value
-            PotrazujePP = rsLocalSum.Fields(1).Value
+            DugujePP = If(IsDBNull(rsLocalSum.Fields(0).Value), 0D, CDec(rsLocalSum.Fields(0).Value))
+            PotrazujePP = If(IsDBNull(rsLocalSum.Fields(1).Value), 0D, CDec(rsLocalSum.Fields(1).Value))
         End If
 
         ' Fields 5 to 7 hold the prior debit, credit and balance, 8 to 10 the current ones, and 11
