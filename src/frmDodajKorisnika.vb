@@ -16,11 +16,23 @@ Public Class frmDodajKorisnika
             Dim dbS As New DAO.DBEngine
             Dim con As DAO.Database = dbS.OpenDatabase(ModQUAVIRIA.appPath & "\quaviria.mdb")
 
-            Dim rs As DAO.Recordset
+            Dim rs As DAO.Recordset = Nothing
+            Try
             '   DATUM: 13.11.2009
             '   ažuriram bazu
 
             rs = con.OpenRecordset("administratori ")
+            Dim qd As DAO.QueryDef = con.CreateQueryDef("", "PARAMETERS pKorisnickoIme Text(255); select * from administratori where korisnickoime = pKorisnickoIme ")
+            qd.Parameters("pKorisnickoIme").Value = TextBox2.Text
+            Dim rsProvjera As DAO.Recordset = qd.OpenRecordset()
+            Dim postoji As Boolean = rsProvjera.RecordCount > 0
+            rsProvjera.Close()
+            qd.Close()
+            If postoji Then
+                MsgBox("Korisničko ime se već koristi dodajte neko drugo")
+                TextBox2.Focus()
+                Return
+            End If
             ' Populating table.
             rs.AddNew()
             rs.Fields("imeiprezime").Value = TextBox1.Text
@@ -29,6 +41,10 @@ Public Class frmDodajKorisnika
             rs.Fields("nivo").Value = Microsoft.VisualBasic.Left(ComboBox1.Text, 1)
             ' Updating table.
             rs.Update()
+            Finally
+                If rs IsNot Nothing Then rs.Close()
+                con.Close()
+            End Try
             Close()
         End If
     End Sub
@@ -48,6 +64,9 @@ Public Class frmDodajKorisnika
             MsgBox("Korisničko ime se već koristi dodajte neko drugo")
             TextBox2.Focus()
         End If
+        rs.Close()
+        qd.Close()
+        con.Close()
     End Sub
 
     Private Sub frmDodajKorisnika_Load(sender As Object, e As EventArgs) Handles Me.Load
