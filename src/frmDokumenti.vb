@@ -6,6 +6,7 @@ Public Class frmDokumenti
     Dim Index As Integer
     Dim TabIndeks As Integer
     Dim IDDOK As String
+    Dim UcitaniDok As String
     Public Izmjene As Integer
     Private Sub frmDokumenti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ZaglavljaRedova(DataGridOstD, DataGridIzlD, DataGridULD)
@@ -34,7 +35,9 @@ Public Class frmDokumenti
                 DataGridULD.Rows.Add(recobj.Fields(1).Value, recobj.Fields(3).Value, recobj.Fields(4).Value)
                 recobj.MoveNext()
             Loop
-            recobj = dbs.OpenRecordset("select * from korisnik where tipulazizlaz = 1 order by idbroj")
+        End If
+        recobj = dbs.OpenRecordset("select * from korisnik where tipulazizlaz = 1 order by idbroj")
+        If recobj.RecordCount > 0 Then
             Do While Not recobj.EOF
                 DataGridIzlD.Rows.Add(recobj.Fields(1).Value, recobj.Fields(3).Value, recobj.Fields(4).Value)
                 recobj.MoveNext()
@@ -49,12 +52,14 @@ Public Class frmDokumenti
 
             ' After loading, the last incoming row is selected and its code becomes IDDOK, so the
             ' order panel has a document to show.
-            DataGridULD.Rows(0).Cells(0).Selected = False
-            DataGridULD.FirstDisplayedScrollingRowIndex = DataGridULD.RowCount - 1
-            DataGridULD.Rows(DataGridULD.RowCount - 1).Selected = True
-            DataGridULD.Rows(DataGridULD.RowCount - 1).Cells(1).Selected = True
-            If DataGridULD.Rows(DataGridULD.RowCount - 1).Cells(0).Value <> "" Then
-                IDDOK = DataGridULD.Rows(DataGridULD.RowCount - 1).Cells(0).Value
+            If DataGridULD.RowCount > 0 Then
+                DataGridULD.Rows(0).Cells(0).Selected = False
+                DataGridULD.FirstDisplayedScrollingRowIndex = DataGridULD.RowCount - 1
+                DataGridULD.Rows(DataGridULD.RowCount - 1).Selected = True
+                DataGridULD.Rows(DataGridULD.RowCount - 1).Cells(1).Selected = True
+                If DataGridULD.Rows(DataGridULD.RowCount - 1).Cells(0).Value <> "" Then
+                    IDDOK = DataGridULD.Rows(DataGridULD.RowCount - 1).Cells(0).Value
+                End If
             End If
 
         End If
@@ -136,6 +141,7 @@ Public Class frmDokumenti
         Call LoadGridovi()
         If CheckBox1.Checked = True Then
             Call SpremiUTemplate()
+            Me.Cursor = Cursors.Default
         Else
             Me.Cursor = Cursors.Default
             MsgBox("Spremljeno uspjesno")
@@ -449,6 +455,8 @@ Public Class frmDokumenti
         End If
     End Sub
     Private Sub SpremiRedoslijed()
+        ' EndEdit commits a cell still being edited, which sets Izmjene through CellEndEdit.
+        DataGridRedoslijed.EndEdit()
         ' Nothing is written unless CellEndEdit has set Izmjene since the order grid was edited.
         If Izmjene = 1 Then
             If IDDOK = "" Then
@@ -481,10 +489,18 @@ Public Class frmDokumenti
                 End If
             Next
             dbs.Close()
+            Izmjene = 0
             MsgBox("Spremljeno uspjesno")
         End If
     End Sub
     Private Sub LoadRedoslijed()
+        ' Unsaved edits in the grid belong to the document loaded last, so they are saved under
+        ' that code before the grid is reloaded.
+        Dim NoviDok As String = IDDOK
+        IDDOK = UcitaniDok
+        Call SpremiRedoslijed()
+        IDDOK = NoviDok
+        UcitaniDok = IDDOK
 
         Dim dbs As DAO.Database
         Dim dbe As DAO.DBEngine
