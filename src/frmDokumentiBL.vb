@@ -45,6 +45,8 @@ Public Class frmDokumentiBL
 
         ' The whole table is emptied and rebuilt from the grids, so any row not written below is
         ' lost. Fields(0) is never written here, but Load orders by it.
+        DBB1.BeginTrans()
+        Try
         VDB1.Execute("delete * from dokumentiblagajne")
         rs = VDB1.OpenRecordset("dokumentiblagajne")
         For i As Integer = 0 To DataGridView1.Rows.Count - 1
@@ -80,6 +82,12 @@ Public Class frmDokumentiBL
                 rs.Update()
             End If
         Next
+            DBB1.CommitTrans()
+        Catch
+            DBB1.Rollback()
+            VDB1.Close()
+            Throw
+        End Try
         VDB1.Close()
 
         Iniupis = New IniFile(FIRMA_PATH + "\blagajna.ini")
@@ -229,7 +237,14 @@ Public Class frmDokumentiBL
         If TabControl1.SelectedIndex = 2 Or TabControl1.SelectedIndex = 3 Then
             ComboBox1.Visible = False
         Else
-            If TabControl1.SelectedIndex = 0 Then DataGridView1.Focus()
+            If TabControl1.SelectedIndex = 0 Then
+                DataGridView1.Focus()
+                If DataGridView1.Rows.Count > 0 Then
+                    ComboBox1.SelectedIndex = DataGridView1.CurrentRow.Cells(5).Value
+                Else
+                    ComboBox1.SelectedIndex = 0
+                End If
+            End If
             If TabControl1.SelectedIndex = 1 Then
                 DataGridView2.Focus()
                 If DataGridView2.Rows.Count > 0 Then

@@ -16,11 +16,33 @@ Namespace Global.DAO
     End Enum
 
     Public Class DBEngine
+        Private ReadOnly Opened As New List(Of String)
+
         Public Function OpenDatabase(ByVal Name As String) As Database
             Dim p As String = JetSql.FixPath(Name)
             If Not IO.File.Exists(p) Then Throw New DaoException(3024, "Could not find file '" & Name & "'.")
+            Opened.Add(p)
             Return New Database(p)
         End Function
+
+        ' A transaction keeps a copy of each file this engine has opened; Rollback puts the copies back.
+        Public Sub BeginTrans()
+            For Each p As String In Opened
+                IO.File.Copy(p, p & ".trans", True)
+            Next
+        End Sub
+
+        Public Sub CommitTrans()
+            For Each p As String In Opened
+                IO.File.Delete(p & ".trans")
+            Next
+        End Sub
+
+        Public Sub Rollback()
+            For Each p As String In Opened
+                If IO.File.Exists(p & ".trans") Then IO.File.Copy(p & ".trans", p, True) : IO.File.Delete(p & ".trans")
+            Next
+        End Sub
     End Class
 
     Public Class Database
