@@ -22,6 +22,7 @@ Public Class frmFirma
         Dim tabela As DAO.Recordset
         Dim sqlupit As String
         dbbase = db.OpenDatabase(PATH_GLAVNA_BAZA)
+        Try
         ' The caption doubles as the mode flag. "Dodaj" adds a row and any other text edits one,
         ' so renaming the button changes behaviour.
         If Button1.Text = "Dodaj" Then
@@ -75,7 +76,9 @@ Public Class frmFirma
         End If
 
         tabela.Update()
-        dbbase.Close()
+        Finally
+            dbbase.Close()
+        End Try
         ' Files are copied only for a new company, after the row is saved. If copying fails, the
         ' row already exists.
         If Button1.Text = "Dodaj" Then
@@ -212,11 +215,7 @@ Public Class frmFirma
         TextBox20.Text = tabela(23).Value
 
         ' Any value other than 1, including an empty field, leaves the box unchecked.
-        If tabela("webslanje").Value = 1 Then
-            CheckBox1.Checked = True
-        Else
-            CheckBox1.Checked = False
-        End If
+        CheckBox1.Checked = Not IsDBNull(tabela("webslanje").Value) AndAlso tabela("webslanje").Value = 1
 
         dbbase.Close()
     End Sub
@@ -278,7 +277,7 @@ Public Class frmFirma
 
         Dim fajl1 = DIR_TEMPLATE_BAZA + "\" + "knjizenja.mdb"
         Dim fajl2 = TextBox15.Text + "\" + Format(Date.Now, "yyyy") + "\" + "knjizenja.mdb"
-        If System.IO.File.Exists(fajl1) Then
+        If System.IO.File.Exists(fajl1) AndAlso Not System.IO.File.Exists(fajl2) Then
             ' Without the overwrite flag, File.Copy throws if the target already exists.
             System.IO.File.Copy(fajl1, fajl2)
         End If
@@ -292,20 +291,21 @@ Public Class frmFirma
 
         fajl1 = DIR_TEMPLATE_BAZA + "\" + "partneri.mdb"
         fajl2 = TextBox15.Text + "\" + Format(Date.Now, "yyyy") + "\" + "partneri.mdb"
-        If System.IO.File.Exists(fajl1) Then
+        If System.IO.File.Exists(fajl1) AndAlso Not System.IO.File.Exists(fajl2) Then
             System.IO.File.Copy(fajl1, fajl2)
         End If
 
         fajl1 = DIR_TEMPLATE_BAZA + "\" + "seme.mdb"
         fajl2 = TextBox15.Text + "\" + "seme.mdb"
-        If System.IO.File.Exists(fajl1) Then
+        If System.IO.File.Exists(fajl1) AndAlso Not System.IO.File.Exists(fajl2) Then
             System.IO.File.Copy(fajl1, fajl2)
         End If
 
 
-        Dim fajl3 As String = fajl1
+        Dim fajl3 As String = DIR_TEMPLATE_BAZA + "\" + "kontniplan.mdb"
         ' The template is chosen from the exact ComboBox3 and ComboBox2 item texts. Changing a
-        ' designer item breaks the match. A later matching line wins.
+        ' designer item breaks the match. A later matching line wins, and with no match the
+        ' general chart of accounts is copied.
         Dim template As String = DIR_TEMPLATE_BAZA
         'kopiraj kontni plan
         If ComboBox3.Text = "Privredna organizacija" And ComboBox2.Text = "Brcko Distrikt" Then fajl3 = template + "\" + "kontniplanbd.mdb"
@@ -331,7 +331,7 @@ Public Class frmFirma
 
         Dim fajl4 As String = TextBox15.Text + "\" + Format(Date.Now, "yyyy") + "\" + "kontniplan.mdb"
 
-        If System.IO.File.Exists(fajl3) Then
+        If System.IO.File.Exists(fajl3) AndAlso Not System.IO.File.Exists(fajl4) Then
             System.IO.File.Copy(fajl3, fajl4)
         End If
 
