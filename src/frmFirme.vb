@@ -10,6 +10,7 @@ Public Class frmFirme
     Public Shared JIBPJ As String
 
     Dim tt As ToolTip
+    Dim cekanjeDubina As Integer
 
 
     Private Sub frmFirme_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
@@ -163,11 +164,13 @@ Public Class frmFirme
         ' Pumps the message queue until the pop-up sets POP_UP_ZATVOREN to 1, so this handler does
         ' not return until the pop-up reports it is closed. Resetting the flag first keeps a
         ' leftover 1 from ending the wait at once.
+        cekanjeDubina += 1
         While True
             Application.DoEvents()
             If POP_UP_ZATVOREN = 1 Then
                 DatagridREFRESH()
-                POP_UP_ZATVOREN = 0
+                cekanjeDubina -= 1
+                If cekanjeDubina = 0 Then POP_UP_ZATVOREN = 0
                 Exit While
             End If
         End While
@@ -251,12 +254,14 @@ Public Class frmFirme
             frmFirma.Button1.Text = "Spremi"
             frmFirma.LoadData()
             POP_UP_ZATVOREN = 0
+            cekanjeDubina += 1
 
             While True
                 Application.DoEvents()
                 If POP_UP_ZATVOREN = 1 Then
                     DatagridREFRESH()
-                    POP_UP_ZATVOREN = 0
+                    cekanjeDubina -= 1
+                    If cekanjeDubina = 0 Then POP_UP_ZATVOREN = 0
                     Exit While
                 End If
             End While
@@ -308,6 +313,11 @@ Public Class frmFirme
             qd.Execute()
             db.Close()
 
+            JIB = ""
+            FIRMANAZIV = ""
+            JIBPJ = ""
+            DatagridPJREFRESH()
+
             ' The firm grid reloads about 1000 ms later, from the timer tick.
             Timer1.Enabled = True
 
@@ -327,12 +337,14 @@ Public Class frmFirme
             frmPJ.Show(frmMain)
             frmPJ.Button1.Text = "Dodaj"
             POP_UP_ZATVOREN = 0
+            cekanjeDubina += 1
 
             While True
                 Application.DoEvents()
                 If POP_UP_ZATVOREN = 1 Then
                     DatagridPJREFRESH()
-                    POP_UP_ZATVOREN = 0
+                    cekanjeDubina -= 1
+                    If cekanjeDubina = 0 Then POP_UP_ZATVOREN = 0
                     Exit While
                 End If
             End While
@@ -353,12 +365,14 @@ Public Class frmFirme
             frmPJ.Button1.Text = "Spremi"
             frmPJ.LoadData()
             POP_UP_ZATVOREN = 0
+            cekanjeDubina += 1
 
             While True
                 Application.DoEvents()
                 If POP_UP_ZATVOREN = 1 Then
                     DatagridPJREFRESH()
-                    POP_UP_ZATVOREN = 0
+                    cekanjeDubina -= 1
+                    If cekanjeDubina = 0 Then POP_UP_ZATVOREN = 0
                     Exit While
                 End If
             End While
