@@ -33,6 +33,7 @@ Public Class frmImportIzFikStarog
 
         prs = dbs.OpenRecordset(strSql)
 
+        ComboBox2.Items.Clear()
         Do While Not prs.EOF
             ComboBox2.Items.Add(prs.Fields.Item(0).Value & " - " & prs.Fields.Item(1).Value & " - " & prs.Fields.Item(2).Value)
 
@@ -42,6 +43,8 @@ Public Class frmImportIzFikStarog
         Dim prs1 As Recordset
 
         prs1 = dbs.OpenRecordset("select * from poslovnejedinice order by sifra")
+
+        DataGridView1.Rows.Clear()
 
         If prs1.RecordCount > 0 Then
             DataGridView1.Visible = True
@@ -59,7 +62,9 @@ Public Class frmImportIzFikStarog
         End If
 
         dbs.Close()
+        dbs = Nothing
 L0:
+        If dbs IsNot Nothing Then dbs.Close()
     End Sub
 
     Private Sub frmImportIzFikStarog_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -255,6 +260,8 @@ L0:
                 Label6.Text = "Kompactujem bazu Knjizenja " & Godina
 
                 ACCCompactDB(DirektoryFirme & "\" & Godina & "\" & "knjizenja.mdb", DirektoryFirme & "\" & Godina & "\" & "knjizenjatmp.mdb", DirektoryFirme & "\" & Godina)
+            Else
+                dbs.Close()
             End If
         Next
         ProgressBar1.Visible = False
@@ -277,6 +284,7 @@ L0:
         SifraFirmeCilj = rs.Fields.Item(1).Value
 
         DirektoryFirme = rs.Fields.Item(19).Value
+        dbs.Close()
     End Sub
     ''' <summary>
     ''' Splits a posting description at its first digit into a document name, stored in NazDokFIK,
