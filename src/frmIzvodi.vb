@@ -35,7 +35,7 @@ Public Class frmIzvodi
             Me.Dok = New repIzvodi
         End If
         Dim ini As IniFile = New IniFile(appPath & "\" & "quaviria.ini")
-        For i As Integer = 1 To (Me.DataGridView1.Columns.Count - 1)
+        For i As Integer = 0 To (Me.DataGridView1.Columns.Count - 1)
 
             ' Val returns 0 for a missing or empty setting, so a zero leaves the designer width in
             ' place.
@@ -219,8 +219,8 @@ Public Class frmIzvodi
             ConStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & FIRMA_PATH & "\" & POSLOVNA_GODINA & "\" & "knjizenja.mdb"
             Dim Upit As String
             If Kupci = 0 Then
-                ' Here the balance column is summed from duguje - potrazuje. The HAVING filter
-                ' still reads the stored saldo column.
+                ' The balance column and the HAVING filter are summed from duguje - potrazuje,
+                ' not from the stored saldo column, which may be stale.
                 Upit = "SELECT DISTINCTROW dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.partenrjib, " &
                       "Sum(dnevnik.duguje) AS [Sum Of duguje], Sum(dnevnik.potrazuje) AS [Sum Of potrazuje], Sum(dnevnik.duguje - dnevnik.potrazuje) AS [Sum Of saldo]  " &
                       "FROM dnevnik WHERE " &
@@ -228,17 +228,17 @@ Public Class frmIzvodi
                       "((val(right(datumknjizenja,2) & mid(datumknjizenja,4,2) & " &
                       "left(datumknjizenja,2)) <= '" & Datum & "'))" &
                       "GROUP BY dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.partenrjib " &
-                      "HAVING (((Sum(dnevnik.saldo))<>0)) " &
+                      "HAVING (((Sum(dnevnik.duguje - dnevnik.potrazuje))<>0)) " &
                       "ORDER BY dnevnik.partnernaziv"
             Else
                 Upit = "SELECT DISTINCTROW dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.partenrjib, " &
-                         "Sum(dnevnik.duguje) AS [Sum Of duguje], Sum(dnevnik.potrazuje) AS [Sum Of potrazuje], Sum(dnevnik.saldo) AS [Sum Of saldo] " &
+                         "Sum(dnevnik.duguje) AS [Sum Of duguje], Sum(dnevnik.potrazuje) AS [Sum Of potrazuje], Sum(dnevnik.duguje - dnevnik.potrazuje) AS [Sum Of saldo] " &
                          "FROM dnevnik WHERE " &
                          "((left((dnevnik.konto), 2)='43'))  and " &
                          "((val(right(datumknjizenja,2) & mid(datumknjizenja,4,2) & " &
                          "left(datumknjizenja,2)) <= '" & Datum & "'))" &
                          "GROUP BY dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.partenrjib " &
-                         "HAVING (((Sum(dnevnik.saldo))<>0)) " &
+                         "HAVING (((Sum(dnevnik.duguje - dnevnik.potrazuje))<>0)) " &
                          "ORDER BY dnevnik.partnernaziv"
             End If
 
@@ -246,8 +246,7 @@ Public Class frmIzvodi
             Dim DSet As New DataSet
             Dim DtAddapter As New OleDbDataAdapter(Upit, ConTekst)
 
-            ConTekst.Open()
-            DtAddapter.Fill(DSet, "dnevnik")
+            NapuniTabelu(ConTekst, DtAddapter, DSet)
             Me.DataGridView3.DataSource = DSet.Tables("dnevnik")
             ConTekst.Close()
             'Closing the connection.
@@ -267,7 +266,7 @@ Public Class frmIzvodi
                 ' On Error Resume Next stays in force until the procedure ends, so later errors
                 ' here are skipped silently.
                 On Error Resume Next
-                If Not Me.DataGridView3.Rows(1).Cells(0).Value.ToString = "" Then
+                If Not Convert.ToString(Me.DataGridView3.Rows(0).Cells(0).Value) = "" Then
                     SirineDataGrid3()
                     Me.DataGridView3.Visible = True
                 Else
@@ -294,7 +293,7 @@ Public Class frmIzvodi
         Dim Adresa As String
         Adresa = PartnerAdresa(Me.DataGridView3.CurrentRow.Cells(0).Value)
         Me.DataGridView1.Rows.Add(Me.DataGridView3.CurrentRow.Cells(0).Value, Me.DataGridView3.CurrentRow.Cells(1).Value, Adresa, Me.DataGridView3.CurrentRow.Cells(2).Value, Me.DataGridView3.CurrentRow.Cells(6).Value, True)
-        Me.DataGridView1.Columns(3).DefaultCellStyle.Format = "0.00"
+        Me.DataGridView1.Columns(4).DefaultCellStyle.Format = "0.00"
     End Sub
     Private Sub DataGridView3_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellClick
 
@@ -472,6 +471,14 @@ Public Class frmIzvodi
     Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker1.ValueChanged
 
     End Sub
+    Private Sub NapuniTabelu(ConTekst As OleDbConnection, DtAddapter As OleDbDataAdapter, DSet As DataSet)
+        Try
+            ConTekst.Open()
+            DtAddapter.Fill(DSet, "dnevnik")
+        Finally
+            ConTekst.Close()
+        End Try
+    End Sub
     Private Sub PopuniPartnere(ByVal Kupci As Integer, ByVal Datum As Integer)
         If Kupci = -1 Then
             MsgBox("Odaberite kupce ili dobavljace")
@@ -488,17 +495,17 @@ Public Class frmIzvodi
                           "((val(right(datumknjizenja,2) & mid(datumknjizenja,4,2) & " &
                           "left(datumknjizenja,2)) <= '" & Datum & "'))" &
                           "GROUP BY dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.partenrjib " &
-                          "HAVING (((Sum(dnevnik.saldo))<>0)) " &
+                          "HAVING (((Sum(dnevnik.duguje - dnevnik.potrazuje))<>0)) " &
                           "ORDER BY dnevnik.partnernaziv"
             Else
                 Upit = "SELECT DISTINCTROW dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.partenrjib, " &
-                     "Sum(dnevnik.duguje) AS [Sum Of duguje], Sum(dnevnik.potrazuje) AS [Sum Of potrazuje], Sum(dnevnik.saldo) AS [Sum Of saldo] " &
+                     "Sum(dnevnik.duguje) AS [Sum Of duguje], Sum(dnevnik.potrazuje) AS [Sum Of potrazuje], Sum(dnevnik.duguje - dnevnik.potrazuje) AS [Sum Of saldo] " &
                      "FROM dnevnik WHERE " &
                      "((left((dnevnik.konto), 2)='43'))  and " &
                      "((val(right(datumknjizenja,2) & mid(datumknjizenja,4,2) & " &
                      "left(datumknjizenja,2)) <= '" & Datum & "'))" &
                      "GROUP BY dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.partenrjib " &
-                     "HAVING (((Sum(dnevnik.saldo))<>0)) " &
+                     "HAVING (((Sum(dnevnik.duguje - dnevnik.potrazuje))<>0)) " &
                      "ORDER BY dnevnik.partnernaziv"
             End If
 
@@ -506,8 +513,7 @@ Public Class frmIzvodi
             Dim DSet As New DataSet
             Dim DtAddapter As New OleDbDataAdapter(Upit, ConTekst)
 
-            ConTekst.Open()
-            DtAddapter.Fill(DSet, "dnevnik")
+            NapuniTabelu(ConTekst, DtAddapter, DSet)
             Me.DataGridView3.DataSource = DSet.Tables("dnevnik")
             ConTekst.Close()
             'Closing the connection.
@@ -525,7 +531,7 @@ Public Class frmIzvodi
             Me.DataGridView3.Columns(6).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             If Me.DataGridView3.Rows.Count > 0 Then
                 On Error Resume Next
-                If Not Me.DataGridView3.Rows(1).Cells(0).Value.ToString = "" Then
+                If Not Convert.ToString(Me.DataGridView3.Rows(0).Cells(0).Value) = "" Then
                     SirineDataGrid3()
                     Me.DataGridView3.Visible = True
                 Else
