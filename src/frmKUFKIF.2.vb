@@ -51,6 +51,7 @@ Partial Public Class frmKUFKIF
         Dim db As Database, dbengine As DAO.DBEngine
         Dim rst, rs As Recordset
         dbengine = New DAO.DBEngine
+        Try
         db = dbengine.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb")
         Dim duguje, potrazuje, osnovica, osnovicaizvoz, osnovicaizvozbih, navozbih, nafbih, osnovicafbih, osnovicaflash, naflash As Decimal
         Dim epdvporeski As String
@@ -296,7 +297,7 @@ GROUP BY dnevnik.brojnaloga, dnevnik.SIFRAFIRME, dnevnik.SIFRAPJ, dnevnik.POSLOV
                 Dim rskomitenti As Recordset
                 ' The customer data comes from the first matching line of the same journal entry
                 ' and document that is on a cash or customer account with a non-zero debit.
-                rskomitenti = db.OpenRecordset("select * from dnevnik where brojnaloga = '" & rst.Fields("brojnaloga").Value & "' And brojdok = '" & rst.Fields("brojdok").Value & "' and (left(konto,4) = '" & KONTO_BLAGAJNA & "' or left(konto,4)  = '" & KONTO_KUPCI & "' or left(konto,4)   = '" & KONTO_KUPCI_BD & "' or left(konto,4)  = '" & KONTO_KUPCI_FBIH & "' or left(konto,4)  = '" & KONTO_KUPCI_IZVOZ & "') and epdvporeski = '" & periodSql & "' and duguje <> 0 ")
+                rskomitenti = db.OpenRecordset("select * from dnevnik where brojnaloga = '" & rst.Fields("brojnaloga").Value & "' And brojdok = '" & SqlTekst(rst.Fields("brojdok").Value) & "' and (left(konto,4) = '" & KONTO_BLAGAJNA & "' or left(konto,4)  = '" & KONTO_KUPCI & "' or left(konto,4)   = '" & KONTO_KUPCI_BD & "' or left(konto,4)  = '" & KONTO_KUPCI_FBIH & "' or left(konto,4)  = '" & KONTO_KUPCI_IZVOZ & "') and epdvporeski = '" & periodSql & "' and duguje <> 0 ")
                 Dim sifra, naziv, tipdok, entitet, mjesto, tip, pdv, jib As String
                 ' With no such line, or with a null partner name, the defaults are used. pdv and
                 ' jib are "0" there, and "0" is written below as blank.
@@ -513,7 +514,7 @@ HAVING ((left(dnevnik.konto,2)='20') AND ((dnevnik.epdvporeski)='" + periodSql +
 
                 ' Unlike the first pass, the matching line must also have the same SIFRAPJ and a
                 ' non-empty tipdokuino other than "0".
-                rskomitenti = db.OpenRecordset("select * from dnevnik where brojnaloga = '" & rst.Fields("brojnaloga").Value & "' And brojdok = '" & rst.Fields("brojdok").Value & "' AND SIFRAPJ = '" & rst.Fields("SIFRAPJ").Value & "' and (left(konto,4) = '" & KONTO_BLAGAJNA & "' or left(konto,4)  = '" & KONTO_KUPCI & "' or left(konto,4)   = '" & KONTO_KUPCI_BD & "' or left(konto,4)  = '" & KONTO_KUPCI_FBIH & "' or left(konto,4)  = '" & KONTO_KUPCI_IZVOZ & "') and epdvporeski = '" & periodSql & "' and duguje <> 0 and tipdokuino <> '0' and tipdokuino <> ''")
+                rskomitenti = db.OpenRecordset("select * from dnevnik where brojnaloga = '" & rst.Fields("brojnaloga").Value & "' And brojdok = '" & SqlTekst(rst.Fields("brojdok").Value) & "' AND SIFRAPJ = '" & rst.Fields("SIFRAPJ").Value & "' and (left(konto,4) = '" & KONTO_BLAGAJNA & "' or left(konto,4)  = '" & KONTO_KUPCI & "' or left(konto,4)   = '" & KONTO_KUPCI_BD & "' or left(konto,4)  = '" & KONTO_KUPCI_FBIH & "' or left(konto,4)  = '" & KONTO_KUPCI_IZVOZ & "') and epdvporeski = '" & periodSql & "' and duguje <> 0 and tipdokuino <> '0' and tipdokuino <> ''")
                 Dim sifra, naziv, tipdok, entitet, mjesto, tip, pdv, jib As String
                 If rskomitenti.RecordCount > 0 Then
                     If IsDBNull(rskomitenti.Fields("partnernaziv").Value) = True Then
@@ -704,9 +705,9 @@ HAVING ((left(dnevnik.konto,2)='20') AND ((dnevnik.epdvporeski)='" + periodSql +
         Else
             ino = 0
         End If
-        ' A single summary eKIF row is added for these amounts. This happens whether or not either
+        ' A single summary eKIF row is added for these amounts. This happens only when the KIF
         ' checkbox is ticked.
-        If ino <> 0 Then
+        If ino <> 0 AndAlso CheckBox2.Checked = True Then
             rs = db0.OpenRecordset("eKIF")
             rs.AddNew()
             Dim entt As String
@@ -779,6 +780,11 @@ HAVING ((left(dnevnik.konto,2)='20') AND ((dnevnik.epdvporeski)='" + periodSql +
             rs.MoveNext()
         End While
         rs = Nothing
+        Catch
+            If db IsNot Nothing Then db.Close()
+            db0.Close()
+            Throw
+        End Try
 
         ' Both databases are closed first, so no handle stays open on them while ACCCompactDB
         ' works on the e-VAT file.
