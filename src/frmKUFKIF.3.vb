@@ -80,7 +80,6 @@ Partial Public Class frmKUFKIF
         End If
 
         dbFix.Close()
-        If IznosPdvFak = 0 Then MsgBox("")
     End Function
 
     ''' <summary>
@@ -245,18 +244,21 @@ Partial Public Class frmKUFKIF
 
     Private Sub DataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         dbFik = DbeFIK.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\" & "knjizenja.mdb")
+        Try
         ' Cell 0 holds the dnevnik id, and every update targets only that one row. Column 10 is
         ' non-deductible VAT, 11 the tax period and 12 the book type.
         If e.ColumnIndex = 10 Then
             Dim IzraS As Decimal
             IzraS = CDec(Replace(DataGridView1.CurrentRow.Cells(10).Value, ",", DECIMAL_SEPARATOR))
-            IzraS = CDec(Replace(DataGridView1.CurrentRow.Cells(10).Value, ".", DECIMAL_SEPARATOR))
+            IzraS = CDec(Replace(Replace(DataGridView1.CurrentRow.Cells(10).Value, ",", DECIMAL_SEPARATOR), ".", DECIMAL_SEPARATOR))
 
             dbFik.Execute("update dnevnik set pdvkojisenemozeodbiti = '" & IzraS & "' where id = " & CLng(DataGridView1.CurrentRow.Cells(0).Value))
         End If
         If e.ColumnIndex = 11 Then dbFik.Execute("update dnevnik set epdvporeski = '" & SqlTekst(DataGridView1.CurrentRow.Cells(11).Value) & "' where id = " & CLng(DataGridView1.CurrentRow.Cells(0).Value))
         If e.ColumnIndex = 12 Then dbFik.Execute("update dnevnik set tipdokuino = '" & SqlTekst(DataGridView1.CurrentRow.Cells(12).Value) & "' where id = " & CLng(DataGridView1.CurrentRow.Cells(0).Value))
-        dbFik.Close()
+        Finally
+            dbFik.Close()
+        End Try
         ' Totals are recalculated after every edit, whether or not the column was written.
         SUMKUF()
     End Sub
@@ -487,7 +489,7 @@ Partial Public Class frmKUFKIF
             cellColumnIndex = e.ColumnIndex   ' Update the column index.
             cellRowIndex = e.RowIndex     ' Update the row index.
             If (cellColumnIndex >= 0) AndAlso (cellRowIndex >= 0) Then
-                ToolTip2.SetToolTip(DataGridView1, DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString)
+                ToolTip2.SetToolTip(DataGridView1, Convert.ToString(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value))
             End If
         End If
     End Sub
