@@ -119,6 +119,7 @@ Partial Public Class frmKUFKIF
         ' There is one database file per business year, the same year that the month list is
         ' built from.
         dbFik = DbeFIK.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\" & "knjizenja.mdb")
+        Try
         ' Accounts match on the first two characters of KONTO_PDV_ULAZNI. Only debit entries
         ' of the selected period are read.
         Dim rsNalozi As DAO.Recordset = OtvoriParametarskiUpit("select * from dnevnik where  left(konto,2)  = p0 and epdvporeski = p1 and duguje <> 0   order by val(brojnaloga), datumprijema", Microsoft.VisualBasic.Left(KONTO_PDV_ULAZNI, 2), Me.ComboBox1.Text)
@@ -168,7 +169,9 @@ Partial Public Class frmKUFKIF
             rsNalozi.MoveNext()
         Loop
 
-        dbFik.Close()
+        Finally
+            dbFik.Close()
+        End Try
 
         Timer1.Enabled = True
 
@@ -181,11 +184,17 @@ Partial Public Class frmKUFKIF
         Dim rs As DAO.Recordset = OtvoriParametarskiUpit("select sum(osnovicapdv), sum(duguje), sum(duguje + osnovicapdv) , sum(pdvkojisenemozeodbiti) from dnevnik where   left(konto,2)  = p0 and epdvporeski = p1 and duguje <> 0 ", Microsoft.VisualBasic.Left(KONTO_PDV_ULAZNI, 2), Me.ComboBox1.Text)
         ' The sums are Null when nothing matches. Errors are passed over so that the grid is
         ' still resized and the panel still shown.
+        Me.Label2.Text = Format(0, "0.00")
+        Me.Label3.Text = Format(0, "0.00")
+        Me.Label4.Text = Format(0, "0.00")
+        Me.Label5.Text = Format(0, "0.00")
         On Error Resume Next
         Me.Label2.Text = Format(rs.Fields(0).Value, "0.00")
         Me.Label3.Text = Format(rs.Fields(1).Value, "0.00")
         Me.Label4.Text = Format(rs.Fields(2).Value, "0.00")
         Me.Label5.Text = Format(rs.Fields(3).Value, "0.00")
+        rs.Close()
+        dbFik.Close()
 
         Me.DataGridView1.Height = Me.TabPage3.Height - Me.Panel1.Height
 
@@ -233,12 +242,18 @@ Partial Public Class frmKUFKIF
             Me.Label6.Text = Format((IznosPDV / 17) * 100, "0.00")
             Me.Label7.Text = Format(IznosPDV, "0.00")
             Me.Label8.Text = Format(((IznosPDV / 17) * 100) + IznosPDV, "0.00")
+            If Not rsIzvoz.EOF Then rsIzvoz.MoveLast()
             If rsIzvoz.RecordCount > 0 Then
                 Me.Label9.Text = rsIzvoz.RecordCount & " izvoznih faktura u iznosu od: " & Format(rsIznosIzvoz.Fields(0).Value, "0.00")
             Else
                 Me.Label9.Text = "Nema izvoznih faktura "
             End If
         End If
+
+        rsIzvoz.Close()
+        rsIznosIzvoz.Close()
+        rs.Close()
+        dbFik.Close()
 
         Me.DataGridView2.Height = Me.TabPage4.Height - Me.Panel2.Height
         Me.Panel2.Visible = True
@@ -254,6 +269,7 @@ Partial Public Class frmKUFKIF
         Me.DataGridView2.Rows.Clear()
 
         dbFik = DbeFIK.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\" & "knjizenja.mdb")
+        Try
         If FIRMA_SIFRA = "4404817700002" Then
 
             ' For this one company, this update rewrites pdvkojisemozeodbiti in the database
@@ -312,7 +328,9 @@ Partial Public Class frmKUFKIF
 
         Loop
 
-        dbFik.Close()
+        Finally
+            dbFik.Close()
+        End Try
 
         Timer2.Enabled = True
     End Sub
