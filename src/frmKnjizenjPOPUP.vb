@@ -30,6 +30,12 @@ Public Class frmKnjizenjPOPUP
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         ComboBox7.SelectedIndex = -1
         ComboBox9.SelectedIndex = -1
+        TextBox7.Enabled = True
+        TextBox1.Enabled = True
+        GroupBox11.Visible = True
+        Label3.Visible = True
+        DateTimePicker2.Visible = True
+        DateTimePicker2.Enabled = True
         If ComboBox1.SelectedIndex = 0 Or ComboBox1.SelectedIndex = 2 Or ComboBox1.SelectedIndex = 6 Then
             ' The tax-period index equals the month number (see LoadPeriodPDV). Purchase-side
             ' types 0, 2 and 6 take it from the receipt date, sales-side types 1 and 3 from the
@@ -361,7 +367,7 @@ Public Class frmKnjizenjPOPUP
             Next
             Rem vidi da li je vidljivo
             On Error Resume Next
-            If DataGridPart.Rows(1).Cells(1).Value.ToString <> "" Then
+            If Convert.ToString(DataGridPart.Rows(0).Cells(1).Value) <> "" Then
                 DataGridPart.BringToFront()
                 DataGridPart.Visible = True
             Else
@@ -910,8 +916,8 @@ Public Class frmKnjizenjPOPUP
                 Label30.BackColor = Color.FromArgb(192, 255, 192)
             End If
             Label30.Text = Format(rs.Fields(0).Value - rs.Fields(1).Value, "0.00")
-            db.Close()
         End If
+        db.Close()
 
     End Function
 
@@ -967,6 +973,7 @@ Public Class frmKnjizenjPOPUP
                 MsgBox("Molim Vas da prilikom knjiženja prvo knjižite potraživanje KUPCA." & vbCrLf & "Ne mogu da izračunam osnovicu PDV -a." & vbCrLf & "ZATO JE MORATE UNIJETI RUČNO, ukoliko želte da imate ispravan KIF")
             End If
         End If
+        db.Close()
     End Function
     Private Sub TextBox5_LostFocus(sender As Object, e As System.EventArgs) Handles TextBox5.LostFocus
         TextBox5.Text = Replace(TextBox5.Text, ".", DECIMAL_SEPARATOR)
@@ -1205,6 +1212,7 @@ Public Class frmKnjizenjPOPUP
             rs.Fields("tipknj").Value = "RKNJ"
             .Update(1, False)
         End With
+        db.Close()
         ZBIR()
         frmKnjizenje.Timer1.Enabled = True
         ' Editing an existing line closes the dialog. A new line clears the account and amounts
@@ -1212,6 +1220,8 @@ Public Class frmKnjizenjPOPUP
         ' TipDok are reset on both paths.
         If ID > 0 Then
             Me.Close()
+            ' Closing clears the edit flag; it is set again so that the edited line stays selected.
+            Uredjivanje_Stavke = 1
             TipDok = ""
             ID = 0
         Else
@@ -1373,6 +1383,7 @@ Public Class frmKnjizenjPOPUP
                 Label22.Text = rs.Fields("kontonaziv").Value
             End If
         End With
+        db.Close()
 
     End Sub
 
