@@ -45,20 +45,19 @@ Partial Public Class frmKnjizenje
             ZBIRRUCNO()
         Else
             Dim RowDG As Integer
-            ' RowDG is the second-to-last grid row. The rest of this branch treats it as the row
-            ' just entered, while the current row is used for the writes to row 0. With fewer than
-            ' two rows the index is negative.
-            RowDG = DataGridView4.Rows.Count - 2
+            ' RowDG is the row being left. The rest of this branch treats it as the row
+            ' just entered, while the current row is used for the writes to row 0.
+            RowDG = e.RowIndex
             ' Empty amount cells in columns 1 to 5 become 0.00 so that CDec in ZBIRRUCNO has a
             ' number to read. A row with no account in column 0 is left as it is.
             For i = 1 To 5
-                ' From here On Error Resume Next stays active for the rest of RowLeave, so any
-                ' later error, including one raised inside ZBIRRUCNO or NazivKonta, skips to the
-                ' next statement instead of stopping the handler.
+                ' On Error Resume Next covers only this loop; normal error handling is restored
+                ' right after it.
                 On Error Resume Next
                 If DataGridView4.Rows(RowDG).Cells(0).Value = "" Then Exit For
                 If DataGridView4.Rows(RowDG).Cells(i).Value = "" Then DataGridView4.Rows(RowDG).Cells(i).Value = Format(0, "0.00")
             Next
+            On Error GoTo 0
             Dim KONTO_FIN As String
             KONTO_FIN = ""
             ' GrupaDOK 0 selects the KONTO_DOBAVLJACI accounts and 1 the KONTO_KUPCI accounts.
