@@ -20,16 +20,10 @@ Partial Public Class frmKnjizenje
         For i As Integer = 0 To DataGridView2.Rows.Count - 1
             ' Both ',' and '.' are turned into DECIMAL_SEPARATOR, so an amount typed with either
             ' separator can be read by the culture-sensitive CDec.
-            DataGridView2.Rows(i).Cells(1).Value = Replace(DataGridView2.Rows(i).Cells(1).Value, ",", DECIMAL_SEPARATOR)
-            DataGridView2.Rows(i).Cells(1).Value = Replace(DataGridView2.Rows(i).Cells(1).Value, ".", DECIMAL_SEPARATOR)
-            DataGridView2.Rows(i).Cells(2).Value = Replace(DataGridView2.Rows(i).Cells(2).Value, ",", DECIMAL_SEPARATOR)
-            DataGridView2.Rows(i).Cells(2).Value = Replace(DataGridView2.Rows(i).Cells(2).Value, ".", DECIMAL_SEPARATOR)
-            DataGridView2.Rows(i).Cells(3).Value = Replace(DataGridView2.Rows(i).Cells(3).Value, ",", DECIMAL_SEPARATOR)
-            DataGridView2.Rows(i).Cells(3).Value = Replace(DataGridView2.Rows(i).Cells(3).Value, ".", DECIMAL_SEPARATOR)
-            DataGridView2.Rows(i).Cells(4).Value = Replace(DataGridView2.Rows(i).Cells(4).Value, ",", DECIMAL_SEPARATOR)
-            DataGridView2.Rows(i).Cells(4).Value = Replace(DataGridView2.Rows(i).Cells(4).Value, ".", DECIMAL_SEPARATOR)
-            DataGridView2.Rows(i).Cells(5).Value = Replace(DataGridView2.Rows(i).Cells(5).Value, ",", DECIMAL_SEPARATOR)
-            DataGridView2.Rows(i).Cells(5).Value = Replace(DataGridView2.Rows(i).Cells(5).Value, ".", DECIMAL_SEPARATOR)
+            DataGridView2.Rows(i).Cells(19).Value = Replace(DataGridView2.Rows(i).Cells(19).Value, ",", DECIMAL_SEPARATOR)
+            DataGridView2.Rows(i).Cells(19).Value = Replace(DataGridView2.Rows(i).Cells(19).Value, ".", DECIMAL_SEPARATOR)
+            DataGridView2.Rows(i).Cells(20).Value = Replace(DataGridView2.Rows(i).Cells(20).Value, ",", DECIMAL_SEPARATOR)
+            DataGridView2.Rows(i).Cells(20).Value = Replace(DataGridView2.Rows(i).Cells(20).Value, ".", DECIMAL_SEPARATOR)
             ' Under On Error Resume Next, a cell CDec cannot convert, such as empty text, leaves
             ' the running total unchanged for that row instead of stopping the sum.
             ID = CDec(ID) + CDec(DataGridView2.Rows(i).Cells(19).Value)
@@ -68,6 +62,8 @@ Partial Public Class frmKnjizenje
         ' Only zero versus non-zero is tested, so the DAO record count does not need MoveLast to
         ' be exact.
         If rsLoc.RecordCount = 0 Then
+            rsLoc.Close()
+            DB.Close()
             ' With GrupaDOK 2 and Panel2 open, an unknown code is ignored silently and focus
             ' returns to the grid.
             If GrupaDOK = 2 And Panel2.Visible Then
@@ -174,6 +170,8 @@ Partial Public Class frmKnjizenje
 
         End If
 
+        rsLoc.Close()
+        DB.Close()
         ' ProcesNew is cleared on every exit path.
         ProcesNew = 0
 
@@ -259,9 +257,9 @@ Partial Public Class frmKnjizenje
         Dim j As Integer
         On Error Resume Next
         For j = 1 To DataGridView1.Columns.Count - 1
-            ' Rows.Count - 2 is the last real row, because the final row is the new-row
-            ' placeholder. Empty cells after column 0 become "0.00".
-            If DataGridView1.Rows(DataGridView1.Rows.Count - 2).Cells(j).Value = "" Then DataGridView1.Rows(DataGridView1.Rows.Count - 2).Cells(j).Value = Format(0, "0.00")
+            ' e.RowIndex is the row being left; the new-row placeholder is not touched.
+            ' Empty cells after column 0 become "0.00".
+            If Not DataGridView1.Rows(e.RowIndex).IsNewRow AndAlso DataGridView1.Rows(e.RowIndex).Cells(j).Value = "" Then DataGridView1.Rows(e.RowIndex).Cells(j).Value = Format(0, "0.00")
         Next
         DataGridView1.CurrentCell = DataGridView1.CurrentRow.Cells(0)
 
@@ -413,6 +411,7 @@ Partial Public Class frmKnjizenje
             DB.Execute("update dnevnik set datumprijema = '" & Replace(DataGridView2.CurrentRow.Cells(17).Value & "", "'", "''") & "' where id = " & CLng(DataGridView2.CurrentRow.Cells(0).Value))
         End If
 
+        DB.Close()
         Button15.Enabled = True
     End Sub
 
