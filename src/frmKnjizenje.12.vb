@@ -358,8 +358,12 @@ Partial Public Class frmKnjizenje
         If Rst.RecordCount = 0 Then
             MsgBox("Nema izradjenih sema knjizenja !" & vbCrLf & _
                    "Ovaj nacin knjizenja nije moguc !")
+            Rst.Close()
+            Baza.Close()
             Exit Sub
         End If
+        Rst.Close()
+        Baza.Close()
 
         LoadVrstaDokAUTO()
         Panel1.Parent = frmMain
@@ -555,7 +559,7 @@ Partial Public Class frmKnjizenje
         ' The partner search works the same way in columns 8 and 9, and Label53 shows the current
         ' search text.
         If DataGridView2.CurrentCell.ColumnIndex = 8 Or DataGridView2.CurrentCell.ColumnIndex = 9 Then
-            If e.KeyChar <> Convert.ToChar(Keys.Down) Then
+            If Not Char.IsControl(e.KeyChar) OrElse e.KeyChar = Convert.ToChar(Keys.Back) Then
                 If (e.KeyChar <> Convert.ToChar(Keys.Back)) Then PARTNER_PR += e.KeyChar
                 If e.KeyChar = Convert.ToChar(Keys.Back) Then
                     If Len(PARTNER_PR) = 1 Then PARTNER_PR = ""
@@ -594,18 +598,18 @@ Partial Public Class frmKnjizenje
                 Dim DatumiNalog(17) As Date
                 RedakA = RowIndexA
                 For i = 1 To 14
-                    If DataGridView2.Rows(RedakA).Cells(i).Value.ToString <> "" Then
+                    If Convert.ToString(DataGridView2.Rows(RedakA).Cells(i).Value) <> "" Then
                         Nalog1(i) = DataGridView2.Rows(RedakA).Cells(i).Value
                     End If
 
                 Next
                 For i = 25 To 32
-                    If DataGridView2.Rows(RedakA).Cells(i).Value.ToString <> "" Then
+                    If Convert.ToString(DataGridView2.Rows(RedakA).Cells(i).Value) <> "" Then
                         Nalog4(i) = DataGridView2.Rows(RedakA).Cells(i).Value
                     End If
                 Next
                 For i = 15 To 17
-                    If DataGridView2.Rows(RedakA).Cells(i).Value.ToString <> "" Then
+                    If Convert.ToString(DataGridView2.Rows(RedakA).Cells(i).Value) <> "" Then
                         DatumiNalog(i) = DataGridView2.Rows(RedakA).Cells(i).Value.ToString
                     End If
                 Next
