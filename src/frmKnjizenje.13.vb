@@ -140,7 +140,7 @@ Partial Public Class frmKnjizenje
             For Each row As DataGridViewRow In DataGridView2.Rows
                 ' This is an exact string match on the chosen column, so text differing only in
                 ' case or spacing is not selected.
-                If DataGridView2.Rows.Item(row.Index).Cells(IndexKolone).Value.ToString = ComboVrijednost.Text Then
+                If Convert.ToString(DataGridView2.Rows.Item(row.Index).Cells(IndexKolone).Value) = ComboVrijednost.Text Then
 
                     ' Copies every cell value in column order, so DataGridSelekt needs the same
                     ' column layout as DataGridView2.
@@ -184,9 +184,9 @@ Partial Public Class frmKnjizenje
         For I = 0 To DataGridView2.Rows.Count - 1
             ' Only a value that differs from the previous row's value is added, so duplicates drop
             ' out only when equal values sit in adjacent rows. Rows A, A, B, A give A, B, A.
-            If DataGridView2.Rows(I).Cells(IndexKolone).Value.ToString <> ProvjeraPonavljanja Then
-                ComboVrijednost.Items.Add(DataGridView2.Rows(I).Cells(IndexKolone).Value.ToString)
-                ProvjeraPonavljanja = DataGridView2.Rows(I).Cells(IndexKolone).Value.ToString
+            If Convert.ToString(DataGridView2.Rows(I).Cells(IndexKolone).Value) <> ProvjeraPonavljanja Then
+                ComboVrijednost.Items.Add(Convert.ToString(DataGridView2.Rows(I).Cells(IndexKolone).Value))
+                ProvjeraPonavljanja = Convert.ToString(DataGridView2.Rows(I).Cells(IndexKolone).Value)
             End If
         Next
         ' When a value was selected, clearing the selection raises SelectedIndexChanged, which
@@ -314,7 +314,10 @@ Partial Public Class frmKnjizenje
     End Sub
 
     Private Sub DateDok_LostFocus(sender As Object, e As EventArgs) Handles DateDok.LostFocus
-        DateTimePicker3.Value = DateDok.Text
+        Dim DatumDok As Date
+        If Date.TryParseExact(DateDok.Text, "dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, DatumDok) Then
+            DateTimePicker3.Value = DatumDok
+        End If
     End Sub
 
     Private Sub DateDok_MaskInputRejected(sender As Object, e As MaskInputRejectedEventArgs) Handles DateDok.MaskInputRejected
@@ -481,6 +484,8 @@ Partial Public Class frmKnjizenje
             Else
                 BrojZapisa = rst_firma.Fields(0).Value
             End If
+            rst_firma.Close()
+            db_firma.Close()
 
             ' Errors from here to the end of the method are ignored, so an open or query failure
             ' is not reported and the status below is still set.
@@ -534,22 +539,26 @@ Partial Public Class frmKnjizenje
     End Sub
 
     Private Sub DateDokR_LostFocus(sender As Object, e As EventArgs) Handles DateDokR.LostFocus
-        ' The same culture-based conversion applies here; invalid text raises an error.
-        DateTimePicker5.Value = DateDokR.Text
+        ' An incomplete or invalid date leaves the picker as it was.
+        Dim Datum As Date
+        If Date.TryParseExact(DateDokR.Text, "dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Datum) Then DateTimePicker5.Value = Datum
         Poreski = Format(DateTimePicker5.Value, "MM-yy")
     End Sub
 
     Private Sub DatePrijemR_LostFocus(sender As Object, e As EventArgs) Handles DatePrijemR.LostFocus
-        DateTimePicker6.Value = DatePrijemR.Text
+        Dim Datum As Date
+        If Date.TryParseExact(DatePrijemR.Text, "dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Datum) Then DateTimePicker6.Value = Datum
         Poreski = Format(DateTimePicker6.Value, "MM-yy")
     End Sub
 
     Private Sub DatePrijem_LostFocus(sender As Object, e As EventArgs) Handles DatePrijem.LostFocus
-        DateTimePicker4.Value = DatePrijem.Text
+        Dim Datum As Date
+        If Date.TryParseExact(DatePrijem.Text, "dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Datum) Then DateTimePicker4.Value = Datum
     End Sub
 
     Private Sub DateZak_LostFocus(sender As Object, e As EventArgs) Handles DateZak.LostFocus
-        DateTimePicker2.Value = DateZak.Text
+        Dim Datum As Date
+        If Date.TryParseExact(DateZak.Text, "dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Datum) Then DateTimePicker2.Value = Datum
 
         ' When this setting is 1, the header is saved every time focus leaves this field.
         If SPREMANJE_NALOGA_PRIJE_POCETKA_KNJIZENJA = 1 Then
