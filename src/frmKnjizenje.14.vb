@@ -23,11 +23,13 @@ Partial Public Class frmKnjizenje
         DataGridView2.ClearSelection()
         If Uredjivanje_Stavke = 1 Then
             Uredjivanje_Stavke = 0
+            zadnjiRed = Nalog_Stavka_Index
             ' After an edit, the edited row is scrolled into view. Nalog_Stavka_Index must be a
             ' valid row index here.
             DataGridView2.FirstDisplayedScrollingRowIndex = Nalog_Stavka_Index
             DataGridView2.Rows(Nalog_Stavka_Index).Selected = True
         Else
+            zadnjiRed = DataGridView2.Rows.Count - 1
             If DataGridView2.RowCount > 0 Then
                 DataGridView2.FirstDisplayedScrollingRowIndex = DataGridView2.RowCount - 1
                 DataGridView2.Rows(DataGridView2.RowCount - 1).Selected = True
@@ -86,9 +88,8 @@ Partial Public Class frmKnjizenje
             DataGridView2.Rows(i).Cells(18).Style.BackColor = Color.FromArgb(CType(CType(184, Byte), Integer), CType(CType(209, Byte), Integer), CType(CType(228, Byte), Integer))
             DataGridView2.Rows(i).Cells(38).Style.BackColor = Color.PaleTurquoise
         Next
-        ' Whichever row was selected above, the last row ends up current and selected.
+        ' The row selected above (the edited row, else the last row) ends up current and selected.
         ' Nalog_Stavka_Index is set to it, which is -1 when the grid is empty.
-        zadnjiRed = DataGridView2.Rows.Count - 1
         Nalog_Stavka_Index = zadnjiRed
         If zadnjiRed > -1 Then
             DataGridView2.ClearSelection()
@@ -110,8 +111,9 @@ Partial Public Class frmKnjizenje
     End Sub
 
     Private Sub DataGridView2_SelectionChanged(sender As Object, e As System.EventArgs) Handles DataGridView2.SelectionChanged
-        ' The line the user chose is the one the pop-up edit opens (-1: none).
-        Nalog_Stavka_Index = DataGridView2.CurrentCellAddress.Y
+        ' The line the user chose is the one the pop-up edit opens (-1: none). While a line is being
+        ' edited it stays that line, so that the reload after the edit selects it again.
+        If Uredjivanje_Stavke = 0 Then Nalog_Stavka_Index = DataGridView2.CurrentCellAddress.Y
     End Sub
 
     Private Sub ListPomoc_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles ListPomoc.SelectedIndexChanged
