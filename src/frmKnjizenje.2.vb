@@ -105,9 +105,9 @@ Partial Public Class frmKnjizenje
         ' being typed would count as empty.
         DataGridView2.EndEdit()
         If DataGridView2.RowCount > 0 Then
-            For Each row As DataGridViewRow In DataGridView2.Rows
-                If DataGridView2.Rows(row.Index).Cells(18).Value.ToString() = "" Then
-                    DataGridView2.Rows.Remove(row)
+            For k = DataGridView2.Rows.Count - 1 To 0 Step -1
+                If DataGridView2.Rows(k).Cells(18).Value.ToString() = "" Then
+                    DataGridView2.Rows.RemoveAt(k)
                 End If
             Next
         End If
