@@ -57,6 +57,8 @@ Partial Public Class frmKnjizenje
         Else
             Me.ToolStripButton27.Visible = False
         End If
+        RS.Close()
+        DBASA.Close()
         ' Button5 is centred on the grid's top-left header corner. A header 23 high and a button
         ' 20 high give 11.5 - 10 = 1.5, which is rounded to 2 when stored in Top.
         Button5.Top = DataGridView2.Top + DataGridView2.ColumnHeadersHeight / 2 - Button5.Height / 2
