@@ -32,21 +32,23 @@ Partial Public Class frmKnjizenje
         DBE5 = Wobj_DBE.OpenDatabase(appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb")
         Dim myRecordset5 As DAO.Recordset
         myRecordset5 = DBE5.OpenRecordset("select sum(duguje) , sum(potrazuje)  from DNEVNIK")
-        If IsDBNull(myRecordset5.Fields(0).Value) And IsDBNull(myRecordset5.Fields(0).Value) Then
+        If IsDBNull(myRecordset5.Fields(0).Value) And IsDBNull(myRecordset5.Fields(1).Value) Then
             ' An empty DNEVNIK makes both SUMs null, so zeros are shown instead.
             Label18.Text = Format(0, "0.00")
             Label19.Text = Format(0, "0.00")
             RAZLIKA = 1
 
         Else
+            Dim SumaDuguje As Object = If(IsDBNull(myRecordset5.Fields(0).Value), 0D, myRecordset5.Fields(0).Value)
+            Dim SumaPotrazuje As Object = If(IsDBNull(myRecordset5.Fields(1).Value), 0D, myRecordset5.Fields(1).Value)
 
-            If myRecordset5.Fields(0).Value <> myRecordset5.Fields(1).Value Then
-                Label18.Text = Format(myRecordset5.Fields(0).Value, "0.00")
-                Label19.Text = Format(myRecordset5.Fields(1).Value, "0.00")
+            If SumaDuguje <> SumaPotrazuje Then
+                Label18.Text = Format(SumaDuguje, "0.00")
+                Label19.Text = Format(SumaPotrazuje, "0.00")
                 RAZLIKA = 0
             Else
-                Label18.Text = Format(myRecordset5.Fields(0).Value, "0.00")
-                Label19.Text = Format(myRecordset5.Fields(1).Value, "0.00")
+                Label18.Text = Format(SumaDuguje, "0.00")
+                Label19.Text = Format(SumaPotrazuje, "0.00")
                 RAZLIKA = 1
             End If
         End If
