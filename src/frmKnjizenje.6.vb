@@ -188,18 +188,13 @@ Partial Public Class frmKnjizenje
     Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
 
         ' The net amount and the total must both be nonzero before anything else is checked.
-        If CDec(TextBox1.Text) = 0 Or CDec(TextBox3.Text) = 0 Then
+        If TextBox1.Text = "" OrElse TextBox3.Text = "" OrElse CDec(TextBox1.Text) = 0 OrElse CDec(TextBox3.Text) = 0 Then
             MsgBox("Iznos ulaznog dokumenta mora biti unesen")
             TextBox1.Focus()
             Return
         End If
         DATUM_DOKUMENTA = DateDok.Text
         DATUM_PRIJEMA = DatePrijem.Text
-        ' The status is set to temporarily saved before the checks below, so it changes even when
-        ' one of them exits.
-        PrivremenoSpremljeno = 1
-        LabelStatus.BackColor = Color.FromArgb(255, 255, 192)
-        LabelStatus.Text = "NALOG JE PRIVREMENO SPREMLJEN - NIJE AKTIVAN"
 
         ' Label39 holds the balance difference of the entry, which must be exactly zero.
         If CDec(Label39.Text) <> 0 Then
@@ -224,6 +219,10 @@ Partial Public Class frmKnjizenje
             TextBox10.Focus()
             Exit Sub
         End If
+        ' The status is set to temporarily saved only after all the checks above have passed.
+        PrivremenoSpremljeno = 1
+        LabelStatus.BackColor = Color.FromArgb(255, 255, 192)
+        LabelStatus.Text = "NALOG JE PRIVREMENO SPREMLJEN - NIJE AKTIVAN"
         ' Save stays disabled until Button1_Click enables it again, so one document cannot be
         ' saved twice.
         Button4.Enabled = False
@@ -323,12 +322,14 @@ Partial Public Class frmKnjizenje
     End Sub
 
     Private Sub TextBox1_LostFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.LostFocus
+        Dim izmijenjen As Boolean = TextBox1.Modified
         TextBox1.Text = Replace(TextBox1.Text, ",", DECIMAL_SEPARATOR)
         TextBox1.Text = Replace(TextBox1.Text, ".", DECIMAL_SEPARATOR)
-        If TextBox1.Text <> "" And CheckBox6.Checked = True Then
-            ' With CheckBox6 checked, the typed amount is multiplied by KURS_EUR and rounded to
-            ' two decimals. For example, 50 with KURS_EUR 2 gives 100.00.
+        If TextBox1.Text <> "" And CheckBox6.Checked = True And izmijenjen Then
+            ' With CheckBox6 checked, an amount typed since the last conversion is multiplied by
+            ' KURS_EUR and rounded to two decimals. For example, 50 with KURS_EUR 2 gives 100.00.
             TextBox1.Text = Format(CDec(TextBox1.Text) * KURS_EUR, "0.00")
+            TextBox1.Modified = False
         End If
         If CheckBox1.Checked = True Then
             ' The VAT rule depends on the first character of PARTNER_TIP. "5" gives zero VAT. "3"
@@ -339,9 +340,11 @@ Partial Public Class frmKnjizenje
                 TextBox3.Text = CDec(TextBox1.Text) + CDec(TextBox2.Text)
             Else
                 If Strings.Left(PARTNER_TIP, 1) = "3" Then
-                    ' In this branch only TextBox2 is set; TextBox3 and TextBox8 keep their
-                    ' previous values.
+                    ' In this branch TextBox2 gets the flat-rate amount, and TextBox3 and TextBox8
+                    ' follow it.
                     TextBox2.Text = Format(((CDec(TextBox1.Text) * STOPA_PAUSAL) / 100), "0.00")
+                    TextBox3.Text = CDec(TextBox1.Text) + CDec(TextBox2.Text)
+                    TextBox8.Text = TextBox2.Text
                 Else
                     If Strings.Left(PARTNER_TIP, 1) = "0" Or ComboA2.SelectedIndex > 0 Then
                         ' VAT is the net amount times STOPA_PDV percent, rounded to two decimals.
@@ -461,9 +464,10 @@ Partial Public Class frmKnjizenje
 
     Private Sub TextBox12_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox12.KeyDown
         If e.KeyCode = Keys.Enter Then
-            ' Each Enter adds TextBox12 to TextBox3 again, so pressing it twice adds the amount
-            ' twice.
-            TextBox3.Text = CDec(TextBox3.Text) + CDec(TextBox12.Text)
+            ' TextBox12 is added to TextBox3 only when it was edited since the last Enter, so
+            ' pressing it twice adds the amount once.
+            If TextBox12.Modified Then TextBox3.Text = CDec(TextBox3.Text) + CDec(TextBox12.Text)
+            TextBox12.Modified = False
             DataGridView1.Visible = True
             DataGridView1.Focus()
         End If
