@@ -238,8 +238,8 @@ Partial Public Class frmKnjizenje
     End Sub
     Private Sub DataGridView1_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
         ' A cell left empty is stored as "0", so later number parsing never meets an empty string.
-        If DataGridView1.CurrentCell.Value = "" Then
-            DataGridView1.CurrentCell.Value = "0"
+        If e.FormattedValue = "" Then
+            If DataGridView1.IsCurrentCellInEditMode Then DataGridView1.EditingControl.Text = "0" Else DataGridView1.CurrentCell.Value = "0"
         End If
     End Sub
 
@@ -281,6 +281,8 @@ Partial Public Class frmKnjizenje
             ComboBox10.Items.Add(rs.Fields("naziv").Value)
             rs.MoveNext()
         End While
+        rs.Close()
+        db.Close()
         ' Left offset is the row header plus the visible columns 0-7. With a 40 px header and
         ' eight visible 50 px columns it is 440, which puts the list over columns 8 and 9.
         Dim Udaljenost As Integer = DataGridView2.RowHeadersWidth
@@ -293,7 +295,7 @@ Partial Public Class frmKnjizenje
         ' Subtracting the list's own height makes its bottom edge meet the bottom of the column
         ' header.
         ComboBox10.Top = DataGridView2.Top + DataGridView2.ColumnHeadersHeight - ComboBox10.Height
-        ComboBox10.Left = Udaljenost
+        ComboBox10.Left = DataGridView2.Left + Udaljenost
         ' The width covers columns 8 and 9 whether or not they are visible.
         ComboBox10.Width = DataGridView2.Columns(9).Width + DataGridView2.Columns(8).Width
         ComboBox10.Visible = True
@@ -464,7 +466,7 @@ Partial Public Class frmKnjizenje
         Next i
         ComboBox11.Location = DataGridView2.Location
         ComboBox11.Top = DataGridView2.Top + DataGridView2.ColumnHeadersHeight - ComboBox11.Height
-        ComboBox11.Left = Udaljenost
+        ComboBox11.Left = DataGridView2.Left + Udaljenost
         ComboBox11.Width = DataGridView2.Columns(5).Width + DataGridView2.Columns(6).Width
         ComboBox11.Visible = True
     End Sub
