@@ -24,6 +24,8 @@ Partial Public Class frmKnjizenje
             ComboBox12.Items.Add(rs.Fields("konto").Value & " - " & rs.Fields("nazivkonta").Value)
             rs.MoveNext()
         End While
+        rs.Close()
+        db.Close()
         Dim i As Integer = 0
         Dim sirina As Integer
 
@@ -40,7 +42,7 @@ Partial Public Class frmKnjizenje
         ' This puts the bottom edge of the control on the bottom of the header row, so it covers
         ' the header and not the first data row.
         ComboBox12.Top = DataGridView2.Top + DataGridView2.ColumnHeadersHeight - ComboBox12.Height
-        ComboBox12.Left = sirina
+        ComboBox12.Left = DataGridView2.Left + sirina
         ' The width spans columns 18, 19 and 20 whether or not they are visible.
         ComboBox12.Width = DataGridView2.Columns(18).Width + DataGridView2.Columns(19).Width + DataGridView2.Columns(20).Width
         ComboBox12.Visible = True
@@ -61,7 +63,7 @@ Partial Public Class frmKnjizenje
         End While
         ComboBox13.Location = DataGridView2.Location
         ComboBox13.Top = DataGridView2.Top + DataGridView2.ColumnHeadersHeight - ComboBox13.Height
-        ComboBox13.Left = sirina
+        ComboBox13.Left = DataGridView2.Left + sirina
         ComboBox13.Width = DataGridView2.Columns(7).Width
 
         ComboBox13.Visible = True
@@ -82,7 +84,7 @@ Partial Public Class frmKnjizenje
         End While
         DatePicker1.Location = DataGridView2.Location
         DatePicker1.Top = DataGridView2.Top + DataGridView2.ColumnHeadersHeight - DatePicker1.Height
-        DatePicker1.Left = sirina
+        DatePicker1.Left = DataGridView2.Left + sirina
         DatePicker1.Width = DataGridView2.Columns(15).Width
 
         DatePicker1.Visible = True
@@ -103,7 +105,7 @@ Partial Public Class frmKnjizenje
         End While
         DatePicker2.Location = DataGridView2.Location
         DatePicker2.Top = DataGridView2.Top + DataGridView2.ColumnHeadersHeight - DatePicker2.Height
-        DatePicker2.Left = sirina
+        DatePicker2.Left = DataGridView2.Left + sirina
         DatePicker2.Width = DataGridView2.Columns(16).Width
 
         DatePicker2.Visible = True
@@ -124,7 +126,7 @@ Partial Public Class frmKnjizenje
         End While
         DatePicker3.Location = DataGridView2.Location
         DatePicker3.Top = DataGridView2.Top + DataGridView2.ColumnHeadersHeight - DatePicker3.Height
-        DatePicker3.Left = sirina
+        DatePicker3.Left = DataGridView2.Left + sirina
         DatePicker3.Width = DataGridView2.Columns(17).Width
 
         DatePicker3.Visible = True
@@ -147,7 +149,7 @@ Partial Public Class frmKnjizenje
         End While
         CheckBox3.Location = DataGridView2.Location
         CheckBox3.Top = DataGridView2.Top + 1
-        CheckBox3.Left = sirina
+        CheckBox3.Left = DataGridView2.Left + sirina
         CheckBox3.Width = DataGridView2.Columns(18).Width + DataGridView2.Columns(19).Width + DataGridView2.Columns(20).Width
         CheckBox3.Visible = True
     End Sub
@@ -410,7 +412,7 @@ Partial Public Class frmKnjizenje
 
         If DataGridKonto.Rows.Count > 0 Then
             On Error Resume Next
-            If DataGridKonto.Rows(1).Cells(1).Value.ToString <> "" Then
+            If Convert.ToString(DataGridKonto.Rows(0).Cells(1).Value) <> "" Then
                 DataGridKonto.BringToFront()
                 DataGridKonto.Visible = True
             Else
