@@ -217,6 +217,10 @@ Partial Public Class frmKnjizenje
 
                     End If
 
+                    rs22.Close()
+                    qd22.Close()
+                    mydb22.Close()
+
                     rs1.Fields(8).Value = PARTNER_SIFRA
                     rs1.Fields(9).Value = PARTNER_NAZIV
                     rs1.Fields(10).Value = PARTNER_ENTITET
@@ -320,6 +324,9 @@ Partial Public Class frmKnjizenje
             PARTNER_PDV = rs22d.Fields(10).Value
             PARTNER_KNJ = 1
         End If
+        rs22d.Close()
+        qd22d.Close()
+        mydb22d.Close()
     End Function
 
 
@@ -382,7 +389,8 @@ Partial Public Class frmKnjizenje
     End Sub
     Private Sub datagridview4_EditingControlShowing1(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView4.EditingControlShowing
 
-        ' A KeyDown handler is attached each time an editing control is shown.
+        ' The KeyDown handler is attached once to each editing control, also to one the grid reuses.
+        RemoveHandler e.Control.KeyDown, AddressOf Me.cell_KeyDown
         AddHandler e.Control.KeyDown, AddressOf Me.cell_KeyDown
 
         ' Each TextBox editor gets the KeyPress handler once (Mono's grid makes a new one for every
@@ -507,8 +515,8 @@ Partial Public Class frmKnjizenje
             End If
 
             If DataGridView4.CurrentCell.ColumnIndex = 6 Then
-                ' One character code is ignored entirely and does not change the partner buffer.
-                If Not e.KeyChar = Convert.ToChar(40) Then
+                ' Control characters other than Backspace do not change the partner buffer.
+                If Not Char.IsControl(e.KeyChar) OrElse e.KeyChar = Convert.ToChar(8) Then
                     If Not e.KeyChar = Convert.ToChar(8) Then
                         PARTNER_PR = PARTNER_PR & e.KeyChar
 
