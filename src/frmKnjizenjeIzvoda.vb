@@ -18,6 +18,7 @@ Public Class frmKnjizenjeIzvoda
     Private Sub frmKnjizenjeIzvoda_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ZaglavljaRedova(DataGridDOK, DataGridPart)
         KopirajBazu()
+        If Not FileExists(appPath + "\template\izvodi.mdb") Then Exit Sub
         LoadBanke()
         LoadDok()
         Call loadComboBank()
@@ -58,10 +59,11 @@ Public Class frmKnjizenjeIzvoda
         Dim PartRec As DAO.Recordset = pdatabase.OpenRecordset("select * from tipoviknjizenja where konto = '" + Replace(Konto, "'", "''") + "'")
         If PartRec.RecordCount > 0 Then
 
-            Return PartRec.Fields(2).Value
+            VrstaKnizenja = PartRec.Fields(2).Value
         Else
-            Return ""
+            VrstaKnizenja = ""
         End If
+        pdatabase.Close()
 
 
 
@@ -222,6 +224,7 @@ Public Class frmKnjizenjeIzvoda
         Next
         pdatabase.Close()
         MsgBox("Spremljeno")
+        ComboBox1.Items.Clear()
         Call loadComboBank()
     End Sub
 
@@ -302,6 +305,10 @@ Public Class frmKnjizenjeIzvoda
         Next
 
 
+        If Not IsNumeric(TextBox2.Text) Or Not IsNumeric(TextBox3.Text) Then
+            MsgBox("Unesite zbir sa izvoda Na teret i U korist")
+            Exit Sub
+        End If
         If ZbirNaTeret <> CDec(TextBox2.Text) Or ZbirUKorist <> CDec(TextBox3.Text) Then
 
 
@@ -326,8 +333,8 @@ Public Class frmKnjizenjeIzvoda
         Dim DatumIzvoda As String
         DatumIzvoda = Format(DateTimePicker1.Value, "dd.MM.yyyy")
         pdatabase.Execute("delete * from izvodi_stavke")
-        pdatabaseTMP.Execute("delete * from izvodi_stavke where datum  = " + "'" + Format(DateTimePicker1.Value, "dd.MM.yyyy") + "'")
-        pdatabaseTMP.Execute("delete * from izvodi_osnovna where datumizvoda  = " + "'" + Format(DateTimePicker1.Value, "dd.MM.yyyy") + "'")
+        pdatabaseTMP.Execute("delete * from izvodi_stavke where datum  = " + "'" + Format(DateTimePicker1.Value, "dd.MM.yyyy") + "' and banka = '" + Replace(ComboBox1.Text, "'", "''") + "'")
+        pdatabaseTMP.Execute("delete * from izvodi_osnovna where datumizvoda  = " + "'" + Format(DateTimePicker1.Value, "dd.MM.yyyy") + "' and banka = '" + Replace(Banka, "'", "''") + "'")
 
         Dim IzvodStavke As DAO.Recordset = pdatabaseTMP.OpenRecordset("izvodi_stavke")
         Dim IzvodStavkeTmp As DAO.Recordset = pdatabase.OpenRecordset("izvodi_stavke")
@@ -395,6 +402,7 @@ Public Class frmKnjizenjeIzvoda
         pdata = New DAO.DBEngine
         pdatabase = pdata.OpenDatabase(appPath + "\" + FIRMA_SIFRA + "_izvoditmp.mdb")
         pdatabase.Execute("DELETE * from izvodi_stavke")
+        pdatabase.Close()
         DataGridView1.Rows.Clear()
         TextBox1.Text = ""
 
@@ -704,7 +712,7 @@ Public Class frmKnjizenjeIzvoda
         Dim pdatabase As DAO.Database
         pdatabase = pdataTMP.OpenDatabase(FIRMA_PATH + "\" + POSLOVNA_GODINA + "\izvodi.mdb")
 
-        Dim TMPRec As DAO.Recordset = pdatabase.OpenRecordset("select * from izvodi_stavke where  DATUM = " + "'" + Replace(Datum, "'", "''") + "' order by id")
+        Dim TMPRec As DAO.Recordset = pdatabase.OpenRecordset("select * from izvodi_stavke where  DATUM = " + "'" + Replace(Datum, "'", "''") + "' and banka = '" + Replace(Banka, "'", "''") + "' order by id")
 
         Dim TOTAL_DUGUJE As Decimal
         Dim TOTAL_POTRAZUJE As Decimal
@@ -746,6 +754,7 @@ Public Class frmKnjizenjeIzvoda
         TextBox3.Text = Format(TOTAL_POTRAZUJE, "0.00")
         DateTimePicker1.Value = Datum
         pdatabase.Close()
+        pdatabaseTMP.Close()
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
@@ -886,6 +895,8 @@ Public Class frmKnjizenjeIzvoda
             End While
 
         End With
+        pdatabaseTMP.Close()
+        pdatabase.Close()
 
         frmKnjizenje.TextBox6.Text = "Izvod " + ComboBox1.Text + " broj " + TextBox1.Text + " od " + Format(DateTimePicker1.Value, "dd.MM.yyyy")
         frmKnjizenje.Timer1.Enabled = True
