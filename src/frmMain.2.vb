@@ -159,6 +159,8 @@ Partial Public Class frmMain
 				End If
 			End While
 		End If
+        rs.Close()
+        dbase.Close()
         Call UpdateFIK()
 
 
