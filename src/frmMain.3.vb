@@ -34,6 +34,7 @@ Partial Public Class frmMain
             PSSTANJE = ""
             zabranaps = 0
         End If
+        db.Close()
 
         ' If the current year's database is missing, zabranain stays 0 and ZAKKNJ keeps its
         ' earlier value.
@@ -47,6 +48,7 @@ Partial Public Class frmMain
                 zabranain = 0
                 ZAKKNJ = ""
             End If
+            db.Close()
         End If
 
         If zabranain = 1 Or zabranaps = 1 Then
@@ -387,6 +389,7 @@ Partial Public Class frmMain
             rez = MsgBox("U vasim knjizenjima na kontima kupaca i dobavljača ima nedefinisanih partnera." & vbNewLine & "Da li želite to odmah ispraviti ?", MsgBoxStyle.YesNo)
             ' 7 is the No answer of a Yes/No box.
             If rez = 7 Then
+                db_.Close()
                 Exit Sub
             End If
 
@@ -446,6 +449,7 @@ Partial Public Class frmMain
             PJ_MJESTO = FIRMA_MJESTO
             PJ_SIFRA = FIRMA_SIFRA
         End If
+        db.Close()
     End Sub
 
 
