@@ -177,6 +177,8 @@ Partial Public Class frmMain
 
                 idbTMP.Close()
 
+            Else
+                Exit Sub
             End If
 
 
@@ -340,6 +342,8 @@ Partial Public Class frmMain
         ' This prints one uncollated copy. The page range 0 to 0 prints all pages.
         If PRIKAZ_PDF = 0 Then
             rpt.PrintToPrinter(1, False, 0, 0)
+            rpt.Close()
+            rpt.Dispose()
 
         Else
 
