@@ -39,6 +39,9 @@ Partial Public Class frmMain
             If OdgovorNaPitanje = 7 Then
                 End
             Else
+                e.Cancel = True
+                ' Not "GLAVNA", so the backup window ends the program once it is done or cancelled.
+                BACKUP_IZ = ""
                 frmBackup.Show(Me)
             End If
 
@@ -422,6 +425,7 @@ Partial Public Class frmMain
         DB = New DBEngine
 
         DBR = DB.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\" & "knjizenja.mdb") ' mdb mora biti na pc
+        Try
         Dim KupciD As String
         Dim DobavljaciD As String
         KupciD = Strings.Left(KONTO_KUPCI, 2)
@@ -455,7 +459,10 @@ Partial Public Class frmMain
         ProgressBar1.Visible = False
         MsgBox("Pregled i ispravke konta su izvrseni")
 
-        DBR.Close()
+        Finally
+            If RS1 IsNot Nothing Then RS1.Close()
+            DBR.Close()
+        End Try
     End Sub
 
     Private Sub ComboBox1_DpiChangedBeforeParent(sender As Object, e As EventArgs)
