@@ -91,6 +91,7 @@ Partial Public Class frmMain
             RS.MoveNext()
         End While
         db_partneri.Close()
+        DB_KNJIZENJE.Close()
         ProgressBar1.Visible = False
         MsgBox("Gotovo")
     End Sub
@@ -233,7 +234,7 @@ Partial Public Class frmMain
         End While
         ' Three-character accounts are padded to four characters. For example, "211" becomes
         ' "2110".
-        DB.Execute("update dnevnik set konto = konto & '0' where len(konto) = 3")
+        DB.Execute("update dnevnik set konto = konto & '0' where len(konto) = 3 and (left(konto,2)  = '" & Strings.Left(KONTO_KUPCI, 2) & "' or left(konto,2)  = '" & Strings.Left(KONTO_DOBAVLJACI, 2) & "')")
         ' Plan entries longer than four characters are deleted only after the journal no longer
         ' uses them. Running this before the loop above would leave journal rows pointing at
         ' deleted accounts.
@@ -279,11 +280,11 @@ Partial Public Class frmMain
 				' 10.33.
 				DB.Execute("Update dnevnik set duguje = format(duguje,'0.00'),potrazuje = format(potrazuje,'0.00') ")
 				DB.Close()
+				MsgBox("Sravnjenje na dvije decimale je zavrseno.")
 			Else
 				MsgBox("Nema knjizenja u izabranoj godini")
 			End If
 		End If
-		MsgBox("Sravnjenje na dvije decimale je zavrseno.")
 	End Sub
 
 	Private Sub ZakljucajGodinuZaDaljnjeIzmjeneToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZakljucajGodinuZaDaljnjeIzmjeneToolStripMenuItem.Click
@@ -328,6 +329,7 @@ Partial Public Class frmMain
 				' The type name is compared exactly, so controls derived from GroupBox are
 				' skipped. Buttons placed directly in GroupBox1 are never resized.
 				If ctrl.GetType.Name = "GroupBox" Then
+					ToolTip.SetToolTip(ctrl, ctrl.Text)
 					ctrl.Text = ""
 					Dim WHAT As GroupBox = CType(ctrl, GroupBox)
 					For Each s As Control In WHAT.Controls
