@@ -28,9 +28,9 @@ FROM dnevnik
 WHERE (left(konto,2) = '" & k2CC & "' or  left(konto,2) = '" & k2DC & "') and (ltrim(rtrim(partnersifra)) = '' or ltrim(rtrim(partnersifra)) = '0') order by id  "
         Me.Cursor = Cursors.WaitCursor
 
-        ' From here on any runtime error skips to the next statement. A failed open or fill leaves
-        ' the grid without data, and the column setup below then fails silently as well.
-        On Error Resume Next
+        ' From here on any runtime error jumps to the handler at the end, which tells the user that
+        ' loading failed.
+        On Error GoTo GreskaUcitavanja
 
 
         Dim ConnStringBaza = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb"
@@ -76,6 +76,11 @@ WHERE (left(konto,2) = '" & k2CC & "' or  left(konto,2) = '" & k2DC & "') and (l
         'kad zavrsimo gvozdenom pravilu zatvaramo cn
         Cn.Close()
         Me.Cursor = Cursors.Default
+        Exit Sub
+GreskaUcitavanja:
+        Me.Cursor = Cursors.Default
+        MsgBox(Err.Description)
+        If Cn IsNot Nothing Then Cn.Close()
 
     End Sub
 
@@ -111,7 +116,7 @@ WHERE (left(konto,2) = '" & k2CC & "' or  left(konto,2) = '" & k2DC & "') and (l
         Dim rw As Integer
         ColIndex = e.ColumnIndex
 
-        If ColIndex = 4 Or ColIndex = 5 Then
+        If (ColIndex = 4 Or ColIndex = 5) And e.RowIndex >= 0 Then
             rw = DataGridView1.RowHeadersWidth
             ' Left edge of the clicked cell is the row header width plus the widths of visible
             ' columns before it. For example, a header of 41 and three visible columns of 100 give
@@ -209,7 +214,7 @@ WHERE (left(konto,2) = '" & k2CC & "' or  left(konto,2) = '" & k2DC & "') and (l
             Next
             On Error Resume Next
 
-            If DataGridPart.Rows(1).Cells(1).Value.ToString <> "" Then
+            If Convert.ToString(DataGridPart.Rows(0).Cells(1).Value) <> "" Then
                 DataGridPart.BringToFront()
                 DataGridPart.Visible = True
 
@@ -233,7 +238,7 @@ WHERE (left(konto,2) = '" & k2CC & "' or  left(konto,2) = '" & k2DC & "') and (l
             ' Passes the partner's code, name, columns 6, 5, 9, 10 and 8 as entitet, mjesto, JIB,
             ' PDV and type, and the ID of the posting in the main grid's current row. The row
             ' header handler below does the same.
-            SpremiPartnera(DataGridPart.Rows(e.RowIndex).Cells(1).Value, DataGridPart.Rows(e.RowIndex).Cells(2).Value, DataGridPart.Rows(e.RowIndex).Cells(6).Value, DataGridPart.Rows(e.RowIndex).Cells(5).Value, DataGridPart.Rows(e.RowIndex).Cells(9).Value, DataGridPart.Rows(e.RowIndex).Cells(10).Value, DataGridPart.Rows(e.RowIndex).Cells(8).Value, DataGridView1.CurrentRow.Cells(0).Value)
+            SpremiPartnera(DataGridPart.Rows(e.RowIndex).Cells(1).Value, DataGridPart.Rows(e.RowIndex).Cells(2).Value, Convert.ToString(DataGridPart.Rows(e.RowIndex).Cells(6).Value), Convert.ToString(DataGridPart.Rows(e.RowIndex).Cells(5).Value), Convert.ToString(DataGridPart.Rows(e.RowIndex).Cells(9).Value), Convert.ToString(DataGridPart.Rows(e.RowIndex).Cells(10).Value), Convert.ToString(DataGridPart.Rows(e.RowIndex).Cells(8).Value), DataGridView1.CurrentRow.Cells(0).Value)
 
         End If
     End Sub
@@ -244,7 +249,7 @@ WHERE (left(konto,2) = '" & k2CC & "' or  left(konto,2) = '" & k2DC & "') and (l
             If result = 7 Then
                 Exit Sub
             End If
-            SpremiPartnera(DataGridPart.Rows(e.RowIndex).Cells(1).Value, DataGridPart.Rows(e.RowIndex).Cells(2).Value, DataGridPart.Rows(e.RowIndex).Cells(6).Value, DataGridPart.Rows(e.RowIndex).Cells(5).Value, DataGridPart.Rows(e.RowIndex).Cells(9).Value, DataGridPart.Rows(e.RowIndex).Cells(10).Value, DataGridPart.Rows(e.RowIndex).Cells(8).Value, DataGridView1.CurrentRow.Cells(0).Value)
+            SpremiPartnera(DataGridPart.Rows(e.RowIndex).Cells(1).Value, DataGridPart.Rows(e.RowIndex).Cells(2).Value, Convert.ToString(DataGridPart.Rows(e.RowIndex).Cells(6).Value), Convert.ToString(DataGridPart.Rows(e.RowIndex).Cells(5).Value), Convert.ToString(DataGridPart.Rows(e.RowIndex).Cells(9).Value), Convert.ToString(DataGridPart.Rows(e.RowIndex).Cells(10).Value), Convert.ToString(DataGridPart.Rows(e.RowIndex).Cells(8).Value), DataGridView1.CurrentRow.Cells(0).Value)
 
         End If
     End Sub
