@@ -64,6 +64,7 @@ ORDER BY cdate(dnevnikblagajne.datum) desc"
         Dim sDatum As String
         Dim sBrojNaloga As String
 
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         sDatum = DataGridView1.CurrentRow.Cells(0).Value
         Me.Cursor = Cursors.WaitCursor
 
