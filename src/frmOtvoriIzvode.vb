@@ -62,6 +62,8 @@ Public Class frmOtvoriIzvode
 
    Private Sub ComboBox1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
       If LoadF = 0 Or RowKlik = 1 Then Exit Sub
+      TextBox1.Text = ""
+      BrojIzvoda = ""
       Call LoadIzvodi(ComboBox1.Text)
    End Sub
 
@@ -74,7 +76,7 @@ Public Class frmOtvoriIzvode
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
-      ' An empty date means no row header has been clicked yet.
+      ' An empty date means no row header has been clicked for the listed statements.
       If TextBox1.Text = "" Then
          MsgBox("Označite izvod")
          Exit Sub
