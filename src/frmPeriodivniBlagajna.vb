@@ -16,7 +16,7 @@ Public Class frmPeriodivniBlagajna
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim dbe As New DAO.DBEngine
-        Dim db As DAO.Database
+        Dim db As DAO.Database = Nothing
         Dim dbKnjizenje As DAO.Database
         Dim rs As DAO.Recordset
         Dim rsBL As DAO.Recordset
@@ -25,6 +25,7 @@ Public Class frmPeriodivniBlagajna
         Dim DatumDo As Integer
 
         dbKnjizenje = dbe.OpenDatabase(appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb")
+        Try
         ' The temporary table is emptied on every run, so the report holds only this run's rows
         ' and rbr restarts at 1.
         dbKnjizenje.Execute("delete * from PeriodicniBlagajna")
@@ -54,7 +55,7 @@ Public Class frmPeriodivniBlagajna
             rs.Fields("tem2").Value = rsBL.Fields("tem2").Value
             ' Rows described as "Donos" keep only opis. Other rows get an "opisd - opis"
             ' description.
-            If rsBL.Fields("opisd").Value <> "Donos" Then
+            If IsDBNull(rsBL.Fields("opisd").Value) OrElse rsBL.Fields("opisd").Value <> "Donos" Then
                 rs.Fields("opis").Value = rsBL.Fields("opisd").Value & " - " & rsBL.Fields("opis").Value
             Else
                 rs.Fields("opis").Value = rsBL.Fields("opis").Value
@@ -83,7 +84,7 @@ Public Class frmPeriodivniBlagajna
             rs.Fields("datum").Value = rsBL.Fields("datum").Value
             rs.Fields("tem1").Value = rsBL.Fields("tem1").Value
             rs.Fields("tem2").Value = rsBL.Fields("tem2").Value
-            If rsBL.Fields("opisd").Value <> "Donos" Then
+            If IsDBNull(rsBL.Fields("opisd").Value) OrElse rsBL.Fields("opisd").Value <> "Donos" Then
                 rs.Fields("opis").Value = rsBL.Fields("opisd").Value & " - " & rsBL.Fields("opis").Value
             Else
                 rs.Fields("opis").Value = rsBL.Fields("opis").Value
@@ -105,8 +106,10 @@ Public Class frmPeriodivniBlagajna
             Saldo_Blagajne = Format(0, "0.00")
         End If
 
-        db.Close()
-        dbKnjizenje.Close()
+        Finally
+            If db IsNot Nothing Then db.Close()
+            dbKnjizenje.Close()
+        End Try
 
         ' frmStampanje gets no arguments, so these globals must be set before Show.
         AKTIVAN_DOKUMENT = "PERIODICNIBLAGAJNA"
