@@ -274,7 +274,11 @@ Public Class frmPovratPDV
 
 
         If TabControl1.SelectedIndex = 0 Then
-            SQLPOVRATIVD = "select * from povratipdv where mid(datum,4,2) & '-' & right(datum,2) = '" & ComboPorPer.Text & "'  order by cdate(datum), brojfakture "
+            If ComboPorPer.Text = POSLOVNA_GODINA Then
+                SQLPOVRATIVD = "select * from povratipdv order by cdate(datum), brojfakture "
+            Else
+                SQLPOVRATIVD = "select * from povratipdv where mid(datum,4,2) & '-' & right(datum,2) = '" & ComboPorPer.Text & "'  order by cdate(datum), brojfakture "
+            End If
             AKTIVAN_DOKUMENT = "POVRATIREKAP"
             PRIKAZ_PDF = 0
             ' Closing the default instance first makes Show open a new form instead of one still
@@ -282,6 +286,7 @@ Public Class frmPovratPDV
             frmStampanje.Close()
             frmStampanje.WindowState = FormWindowState.Maximized
             frmStampanje.Show(frmMain)
+            Me.Cursor = Cursors.Default
 
         Else
             AKTIVAN_DOKUMENT = "POVRATIISP"
@@ -323,6 +328,7 @@ Public Class frmPovratPDV
                             drzava = ""
                             adresa = ""
                         End If
+                        rs1.Close()
                     Else
                         pdv = ""
 
@@ -348,6 +354,9 @@ Public Class frmPovratPDV
 
 
             db2.Close()
+            db1.Close()
+            rs.Close()
+            db.Close()
             PRIKAZ_PDF = 0
             frmStampanje.Close()
             ProgressBar1.Visible = False
