@@ -35,6 +35,7 @@ Public Class frmPrenosPs
         ' form opens, so they group with rows that have no partner in Analitika instead of forming
         ' a separate '0' group.
         PRNdb.Execute("update dnevnik set partnersifra = '', partnernaziv = '' where partnersifra = '0'")
+        PRNdb.Close()
 
     End Sub
 
@@ -125,7 +126,7 @@ Public Class frmPrenosPs
             Nowdb.Execute("delete from dnevnik where left(nazivdok,2) = 'PS'")
             Nowdb.Execute("delete from nalozi where left(opisnaloga,2) = 'PS'")
             Nowdb.Close()
-            Call ACCCompactDB(ModQUAVIRIA.FIRMA_PATH & "\" & POSLOVNA_GODINA & "\" & "knjizenja.mdb", ModQUAVIRIA.FIRMA_PATH & "\" & POSLOVNA_GODINA & "\" & "knjizenjaBACK.mdb", ModQUAVIRIA.FIRMA_PATH & "\" & POSLOVNA_GODINA)
+            Call ACCCompactDB(ModQUAVIRIA.FIRMA_PATH & "\" & NovaPG & "\" & "knjizenja.mdb", ModQUAVIRIA.FIRMA_PATH & "\" & NovaPG & "\" & "knjizenjaBACK.mdb", ModQUAVIRIA.FIRMA_PATH & "\" & NovaPG)
 
         Else
             Nowdb.Close()
@@ -514,7 +515,7 @@ Public Class frmPrenosPs
 
 
         ' When the debit sum is zero, the credit total is also taken as zero.
-        If Rs1.Fields(0).Value <> 0 Then
+        If Not IsDBNull(Rs1.Fields(0).Value) AndAlso Rs1.Fields(0).Value <> 0 Then
             dugp = Rs1.Fields(0).Value
             potp = Rs1.Fields(1).Value
         Else
@@ -523,7 +524,7 @@ Public Class frmPrenosPs
         End If
 
         Rs1 = PRNdb.OpenRecordset("select sum(duguje), sum(potrazuje) from dnevnik")
-        If Rs1.Fields(0).Value <> 0 Then
+        If Not IsDBNull(Rs1.Fields(0).Value) AndAlso Rs1.Fields(0).Value <> 0 Then
             ProslaGodinaDuosak = Rs1.Fields(0).Value
             ProslaGodinaPotraznaUkupno = Rs1.Fields(1).Value
         Else
@@ -557,7 +558,7 @@ Public Class frmPrenosPs
         Rs1.Fields(13).Value = (ProslaGodinaDuosakNaloga + dugp) - (ProslaGodinaPotraznaNaloga + potp)
         Rs1.Fields(14).Value = PJ_SIFRA
         Rs1.Fields(15).Value = 0
-        Rs1.Fields(16).Value = POSLOVNA_GODINA
+        Rs1.Fields(16).Value = NovaPG
 
         Rs1.Update(1)
         PRNdb.Close()
