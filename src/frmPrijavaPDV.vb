@@ -23,8 +23,8 @@ Public Class frmPrijavaPDV
             ComboBox1.Items.Add(Format(BrojMjeseca, "00") + " - " + POSLOVNA_GODINA)
         Next BrojMjeseca
 
-        DateTimePicker1.Value = CDate(Format(Date.Today, "dd.MM.") & POSLOVNA_GODINA)
-        DateTimePicker2.Value = CDate(Format(Date.Today, "dd.MM.") & POSLOVNA_GODINA)
+        DateTimePicker1.Value = DateSerial(CInt(Val(POSLOVNA_GODINA)), Date.Today.Month, Date.Today.Day)
+        DateTimePicker2.Value = DateSerial(CInt(Val(POSLOVNA_GODINA)), Date.Today.Month, Date.Today.Day)
 
         TextBox1.Text = Format(0, "0.00")
         TextBox2.Text = Format(0, "0.00")
@@ -179,8 +179,8 @@ Public Class frmPrijavaPDV
             If RazlikaPDVZaDole - RazlikaPDVZaGore < 0 Then DataGridView1.Rows.Add(New Object() {"5799", NazivKonta("5799"), "" & Format((0 - (RazlikaPDVZaDole - RazlikaPDVZaGore)), "0.00"), "0"})
         End If
 
-        ' Button1_Click checks these totals, which are only recomputed here. Grid edits are not
-        ' re-summed, and a refresh rebuilds the grid from the proposal.
+        ' Button1_Click re-sums these totals from the grid before it checks them, and a refresh
+        ' rebuilds the grid from the proposal.
         Duguje = 0
         Potrazuje = 0
         For i As Integer = 0 To DataGridView1.Rows.Count - 1 Step 1
@@ -208,6 +208,15 @@ Public Class frmPrijavaPDV
         Dim objDatabaseM As DAO.Database
         Dim objRecordsetM As DAO.Recordset
         Dim i As Integer
+
+        Duguje = 0
+        Potrazuje = 0
+        For i = 0 To DataGridView1.RowCount - 1 Step 1
+            If DataGridView1.Rows(i).Cells(0).Value <> "" Then
+                Duguje = Duguje + CDec(DataGridView1.Rows(i).Cells(2).Value)
+                Potrazuje = Potrazuje + CDec(DataGridView1.Rows(i).Cells(3).Value)
+            End If
+        Next i
 
         If Duguje <> Potrazuje Then
             MsgBox("Nalog neće biti u ravnoteži. Ne može se knjižiti")
@@ -260,6 +269,8 @@ Public Class frmPrijavaPDV
                 objRecordsetM.Update(1, False)
             End If
         Next i
+        objRecordsetM.Close()
+        objDatabaseM.Close()
         ' PDV_PRIJAVA is 1 only while frmMain's handler runs, and it is reset after that call
         ' returns.
         PDV_PRIJAVA = 1
