@@ -58,12 +58,15 @@ Public Class frmSP
             Me.ComboBox3.Items.Add(Format(mjesec, "00") & "-" & Godina)
         Next
 
-        If Godina = POSLOVNA_GODINA Then
+        If POSLOVNA_GODINA = POSLOVNA_GODINA_TEKUCA Then
 
-            For pozicija = 0 To ComboBox3.Items.Count
+            For pozicija = 0 To ComboBox3.Items.Count - 1
 
                 If ComboBox3.Items(pozicija) = Format(ZadnjiDanuProslomMjesecu(Now), "MM-yy") Then
                     ComboBox3.SelectedIndex = pozicija
+                    ' The period is only preselected: the card keeps the date range until the
+                    ' user picks tax-period mode.
+                    CheckBox3.Checked = False
                     Exit For
                 End If
 
@@ -235,6 +238,8 @@ Public Class frmSP
             PJ_ENTITET = REC.Fields(6).Value
             PJ_JIB = REC.Fields(2).Value
             PJ_PDV = FIRMA_PDV
+            REC.Close()
+            BAZA.Close()
             TextBox1.Focus()
         End If
 
@@ -287,7 +292,7 @@ Public Class frmSP
         SirineKolonaDG3()
         If DataGridView3.Rows.Count > 0 Then
             On Error Resume Next
-            If DataGridView3.Rows(1).Cells(1).Value.ToString <> "" Then
+            If Convert.ToString(DataGridView3.Rows(0).Cells(1).Value) <> "" Then
                 DataGridView3.Visible = True
             Else
                 DataGridView3.Visible = False
@@ -382,6 +387,8 @@ Public Class frmSP
         PartneriFoxpro = "SELECT * FROM partneri WHERE sifra= '" & Replace(Sifra, "'", "''") & "'"
         REC = BAZA.OpenRecordset(PartneriFoxpro)
         If REC.RecordCount = 0 Then
+            REC.Close()
+            BAZA.Close()
             MsgBox("Ne postoji partner sa takvom sifrom")
             TextBox4.Focus()
             Exit Sub
@@ -394,6 +401,8 @@ Public Class frmSP
             PARTNER_ENTITET = REC.Fields(6).Value
             PARTNER_JIB = REC.Fields(9).Value
             PARTNER_PDV = REC.Fields(10).Value
+            REC.Close()
+            BAZA.Close()
             TextBox4.Text = PARTNER_SIFRA
             TextBox3.Text = PARTNER_NAZIV
             Label7.Text = PARTNER_MJESTO
@@ -447,7 +456,7 @@ Public Class frmSP
         SirineKolonaDG5()
         If DataGridView5.Rows.Count > 0 Then
             On Error Resume Next
-            If DataGridView5.Rows(1).Cells(1).Value.ToString <> "" Then
+            If Convert.ToString(DataGridView5.Rows(0).Cells(1).Value) <> "" Then
                 DataGridView5.Visible = True
             Else
                 DataGridView5.Visible = False
@@ -529,6 +538,8 @@ Public Class frmSP
         KontniPlanFoxpro = "SELECT * FROM kontniplan WHERE konto= '" & Replace(Konto, "'", "''") & "'"
         REC = BAZA.OpenRecordset(KontniPlanFoxpro)
         If REC.RecordCount = 0 Then
+            REC.Close()
+            BAZA.Close()
             MsgBox("Ne postoji takav konto")
             TextBox1.Focus()
             Exit Sub
@@ -536,6 +547,8 @@ Public Class frmSP
         If REC.RecordCount > 0 Then
             TextBox1.Text = REC.Fields(0).Value
             TextBox2.Text = REC.Fields(1).Value
+            REC.Close()
+            BAZA.Close()
             ' Also comes after TextBox1.Text is set, for the same reason.
             DataGridView5.Visible = False
             If GroupBox2.Visible = False Then
@@ -927,10 +940,9 @@ Public Class frmSP
             End If
         End If
 
-        ' ANALITIKA 2 replaces whatever Sql was built above with per-partner totals for the exact
-        ' account; dates, unit and partner fields play no part. For ANALITIKA 3 no branch assigns
-        ' Sql, and PripremaZaStampu gets an empty string.
-        If ANALITIKA = 2 Then
+        ' ANALITIKA 2 and 3 replace whatever Sql was built above with per-partner totals for the exact
+        ' account; dates, unit and partner fields play no part.
+        If ANALITIKA = 2 Or ANALITIKA = 3 Then
             Sql = "SELECT DISTINCTROW dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.konto, dnevnik.saldo, Sum(dnevnik.duguje) AS [Sum Of duguje], Sum(dnevnik.potrazuje) AS [Sum Of potrazuje] FROM dnevnik GROUP BY dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.konto, dnevnik.saldo HAVING (((dnevnik.konto)='" & KontoSql & "')) ORDER BY dnevnik.partnernaziv"
         End If
         PripremaZaStampu(Sql)
@@ -956,6 +968,7 @@ Public Class frmSP
             KARTICA_OD = Format(DateTimePicker1.Value, "dd.MM.yyyy")
             KARTICA_DO = Format(DateTimePicker2.Value, "dd.MM.yyyy")
             KARTICA_PARTNER = TextBox4.Text & " - " & TextBox3.Text
+            PO_PORESKOM_PERODU = CheckBox3.Checked
             PripremiPrivremenu()
         Else
             If ANALITIKA = 0 Then
@@ -1366,6 +1379,7 @@ Public Class frmSP
         KARTICA_OD = Format(DateTimePicker1.Value, "dd.MM.yyyy")
         KARTICA_DO = Format(DateTimePicker2.Value, "dd.MM.yyyy")
         KARTICA_PARTNER = TextBox4.Text & " - " & TextBox3.Text
+        PO_PORESKOM_PERODU = CheckBox3.Checked
 
         PripremiPrivremenu()
         Do
@@ -1512,6 +1526,7 @@ Public Class frmSP
         Dok.Database.Dispose()
         Dok.Close()
         Dok.Dispose()
+        Dok = New ReportDocument
 
         System.GC.Collect()
         PO_PORESKOM_PERODU = False
@@ -1575,7 +1590,7 @@ Public Class frmSP
 
         If DataGridView1.Rows.Count > 0 Then
             On Error Resume Next
-            If DataGridView1.Rows(1).Cells(0).Value.ToString <> "" Then
+            If Convert.ToString(DataGridView1.Rows(0).Cells(0).Value) <> "" Then
                 DataGridView1.Visible = True
                 Label10.Visible = True
             Else
