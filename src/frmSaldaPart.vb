@@ -182,6 +182,7 @@ Public Class frmSaldaPart
         Dok.Database.Dispose()
         Dok.Close()
         Dok.Dispose()
+        Dok = New repSalda
         GC.Collect()
 
         Me.Button3.Text = "Zatvori"
@@ -239,6 +240,9 @@ Public Class frmSaldaPart
         WDBFirme = DBenginex.OpenDatabase(appPath + "\" + FIRMA_SIFRA + "_" + POSLOVNA_GODINA + "_knjizenjaTMP.mdb")
 
         Dim DbEvidencija As Recordset = WDBFirme.OpenRecordset("saldapartnera")
+        Button1.Enabled = False
+        Button2.Enabled = False
+        Button4.Enabled = False
         Do While Not DBDnevnik.EOF
             ' This lets the form repaint and keep handling input while rows are copied.
             System.Windows.Forms.Application.DoEvents()
@@ -257,6 +261,9 @@ Public Class frmSaldaPart
             ProgressBar1.Value = DBDnevnik.PercentPosition
             DBDnevnik.MoveNext()
         Loop
+        Button1.Enabled = True
+        Button2.Enabled = True
+        Button4.Enabled = True
         ProgressBar1.Visible = False
         DBKnj.Close()
         WDBFirme.Close()
@@ -398,9 +405,9 @@ Public Class frmSaldaPart
         DataGridView5.Columns(2).Visible = False
         Call SirineKolonaDG5()
         If DataGridView5.Rows.Count > 0 Then
-            ' Errors are ignored for the rest of this method. Row index 1 is the second row.
+            ' Errors are ignored for the rest of this method. Row index 0 is the first row.
             On Error Resume Next
-            If DataGridView5.Rows.Item(1).Cells(1).Value.ToString <> "" Then
+            If Convert.ToString(DataGridView5.Rows.Item(0).Cells(1).Value) <> "" Then
                 DataGridView5.Visible = True
             Else
                 DataGridView5.Visible = False
