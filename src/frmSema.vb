@@ -256,6 +256,10 @@ Public Class frmSema
             RS_Ishodi.MoveNext()
         Loop
 
+        RoWIndeks = 0
+        PozicijaCombo31()
+        PozicijaCombo32()
+        PozicijaCombo33()
         ComboBox31.Text = DataGridView1.Rows(0).Cells(1).Value
         ComboBox32.Text = DataGridView1.Rows(0).Cells(2).Value
 
@@ -264,7 +268,7 @@ Public Class frmSema
 
         For X_Broj = 0 To ComboBox33.Items.Count - 1
             ' Same prefix rule as CellClick. Row 0 drives the overlay combos because the row index
-            ' is not reset here.
+            ' is reset to 0 above.
             If Microsoft.VisualBasic.Left(ComboBox33.Items(X_Broj), Len(DataGridView1.Rows(0).Cells(3).Value)) = DataGridView1.Rows(0).Cells(3).Value Then
                 ComboBox33.SelectedIndex = X_Broj
                 Exit For
@@ -368,9 +372,8 @@ Public Class frmSema
     End Sub
 
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
-        ' Only emptiness is checked, so a header or separator line in ComboVrstaDok passes this
-        ' test.
-        If ComboVrstaDok.Text = "" Or ComboBox2.Text = "" Or ComboBox3.Text = "" Or ComboBox4.Text = "" Or ComboBox5.Text = "" Then
+        ' Header and separator lines in ComboVrstaDok contain no " - ", so they fail this test.
+        If ComboVrstaDok.Text = "" Or InStr(ComboVrstaDok.Text, " - ") = 0 Or ComboBox2.Text = "" Or ComboBox3.Text = "" Or ComboBox4.Text = "" Or ComboBox5.Text = "" Then
             MsgBox("Morate odrediti sve osobine nove šeme knjiženja")
             Exit Sub
         End If
@@ -638,6 +641,8 @@ Public Class frmSema
         If RS_Ishodi.RecordCount > 0 Then
             DokumentIma = True
         End If
+        RS_Ishodi.Close()
+        db.Close()
     End Function
 
     Private Sub OtvoriSemu2()
@@ -671,18 +676,17 @@ Public Class frmSema
 
             For ComboIndex = 0 To ComboBox8.Items.Count - 1
                 Dim Str As String
-                Dim ZagradaX = InStr(ComboBox8.Items(ComboIndex).ToString, "[")
+                Dim ZagradaX = InStr(ComboBox8.Items(ComboIndex).ToString, " - ")
                 If ZagradaX > 0 Then
-                    ' Extracts the text between position 6 and the first "[". For "01 -
-                    ' Ul.Rn[Ulazni racun]" the bracket is at 11, so Mid(s, 6, 5) gives "Ul.Rn".
-                    ' Items without "[" are never matched.
-                    Str = Mid(ComboBox8.Items(ComboIndex).ToString, 6, ZagradaX - 6)
+                    ' Extracts the code before the first " - ". For "ABC - Name" this gives
+                    ' "ABC". Items without " - " are never matched.
+                    Str = Mid(ComboBox8.Items(ComboIndex).ToString, 1, ZagradaX - 1)
 
 
                     ' If no item matches the stored short name, cell 3 stays empty. Saving then
                     ' stops at the missing-name check.
                     If Str = RS_Ishodi.Fields(3).Value.ToString() Then
-                        DataGridView1.Rows(BrojStavki).Cells(3).Value = ComboBox8.Items(ComboIndex).ToString
+                        DataGridView1.Rows(BrojStavki).Cells(3).Value = Str
                         Exit For
                     End If
                 End If
@@ -696,6 +700,9 @@ Public Class frmSema
 
 
         DataGridView1.Visible = True
+        ' The overlay combos move to row 0 and show its values, as a click on that row does.
+        DataGridView1.CurrentCell = DataGridView1.Rows(0).Cells(1)
+        DataGridView1_CellClick(Nothing, New DataGridViewCellEventArgs(1, 0))
 
         GroupBox1.Visible = False
     End Sub
