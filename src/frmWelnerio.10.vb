@@ -153,6 +153,8 @@ Partial Public Class frmWelnerio
             Else
                 IzvoznaDeklaracija = 0
             End If
+            rs3.Close()
+            qdStavke.Close()
             '================PORESKI TRETMANI=========================================================================
             If ObracunajPdv = 1 Then
                 If rs("tipdok").Value = "30" Or rs("NacinPlacanja").Value = "0" Or rs("NacinPlacanja").Value = "1" Or rs("NacinPlacanja").Value = "2" Then
@@ -183,13 +185,14 @@ Partial Public Class frmWelnerio
                     Konto = KONTO_BLAGAJNA
                 End If
             Else
+                ' Republika Srpska and any entity not listed take the KONTO_KUPCI customer account.
                 If KUPCIDOBAVLJACI_ANALITIKA = 1 Then
-                    If rs("partnerentitet").Value = "Republika Srpska" Then Konto = KONTO_KUPCI & PJ_SUFIX
+                    Konto = KONTO_KUPCI & PJ_SUFIX
                     If rs("partnerentitet").Value = "Federacija BIH" Then Konto = KONTO_KUPCI_FBIH & PJ_SUFIX
                     If rs("partnerentitet").Value = "Brcko Distrikt" Then Konto = KONTO_KUPCI_BD & PJ_SUFIX
                     If rs("partnerentitet").Value = "OSTALO" Then Konto = KONTO_KUPCI_IZVOZ & PJ_SUFIX
                 Else
-                    If rs("partnerentitet").Value = "Republika Srpska" Then Konto = KONTO_KUPCI
+                    Konto = KONTO_KUPCI
                     If rs("partnerentitet").Value = "Federacija BIH" Then Konto = KONTO_KUPCI_FBIH
                     If rs("partnerentitet").Value = "Brcko Distrikt" Then Konto = KONTO_KUPCI_BD
                     If rs("partnerentitet").Value = "OSTALO" Then Konto = KONTO_KUPCI_IZVOZ
@@ -273,7 +276,7 @@ Partial Public Class frmWelnerio
                 Potrazuje1 = ObracunajPDV2
             End If
             '==========================PDV IZLAZNI POTRAZUJE==================================================================================
-            If rs("IzlazIznosPoreza").Value <> 0 Then
+            If ObracunajPDV1 <> 0 Then
                 rs1.AddNew()
                 rs1("brojnaloga").Value = "U PRIPREMI"
                 rs1("sifrafirme").Value = FIRMA_SIFRA
@@ -476,11 +479,11 @@ Partial Public Class frmWelnerio
                 rs1("pdvkojisenemozeodbiti").Value = 0
                 rs1("iznoszaoslobodjenjepdv").Value = 0
                 rs1("nazivdok").Value = NazivDok(rs("tipdok").Value)
-                rs1("nazivkonta").Value = NazivKonta(Konto)
+                rs1("nazivkonta").Value = NazivKonta(Konto1)
                 rs1("kontozbd").Value = ""
                 rs1("kontozfb").Value = ""
                 rs1("kontozrs").Value = ""
-                rs1("kontonaziv").Value = NazivKonta(Konto)
+                rs1("kontonaziv").Value = NazivKonta(Konto1)
                 rs1("KUF").Value = ""
                 rs1("KIF").Value = ""
                 rs1("url").Value = 0
