@@ -145,6 +145,7 @@ Partial Public Class frmWelnerio
             Else
                 CheckImaroba = 0
             End If
+            rs_FIK2.Close()
             Dim iznosPDV As Decimal
             Dim iznosprodaja As Decimal
 
@@ -172,9 +173,8 @@ Partial Public Class frmWelnerio
 
             ' Type 30 and payment methods 0, 1 and 2 are treated as cash and debit the cash
             ' account. Everything else debits a customer account chosen by partner entity. Konto
-            ' is declared outside the loop. A partner entity other than the four named ones
-            ' therefore keeps the account last assigned, which comes from the previous document,
-            ' or an empty string on the first one.
+            ' is declared outside the loop, so it is first set to KONTO_KUPCI, the account for
+            ' Republika Srpska and for any entity not named below.
             If rs_FIK.Fields("tipdok").Value = "30" Or rs_FIK.Fields("NacinPlacanja").Value = "0" Or rs_FIK.Fields("NacinPlacanja").Value = "1" Or rs_FIK.Fields("NacinPlacanja").Value = "2" Then
                 If AnalitikaBlagajne = 1 Then
                     Konto = KONTO_BLAGAJNA & PJ_SUFIX
@@ -183,9 +183,7 @@ Partial Public Class frmWelnerio
                 End If
             Else
                 If KUPCIDOBAVLJACI_ANALITIKA = 1 Then
-                    If rs_FIK!partnerentitet = "Republika Srpska" Then
-                        Konto = KONTO_KUPCI & PJ_SUFIX
-                    End If
+                    Konto = KONTO_KUPCI & PJ_SUFIX
                     If rs_FIK!partnerentitet = "Federacija BIH" Then
                         Konto = KONTO_KUPCI_FBIH & PJ_SUFIX
 
@@ -199,9 +197,7 @@ Partial Public Class frmWelnerio
 
                     End If
                 Else
-                    If rs_FIK!partnerentitet = "Republika Srpska" Then
-                        Konto = KONTO_KUPCI
-                    End If
+                    Konto = KONTO_KUPCI
                     If rs_FIK!partnerentitet = "Federacija BIH" Then
                         Konto = KONTO_KUPCI_FBIH
 
@@ -510,11 +506,11 @@ Partial Public Class frmWelnerio
                 rs_KnjizenjeTMP.Fields("pdvkojisenemozeodbiti").Value = 0
                 rs_KnjizenjeTMP.Fields("iznoszaoslobodjenjepdv").Value = 0
                 rs_KnjizenjeTMP.Fields("nazivdok").Value = NazivDok(rs_FIK.Fields("tipdok").Value)
-                rs_KnjizenjeTMP.Fields("nazivkonta").Value = modBilans.NazivKonta(Konto)
+                rs_KnjizenjeTMP.Fields("nazivkonta").Value = modBilans.NazivKonta(KontoTR)
                 rs_KnjizenjeTMP.Fields("kontozbd").Value = ""
                 rs_KnjizenjeTMP.Fields("kontozfb").Value = ""
                 rs_KnjizenjeTMP.Fields("kontozrs").Value = ""
-                rs_KnjizenjeTMP.Fields("kontonaziv").Value = modBilans.NazivKonta(Konto)
+                rs_KnjizenjeTMP.Fields("kontonaziv").Value = modBilans.NazivKonta(KontoTR)
                 rs_KnjizenjeTMP.Fields("KUF").Value = ""
                 rs_KnjizenjeTMP.Fields("KIF").Value = ""
                 rs_KnjizenjeTMP.Fields("url").Value = 0
