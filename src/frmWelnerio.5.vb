@@ -93,8 +93,9 @@ Partial Public Class frmWelnerio
 
             MjesecWelnerio = Format((DateTimePicker1.Value), "MM") & "/" & Format((DateTimePicker1.Value), "yy")
 
-            ' There is no error handling here. An exception inside the loop leaves both databases
-            ' open, and dnevnik keeps the rows already saved.
+            ' An exception inside the loop closes both databases and is passed on, and dnevnik
+            ' keeps the rows already saved.
+            Try
             Do While rs.EOF = False
                 ' DoEvents lets the progress bar repaint during a long run.
                 System.Windows.Forms.Application.DoEvents()
@@ -330,7 +331,7 @@ Partial Public Class frmWelnerio
                                         GoTo Kraj
                                     End If
                                 Else
-
+                                    RS1.Fields("duguje").Value = CDec(Format(rs.Fields("ProdajnaVrijednostRobeBezPDV").Value, "0.00"))
                                 End If
                             Else
                                 RS1.Fields("duguje").Value = CDec(Format(rs.Fields("ProdajnaVrijednostRobeSaPDV").Value, "0.00"))
@@ -537,7 +538,7 @@ kraj1:
                     Dim konto_razlika As String = INPORT_KONTO_RUC_MP & sufix
 
                     '------------------RASTEREZAJ KONTO SKLADISTE U PRIPREMI
-                    iznossklada = CDec(Format(0 - rs.Fields("VrRobePoUlaznojFakturiSaPDV").Value, "0.00"))
+                    iznossklada = CDec(Format(0 - rs.Fields("ProdajnaVrijednostRobeSaPDV").Value, "0.00"))
                     If iznossklada <> 0 Then
 
                         RS1.AddNew()
@@ -575,11 +576,11 @@ kraj1:
                         RS1.Fields("pdvkojisenemozeodbiti").Value = 0
                         RS1.Fields("iznoszaoslobodjenjepdv").Value = 0
                         RS1.Fields("nazivdok").Value = NazivDok(CStr(rs.Fields("tipdok").Value))
-                        RS1.Fields("nazivkonta").Value = NazivKonta(konto_dobavljaci)
+                        RS1.Fields("nazivkonta").Value = NazivKonta(konto_maloprodajna)
                         RS1.Fields("kontozbd").Value = ""
                         RS1.Fields("kontozfb").Value = ""
                         RS1.Fields("kontozrs").Value = ""
-                        RS1.Fields("kontonaziv").Value = NazivKonta(konto_dobavljaci)
+                        RS1.Fields("kontonaziv").Value = NazivKonta(konto_maloprodajna)
                         RS1.Fields("KUF").Value = ""
                         RS1.Fields("KIF").Value = ""
                         RS1.Fields("url").Value = 0
@@ -629,11 +630,11 @@ kraj1:
                         RS1.Fields("pdvkojisenemozeodbiti").Value = 0
                         RS1.Fields("iznoszaoslobodjenjepdv").Value = 0
                         RS1.Fields("nazivdok").Value = NazivDok(CStr(rs.Fields("tipdok").Value))
-                        RS1.Fields("nazivkonta").Value = NazivKonta(konto_dobavljaci)
+                        RS1.Fields("nazivkonta").Value = NazivKonta(konto_pdv_ulazni)
                         RS1.Fields("kontozbd").Value = ""
                         RS1.Fields("kontozfb").Value = ""
                         RS1.Fields("kontozrs").Value = ""
-                        RS1.Fields("kontonaziv").Value = NazivKonta(konto_dobavljaci)
+                        RS1.Fields("kontonaziv").Value = NazivKonta(konto_pdv_ulazni)
                         RS1.Fields("KUF").Value = ""
                         RS1.Fields("KIF").Value = ""
                         RS1.Fields("url").Value = 0
@@ -693,11 +694,11 @@ kraj1:
                         RS1.Fields("pdvkojisenemozeodbiti").Value = 0
                         RS1.Fields("iznoszaoslobodjenjepdv").Value = 0
                         RS1.Fields("nazivdok").Value = NazivDok(CStr(rs.Fields("tipdok").Value))
-                        RS1.Fields("nazivkonta").Value = NazivKonta(konto_dobavljaci)
+                        RS1.Fields("nazivkonta").Value = NazivKonta(konto_razlika)
                         RS1.Fields("kontozbd").Value = ""
                         RS1.Fields("kontozfb").Value = ""
                         RS1.Fields("kontozrs").Value = ""
-                        RS1.Fields("kontonaziv").Value = NazivKonta(konto_dobavljaci)
+                        RS1.Fields("kontonaziv").Value = NazivKonta(konto_razlika)
                         RS1.Fields("KUF").Value = ""
                         RS1.Fields("KIF").Value = ""
                         RS1.Fields("url").Value = 0
@@ -721,6 +722,11 @@ kraj1:
                 Fak2 = CStr(rs.Fields("brojdok").Value)
                 rs.MoveNext()
             Loop
+            Catch
+                db.Close()
+                dbX.Close()
+                Throw
+            End Try
 
             If INTF_UVOZPOSEBNO = 1 Then
                 ' The description gives the picked dates as dd.MM, the first and last brojdok, and
