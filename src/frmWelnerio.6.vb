@@ -77,7 +77,7 @@ Partial Public Class frmWelnerio
 
         TextBox1.Text = FasciklaPreuzimanja & "\" & ComboBox2.Text
         If POSLOVNA_GODINA <> POSLOVNA_GODINA_TEKUCA Then
-            If Mid(Len(TextBox1.Text) - 9, 6) <> "arhiva" Then
+            If Strings.Left(Strings.Right(TextBox1.Text, 19), 6) <> "arhiva" Then
                 ' Replaces the last ten characters of the path with the archive folder for the
                 ' year's last two digits, so year "2019" ends in "arhiva19\ks2015.mdb".
                 Dim str As String = Strings.Left(TextBox1.Text, Len(TextBox1.Text) - 10) & "arhiva" & Strings.Right(POSLOVNA_GODINA, 2) & "\ks2015.mdb"
@@ -109,13 +109,13 @@ Partial Public Class frmWelnerio
 
         rs2 = w1.OpenRecordset("select * from partneri order by val(sifra)")
 
+        Try
         While Not rs2.EOF
             System.Windows.Forms.Application.DoEvents()
 
-            Dim JIB As String = rs2.Fields("jib").Value
+            Dim JIB As String = If(IsDBNull(rs2.Fields("jib").Value), "", CStr(rs2.Fields("jib").Value))
 
-            ' From here on, a failing statement is skipped and the loop carries on.
-            On Error Resume Next
+            ' A failing statement ends the loop, closes the databases and is reported.
             rs1 = w2.OpenRecordset("Select * from partneri where jib = '" & Replace(JIB, "'", "''") & "'")
             ' Partners are matched only by tax ID, so a remote partner whose ID already exists
             ' locally is never added.
@@ -136,6 +136,13 @@ Partial Public Class frmWelnerio
             End If
             rs2.MoveNext()
         End While
+        Catch ex As Exception
+            w2.Close()
+            w1.Close()
+            Enabled = True
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
         w2.Close()
         w1.Close()
         PartneriUsaglaseni = 1
