@@ -356,8 +356,8 @@ Partial Public Class frmWelnerio
 
             SpremiKonta()
             LoadKonta()
-            LoadKontaUsluge()
             SpremiKontaUsluge()
+            LoadKontaUsluge()
         End If
 
     End Sub
