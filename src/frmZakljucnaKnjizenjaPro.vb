@@ -46,6 +46,7 @@ Public Class frmZakljucnaKnjizenjaPro
         Dim recNalozi As DAO.Recordset
         Dim dbEngine As DAO.DBEngine
         dbEngine = New DAO.DBEngine
+        Try
         dbKnjizenja = dbEngine.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb")
         ' A second handle on the same knjizenja.mdb file; dbKnjizenja is the one used for all
         ' reads and writes.
@@ -64,6 +65,9 @@ Public Class frmZakljucnaKnjizenjaPro
         ' This handle is closed before compacting and reopened afterwards; the old handle cannot
         ' be used after Close.
         dbKnjizenja.Close()                             'zatvara se tabela knjizenja mdb
+        dbKnjizenja = Nothing
+        dbFirma.Close()
+        dbFirma = Nothing
         ACCCompactDB(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb", FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenjaBACK.mdb", FIRMA_PATH & "\" & POSLOVNA_GODINA)
         dbKnjizenja = dbEngine.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb")
 
@@ -162,7 +166,7 @@ Public Class frmZakljucnaKnjizenjaPro
         recNovi.Update()
 
         ' Kept for the 5990 credit and for the 7110 rows below.
-        SumRashDec = recPregled.Fields(0).Value
+        SumRashDec = If(IsDBNull(recPregled.Fields(0).Value), 0D, CDec(recPregled.Fields(0).Value))
 
         ' The current-step bar restarts for the revenue phase.
         ProgressBar1.Value = 0
@@ -227,15 +231,14 @@ Public Class frmZakljucnaKnjizenjaPro
 
         End If
 
-        ' potrazuje5990 is the gross class 6 debit sum, not the net SumPrihDec. The two are equal
-        ' only when class 6 has no credits in this order.
+        ' potrazuje5990 is the net class 6 sum, the same SumPrihDec credited to 6990 above.
         If IsDBNull(recPregled.Fields(0).Value) Then
 
             potrazuje5990 = 0
             bilansRezultata = (0 - SumRashDec)
 
         Else
-            potrazuje5990 = recPregled.Fields(0).Value
+            potrazuje5990 = SumPrihDec
             ' Positive for a profit. For example, 1,000 revenue against 800 expense gives 200. A
             ' loss gives a negative amount in the same columns; the sides are not swapped.
             bilansRezultata = potrazuje5990 - SumRashDec
@@ -313,8 +316,7 @@ Public Class frmZakljucnaKnjizenjaPro
         recNovi.Fields("tipknj").Value = "AFIK"
         recNovi.Update()
 
-        ' The 6990 debit uses the gross potrazuje5990, while the earlier 6990 credit used the net
-        ' SumPrihDec.
+        ' The 6990 debit uses potrazuje5990, the same net SumPrihDec the earlier 6990 credit used.
         recNovi.AddNew()
         For indUkup = 1 To recNovi.Fields.Count - 1
             If recNovi.Fields(indUkup).Type = 3 Or _
@@ -690,10 +692,12 @@ Public Class frmZakljucnaKnjizenjaPro
         ProgressBar2.Value = ProgressBar2.Maximum
         MsgBox("Zakljucna knjizenja su zavrsena" & vbCrLf & vbCrLf & "Nalaze se na nalogu broj: " & sBrojNaloga)
 
-        ' Both handles are closed before the form closes; they are local and nothing else releases
-        ' them.
-        dbKnjizenja.Close()
-        dbFirma.Close()
+        Finally
+            ' Both handles are closed before the form closes; they are local and nothing else releases
+            ' them.
+            If dbKnjizenja IsNot Nothing Then dbKnjizenja.Close()
+            If dbFirma IsNot Nothing Then dbFirma.Close()
+        End Try
         Me.Close()
 
         ' Opens the transfer form only when the closing was started from there. The flag is reset
