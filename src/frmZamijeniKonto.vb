@@ -32,10 +32,13 @@ Public Class frmZamijeniKonto
         ' Stored dates are rebuilt as yyMMdd from their day, month and year positions, e.g.
         ' 15.03.2024 gives 240315; both range ends are inclusive. Quotes are doubled to keep the
         ' account text inside the literal.
-        dbs.Execute("update dnevnik set konto = '" & Replace(TextBox2.Text, "'", "''") & "' where konto = '" & Replace(TextBox1.Text, "'", "''") & "' and val(right(datumknjizenja,2) & mid(datumknjizenja, 4,2) & left(datumknjizenja,2)) >= '" & D1 & "' and val(right(datumknjizenja,2) & mid(datumknjizenja, 4,2) & left(datumknjizenja,2)) <= '" & D2 & "'")
+        Try
+            dbs.Execute("update dnevnik set konto = '" & Replace(TextBox2.Text, "'", "''") & "' where konto = '" & Replace(TextBox1.Text, "'", "''") & "' and val(right(datumknjizenja,2) & mid(datumknjizenja, 4,2) & left(datumknjizenja,2)) >= '" & D1 & "' and val(right(datumknjizenja,2) & mid(datumknjizenja, 4,2) & left(datumknjizenja,2)) <= '" & D2 & "'")
 
 
-        dbs.Close()
+        Finally
+            dbs.Close()
+        End Try
 
 
         MsgBox("Konto je zamijenjen.")
@@ -77,10 +80,13 @@ Public Class frmZamijeniKonto
 
         Dim db As DAO.DBEngine = New DAO.DBEngine
         Dim dbs As DAO.Database = db.OpenDatabase(FIRMA_PATH & "\" & Gok & "\" & "knjizenja.mdb")
-        dbs.Execute("update dnevnik set konto = '" & Replace(TextBox1.Text, "'", "''") & "' where konto = '" & Replace(TextBox2.Text, "'", "''") & "' and val(right(datumknjizenja,2) & mid(datumknjizenja, 4,2) & left(datumknjizenja,2)) >= '" & D1 & "' and val(right(datumknjizenja,2) & mid(datumknjizenja, 4,2) & left(datumknjizenja,2)) <= '" & D2 & "'")
+        Try
+            dbs.Execute("update dnevnik set konto = '" & Replace(TextBox1.Text, "'", "''") & "' where konto = '" & Replace(TextBox2.Text, "'", "''") & "' and val(right(datumknjizenja,2) & mid(datumknjizenja, 4,2) & left(datumknjizenja,2)) >= '" & D1 & "' and val(right(datumknjizenja,2) & mid(datumknjizenja, 4,2) & left(datumknjizenja,2)) <= '" & D2 & "'")
 
 
-        dbs.Close()
+        Finally
+            dbs.Close()
+        End Try
 
         MsgBox("Vraćen je stari konto.")
 
