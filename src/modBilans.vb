@@ -88,6 +88,8 @@ Module modBilans
         ' with no rows.
         If adoRs.RecordCount = 0 Then
             MsgBox("Nema knjizenja sa navedenim datumom")
+            adoBazaDest.Close()
+            adoBaza.Close()
             Exit Sub
         End If
 
@@ -393,10 +395,9 @@ Module modBilans
         ' The levels the user left out are removed only after every row is written, matched by the
         ' "GRUPA ", "RAZRED " and "KLASA " labels put into konto above.
         If KontoDa = False Then
-            ' AND binds before OR. Blank rows with nazivkonta = '' are removed whatever their
-            ' konto is, along with any row whose name lookup came back empty. Only konto values
-            ' longer than 3 characters count as accounts here.
-            adoBazaDest.Execute("delete from brutobilans where len(konto) > 3 and left(konto,6) <> 'RAZRED' and left(konto,5) <> 'GRUPA' and left(konto,6) <> 'KLASA' and nazivkonta <> 'UKUPAN ZBIR BILANSA' or nazivkonta = ''")
+            ' AND binds before OR. Blank rows, with both nazivkonta and konto empty, are removed
+            ' as well. Only konto values longer than 3 characters count as accounts here.
+            adoBazaDest.Execute("delete from brutobilans where len(konto) > 3 and left(konto,6) <> 'RAZRED' and left(konto,5) <> 'GRUPA' and left(konto,5) <> 'KLASA' and nazivkonta <> 'UKUPAN ZBIR BILANSA' or (nazivkonta = '' and konto = '')")
         End If
         If RazredDa = False Then
             adoBazaDest.Execute("delete from brutobilans where left(konto,6) = 'RAZRED'")
