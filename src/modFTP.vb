@@ -39,7 +39,7 @@ Module modFTP
             If Vracam = "1" Then
                 Exit Do
             End If
-        Loop
+        Loop Until Vracam <> "1"
         frmKnjizenje.Cursor = Cursors.Default
         frmKnjizenje.ToolStripButton23_Click(Nothing, Nothing)
     End Sub
@@ -58,8 +58,8 @@ Module modFTP
 
         Do
             Application.DoEvents()
-            If objHTTP.readyState = 4 And objHTTP.status = 200 Then
-                If objHTTP.responseText = "1" Then ' radio je bez greške
+            If objHTTP.readyState = 4 Then
+                If objHTTP.status = 200 And objHTTP.responseText = "1" Then ' radio je bez greške
                     Vracam = objHTTP.responseText
                 End If
                 Exit Do
@@ -94,6 +94,7 @@ Module modFTP
             Else
                 MsgBox("Rename succeeded")
             End If
+            ftpResponse.Close()
 
         Catch FtpEx As System.Exception
 
@@ -107,6 +108,7 @@ Module modFTP
         ' Create an FTP Request
         Dim ftpRequest As FtpWebRequest
         ftpRequest = CType(WebRequest.Create(RemotePath & "/" & RemoteFileForDelete), FtpWebRequest)
+        ftpRequest.Credentials = New NetworkCredential(User, Password)
 
         ' Specify the command to be executed.
         ftpRequest.Method = WebRequestMethods.Ftp.DeleteFile
