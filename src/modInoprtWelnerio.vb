@@ -16,9 +16,9 @@ Module modInoprtWelnerio
     Dim TipdokUINO As String
     Dim IznosPDV As Decimal
     ''' <summary>
-    ''' Module fields are initialised once, on first use of the module. Every line booked in this
-    ''' session therefore gets the date the form's picker showed at that moment, and later changes
-    ''' to the picker are not seen here.
+    ''' Module fields are initialised once, on first use of the module. Each booking procedure then
+    ''' reads the form's picker again when it starts, so its lines get the date the picker shows at
+    ''' that moment.
     ''' </summary>
     Dim DatumKnjizenjaFromWelnerio As Date = frmImportFromWelnerio.DatePickerDo.Value
 
@@ -28,6 +28,7 @@ Module modInoprtWelnerio
     ''' 1339. brojDok locates the source document and numbers the stock lines.
     ''' </summary>
     Sub KnjiziKalkulacije(brojDok As String, brojDokPrijem As String)
+        DatumKnjizenjaFromWelnerio = frmImportFromWelnerio.DatePickerDo.Value
 
 
         Dim dbEngineWelnerio As DAO.DBEngine = New DAO.DBEngine
@@ -36,6 +37,7 @@ Module modInoprtWelnerio
 
 
         dbWelnerio = dbEngineWelnerio.OpenDatabase(FIRMA_BAZA_WELNERIO)
+        Try
         ' Each company and business year has its own temporary journal file in the application
         ' folder, named from FIRMA_SIFRA and POSLOVNA_GODINA.
         dbKnjizenjaTmp = dbEngineWelnerio.OpenDatabase(appPath & "\" & FIRMA_SIFRA & "_" & POSLOVNA_GODINA & "_knjizenjaTMP.mdb")
@@ -65,9 +67,10 @@ Module modInoprtWelnerio
         ' OBAVEZE PREMA DOBAVLJACU 
         If rsWelnerio.Fields("PartnerTIP").Value <> "5" Then
             ' Entity matching is exact string equality on the three names below. Any other text
-            ' leaves Konto holding whatever value it last had, because Konto is a module field
+            ' gets the Republika Srpska account 4320, set first because Konto is a module field
             ' shared by all procedures.
             TipdokUINO = "01"
+            Konto = "4320"
             If rsWelnerio.Fields("PartnerEntitet").Value = "Republika Srpska" Then
                 Konto = "4320"
             End If
@@ -278,8 +281,10 @@ Module modInoprtWelnerio
         rsKnjTmp.Update()
 
         ' Closing each Database also closes the recordsets opened on it.
-        dbKnjizenjaTmp.Close()
-        dbWelnerio.Close()
+        Finally
+            If dbKnjizenjaTmp IsNot Nothing Then dbKnjizenjaTmp.Close()
+            dbWelnerio.Close()
+        End Try
     End Sub
     Sub KnjiziNivelacije(brojDok As String, tipDok As String, OpisKnjizenja As String, DatumDok As String)
         Dim dbEngineWelnerio As DAO.DBEngine
@@ -294,6 +299,7 @@ Module modInoprtWelnerio
     ''' every line.
     ''' </summary>
     Sub KnjiziIzlazniRacun(brojDok As String, tipDok As String, OpisKnjizenja As String, DatumDok As String)
+        DatumKnjizenjaFromWelnerio = frmImportFromWelnerio.DatePickerDo.Value
 
         Dim dbEngineWelnerio As DAO.DBEngine = New DAO.DBEngine
         Dim dbWelnerio, dbKnjizenjaTmp As DAO.Database
@@ -326,6 +332,8 @@ Module modInoprtWelnerio
         If rsWelnerio.Fields("PartnerTIP").Value <> "5" Then
             TipdokUINO = "01"
 
+            ' Any entity other than the three names below gets the Republika Srpska account 2010.
+            Konto = "2010"
             If rsWelnerio.Fields("PartnerEntitet").Value = "Republika Srpska" Then
                 Konto = "2010"
 
@@ -539,6 +547,7 @@ Module modInoprtWelnerio
     ''' line.
     ''' </summary>
     Sub KnjiziDnevniPromet(brojDok As String, tipDok As String, OpisKnjizenja As String, DatumDok As String)
+        DatumKnjizenjaFromWelnerio = frmImportFromWelnerio.DatePickerDo.Value
         Dim dbEngineWelnerio As DAO.DBEngine = New DAO.DBEngine
         Dim dbWelnerio, dbKnjizenjaTmp As DAO.Database
         Dim rsWelnerio, rsKnjTmp As DAO.Recordset
