@@ -100,7 +100,7 @@ Partial Module ModQUAVIRIA
 
         ' The loop ends only when the call returns 0. DoEvents keeps the message loop running
         ' while the call repeats.
-        Do : Application.DoEvents() : Loop Until 0 = modUpdate.DeleteUrlCacheEntry("http://" & URLUpdate & "/version.txt")
+        Do : Application.DoEvents() : Loop Until 0 = modUpdate.DeleteUrlCacheEntry("http://" & URLUpdate & "/version.php")
 
         NET_VERSION = modUpdate.NetVerzija("http://" & URLUpdate & "/version.php")
 
