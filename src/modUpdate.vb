@@ -56,7 +56,7 @@ Module modUpdate
 
         Do While True
             Application.DoEvents()
-            If DeleteUrlCacheEntry("http://" & URLUpdate & "/version.txt") = 0 Then
+            If DeleteUrlCacheEntry("http://" & URLUpdate & "/version.php") = 0 Then
                 Exit Do
             End If
         Loop
