@@ -77,13 +77,13 @@ Module modZakljucna
                 Duguje1 = rs2.Fields(1).Value
                 Potrazuje1 = rs2.Fields(2).Value
                 ' If credit exceeds debit, the difference goes to duguje. For example, debit 100
-                ' and credit 250 post duguje 150. Otherwise potrazuje gets the negated credit
-                ' total, so debit 300 and credit 50 post potrazuje -50.
+                ' and credit 250 post duguje 150. Otherwise potrazuje gets the difference, so
+                ' debit 300 and credit 50 post potrazuje 250.
                 If Duguje1 - Potrazuje1 < 0 Then
                     rs.Fields("duguje").Value = Potrazuje1 - Duguje1
                     rs.Fields("Potrazuje").Value = 0
                 Else
-                    rs.Fields("Potrazuje").Value = 0 - Potrazuje1
+                    rs.Fields("Potrazuje").Value = Duguje1 - Potrazuje1
                     rs.Fields("duguje").Value = 0
                 End If
 
