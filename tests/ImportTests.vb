@@ -320,9 +320,9 @@ Public Class ImportTests
                        Company()
                        WEB_URL = "http://127.0.0.1:" & port
                        Dim db = New DAO.DBEngine().OpenDatabase(FIRMA_PATH & "/" & Godina & "/knjizenja.mdb")
-                       db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, nazivdok, brojdok, partnersifra, konto, nazivkonta, duguje, potrazuje, saldo, url) values ('2', '" & PjJib & "', '15.03." & Godina & "', 'UFR', '5', '7', '4320', 'Dobavljaci', 0, 117, -117, 0)")
+                       db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, nazivdok, brojdok, partnersifra, partnernaziv, konto, nazivkonta, duguje, potrazuje, saldo, url) values ('2', '" & PjJib & "', '15.03." & Godina & "', 'UFR', '5', '7', 'Marko & Sin', '4320', 'Dobavljaci + uvoz', 0, 117, -117, 0)")
                        db.Execute("insert into dnevnik (brojnaloga, sifrapj, datumknjizenja, nazivdok, brojdok, konto, nazivkonta, duguje, potrazuje, saldo, url) values ('1', '" & PjJib & "', '10.03." & Godina & "', 'UFR', '4', '1330', 'Roba', 117, 0, 117, 1)")
-                       Call New DAO.DBEngine().OpenDatabase(PARTNERI_A).Execute("insert into partneri (sifra, naziv, mjesto) values ('7', 'Dobavljac d.o.o.', 'Doboj')")
+                       Call New DAO.DBEngine().OpenDatabase(PARTNERI_A).Execute("insert into partneri (sifra, naziv, mjesto, web, email) values ('7', 'Marko & Sin d.o.o.', 'Doboj', 'info@marko.ba', '+387 51 000 000')")
                        Dim main As frmMain = Forms.frmMain
                        main.ServisniAlatiToolStripMenuItem.PerformClick()
                        Dim f As frmImportIzFikStarog = Forms.frmImportIzFikStarog
@@ -338,6 +338,12 @@ Public Class ImportTests
                        Assert.Contains("konta 4320", r)
                        Assert.Contains("firme " & FirmaJib, r)
                        Assert.Equal(0, db.OpenRecordset("select * from dnevnik where url = 0").RecordCount)
+                       ' A name with "&" or "+" arrives whole, and the partner's telephone (column email) and e-mail
+                       ' (column web) go as pt and pe.
+                       Dim sent = Function(kind As String, key As String) Uri.UnescapeDataString(IO.File.ReadAllLines(site & "/web/" & FIRMA_SIFRA & ".txt").Single(Function(l) l.StartsWith(kind & vbTab)).Split(vbTab(0))(2) _
+                                      .Split("&"c).First(Function(p) p.StartsWith(key & "=")).Substring(key.Length + 1).Replace("+", " "))
+                       Assert.Equal({"Marko & Sin", "Dobavljaci + uvoz"}, {sent("stavke", "pn"), sent("stavke", "kn")})
+                       Assert.Equal({"Marko & Sin d.o.o.", "+387 51 000 000", "info@marko.ba"}, {sent("part", "pn"), sent("part", "pt"), sent("part", "pe")})
                    End Sub)
         Finally
             WEB_URL = "" : WEB_SLANJE = 0 ' the company's web settings are not left to the tests after

@@ -289,6 +289,24 @@ Public Class RegistriTests
                           End Sub)
     End Sub
 
+    ' A revenue account with more debit than credit is closed by its difference on the credit side.
+    <Fact>
+    Public Sub ZakljucnaKnjizenja_ZatvaraPrihodSaDugovnimSaldom()
+        Ui.Run(Sub()
+                              NewData()
+                              GodinaPoslovanja()
+                              Proknjizi(Knjizenja, POSLOVNA_GODINA, {"5", "6500", "", 300D, 0D}, {"5", "6500", "", 0D, 50D}, {"5", "2430", "", 0D, 250D})
+                              Dim z As frmZakljucnaKnjizenjaPro = Forms.frmZakljucnaKnjizenjaPro
+                              z.Show()
+                              z.Button1.PerformClick()
+                              For Each konto In {"6500", "6120", "6990", "7110", "7100", "7120", "7200"}
+                                  Assert.Equal(0D, Saldo(Knjizenja, konto))
+                              Next
+                              ' Revenue 1000 - 250 against expenses 900.
+                              Assert.Equal(150D, Saldo(Knjizenja, "3410"))
+                          End Sub)
+    End Sub
+
     Private Shared Sub Partneri(ParamArray p As String()())
         Dim db = New DAO.DBEngine().OpenDatabase(PARTNERI_A)
         Dim rs = db.OpenRecordset("partneri")

@@ -140,6 +140,24 @@ Public Class ReportTests
                End Sub)
     End Sub
 
+    ' Without the accounts, the group and razred totals stay also where the account plan has no name for them.
+    <Fact>
+    Public Sub TrialBalanceWithoutAccountsKeepsUnnamedGroupTotals()
+        Ui.Run(Sub()
+                   Company()
+                   Dim g = CInt(TestData.Godina)
+                   Post(Journal(), {"1", "10.03." & g, "2020", "Bor", 500D, 0D}, {"1", "10.03." & g, "6120", "Bor", 0D, 500D})
+                   Dim f As frmBilans = Global.quaviria.My.MyProject.Forms.frmBilans
+                   f.Show()
+                   f.CheckBox1.Checked = False
+                   f.Button2.PerformClick()
+                   Dim shown = Preview()
+                   Assert.Matches(Line("GRUPA", "612") & ".*" & Line(0.00D, 500.00D), shown)
+                   Assert.Matches(Line("RAZRED", "61") & ".*" & Line(0.00D, 500.00D), shown)
+                   Assert.DoesNotContain("6120", shown)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub JournalIsPreviewedWithEveryPostedLine()
         Ui.Run(Sub()
