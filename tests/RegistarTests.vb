@@ -63,6 +63,22 @@ Public Class RegistarTests
         Assert.True(condition())
     End Sub
 
+    ' A ledger from before vouchers had a type: each voucher gets the type of its own lines.
+    <Fact>
+    Public Sub OldLedgerGetsEachVoucherTypeFromItsOwnLines()
+        Ui.Run(Sub()
+                   TestData.NewData()
+                   Dim knj = FIRMA_PATH & "/" & POSLOVNA_GODINA & "/knjizenja.mdb"
+                   Execute(knj, "ALTER TABLE nalozi DROP COLUMN tipknj")
+                   Execute(knj, "insert into nalozi (brojnaloga) values ('1')")
+                   Execute(knj, "insert into nalozi (brojnaloga) values ('2')")
+                   Execute(knj, "insert into dnevnik (brojnaloga, konto, tipknj) values ('1', '1200', 'AFIK')")
+                   Execute(knj, "insert into dnevnik (brojnaloga, konto, tipknj) values ('2', '1200', 'RFIK')")
+                   AzurirajBaze(FIRMA_SIFRA, FIRMA_PATH, PUTANJA_SEME_KNIZENJA, POSLOVNA_GODINA)
+                   Assert.Equal({"1|AFIK", "2|RFIK"}, Rows(knj, "select brojnaloga, tipknj from nalozi order by brojnaloga"))
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub MainWindowPicksCompanyUnitAndYearAndRemembersTheYear()
         Ui.Run(Sub()
