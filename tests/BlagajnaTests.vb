@@ -247,6 +247,27 @@ Public Class BlagajnaTests
                End Sub)
     End Sub
 
+    ' Rows saved before the cash book kept the document name (opisd Null) still go into the report.
+    <Fact>
+    Public Sub PeriodicReportTakesEntriesWithoutDocumentName()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   f.DateTimePicker1.Value = New Date(CInt(Godina), 3, 10)
+                   TypicalDay(f)
+                   f.ToolStripButton7.PerformClick()
+                   Dim db = New DAO.DBEngine().OpenDatabase(Knj)
+                   db.Execute("update dnevnikblagajne set opisd = null")
+                   db.Close()
+                   f.ToolStripButton15.PerformClick()
+                   Dim p As frmPeriodivniBlagajna = Forms.frmPeriodivniBlagajna
+                   p.DateTimePicker1.Value = New Date(CInt(Godina), 3, 1)
+                   p.DateTimePicker2.Value = New Date(CInt(Godina), 3, 31)
+                   p.Button2.PerformClick()
+                   Assert.Equal({"1|117.00|0.00", "2|0.00|40.00"}, Rows(Tmp, "select rbr, ulaz, izlaz from PeriodicniBlagajna order by id"))
+                   Assert.Equal(77D, CDec(Saldo_Blagajne))
+               End Sub)
+    End Sub
+
     ' Saves the day shown and starts the next one on the date given.
     Private Shared Sub NextDay(f As frmDnevnikBlagajne, d As Date)
         f.ToolStripButton7.PerformClick()
@@ -398,6 +419,26 @@ Public Class BlagajnaTests
                    Finally
                        BLAGAJNAD = 0
                    End Try
+               End Sub)
+    End Sub
+
+    ' An empty day: editing, deleting and printing an entry do nothing and its proposed voucher is
+    ' empty; a day of payments only proposes the payments' voucher.
+    <Fact>
+    Public Sub EmptyAndPaymentsOnlyDaysAreShown()
+        Ui.Run(Sub()
+                   Dim f = CashBook()
+                   f.ToolStripButton2.PerformClick()
+                   f.ToolStripButton5.PerformClick()
+                   f.ToolStripButton10.PerformClick()
+                   f.TabControl1.SelectedIndex = 1
+                   Pump()
+                   Assert.Empty(Lines(Tmp, "dnevniktmpbl"))
+                   f.TabControl1.SelectedIndex = 0
+                   Entry(f.ToolStripButton1, "102", "Roba", 40, "77")
+                   f.TabControl1.SelectedIndex = 1
+                   Pump()
+                   Assert.Equal({"2430|0.00|40.00", "4330|40.00|0.00"}, Lines(Tmp, "dnevniktmpbl"))
                End Sub)
     End Sub
 
