@@ -344,9 +344,25 @@ Public Class RegistriTests
                    Assert.True(IO.File.Exists(FIRMA_PATH & "/" & NovaGodina & "/kontniplan.mdb"))
                    Dim rs = Query(KnjizenjaNova, "select * from nalozi where brojnaloga = '1'")
                    Assert.Equal("Pocetno stanje", rs("opisnaloga").Value)
+                   Assert.Equal(NovaGodina, rs("poslovnagodina").Value)
                    Assert.Equal(CDec(rs("duguje").Value), CDec(rs("potrazuje").Value))
                    Assert.Equal(1170D, Saldo(KnjizenjaNova, "2010"))
                    Assert.Equal(-800D, Saldo(KnjizenjaNova, "4320"))
+               End Sub)
+    End Sub
+
+    ' A year without postings opens the new one with an empty order 1.
+    <Fact>
+    Public Sub PrenosPocetnogStanja_PraznaGodina()
+        Ui.Run(Sub()
+                   NewData()
+                   Dim main As frmMain = Forms.frmMain
+                   main.PrenosPocetnogStanjaToolStripMenuItem.PerformClick()
+                   Dim p As frmPrenosPs = Forms.frmPrenosPs
+                   p.Button1.PerformClick()
+                   Dim rs = Query(KnjizenjaNova, "select * from nalozi where brojnaloga = '1'")
+                   Assert.Equal("Pocetno stanje", rs("opisnaloga").Value)
+                   Assert.Equal({0D, 0D}, {CDec(rs("duguje").Value), CDec(rs("potrazuje").Value)})
                End Sub)
     End Sub
 
