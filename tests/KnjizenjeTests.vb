@@ -271,6 +271,28 @@ Public Class KnjizenjeTests
                End Sub)
     End Sub
 
+    ' The amounts of scheme posting follow each typed amount once: an amount in euros is converted once
+    ' however often it is left, a flat-rate partner's total and VAT follow the net, and Enter in the
+    ' other amount adds it to the total once.
+    <Fact>
+    Public Sub SchemeAmountsFollowEachTypedAmountOnce()
+        Ui.Run(Sub()
+                   Firma()
+                   Call New DAO.DBEngine().OpenDatabase(PUTANJA_SEME_KNIZENJA).Execute("insert into sema (dokument, konto) values ('01', '1330')")
+                   Dim k = NoviNalog()
+                   k.ToolStripButton1.Visible = True
+                   k.ToolStripButton1.PerformClick()
+                   KURS_EUR = 2D : PARTNER_TIP = "3 - Poljoprivrednik"
+                   k.CheckBox1.Checked = True : k.CheckBox6.Checked = True
+                   k.TextBox1.Focus() : k.TextBox1.Text = "" : TypeKeys(k.TextBox1, "50")
+                   Napusti(k.TextBox1) : Napusti(k.TextBox1)
+                   Assert.Equal({"100,00", "5,00", "105,00", "5,00"}, {k.TextBox1.Text, k.TextBox2.Text, k.TextBox3.Text, k.TextBox8.Text})
+                   k.TextBox12.Focus() : k.TextBox12.Text = "" : TypeKeys(k.TextBox12, "7")
+                   Tipka(k.TextBox12, Keys.Enter) : Tipka(k.TextBox12, Keys.Enter)
+                   Assert.Equal("112,00", k.TextBox3.Text)
+               End Sub)
+    End Sub
+
     ' Other documents in semi-automatic posting: accounts typed as first digits into the new line and
     ' picked with a click in the list land in their own lines and are posted with them.
     <Fact>
