@@ -312,6 +312,19 @@ Public Class RegistarTests
                             Assert.Equal({"4320"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(9).Value)))
                         End Sub)
     End Sub
+    ' The opening balance locks the number, description and dates; another type picked after it opens them again.
+    <Fact>
+    Public Sub PostingPopupUnlocksFieldsAfterOpeningBalance()
+        Ui.Run(Sub()
+                   TestData.NewData()
+                   Dim pop As frmKnjizenjPOPUP = Forms.frmKnjizenjPOPUP
+                   pop.Show(Forms.frmMain)
+                   pop.ComboBox1.SelectedIndex = 5
+                   Assert.False(pop.TextBox1.Enabled)
+                   pop.ComboBox1.SelectedIndex = 0
+                   Assert.Equal({True, True, True, True, True}, {pop.TextBox1.Enabled, pop.TextBox7.Enabled, pop.DateTimePicker2.Visible, pop.DateTimePicker2.Enabled, pop.GroupBox11.Visible})
+               End Sub)
+    End Sub
     <Fact>
     Public Sub PostingPopupEditsItsPartnerInTheAddPartnerWindow()
         Ui.Run(Sub()
@@ -370,6 +383,26 @@ Public Class RegistarTests
                    Next
                    f.Button3.PerformClick()
                    Assert.Equal({"018|2010|True|False", "018|4700|False|True"}, Rows(PUTANJA_SEME_KNIZENJA, "select iddok, konto, duguje, potrazuje from redoslijed order by id"))
+                   ' An order edit is kept, under its own document, when another document is picked.
+                   Dim n = f.DataGridRedoslijed.Rows.Add(Nothing, "5400", True, False)
+                   f.DataGridRedoslijed.CurrentCell = f.DataGridRedoslijed.Rows(n).Cells(1)
+                   Raise(f.DataGridRedoslijed, "OnCellEndEdit", New DataGridViewCellEventArgs(1, n))
+                   ClickRowHeader(f.DataGridIzlD, 0)
+                   Assert.Equal({"018|2010|True|False", "018|4700|False|True", "018|5400|True|False"}, Rows(PUTANJA_SEME_KNIZENJA, "select iddok, konto, duguje, potrazuje from redoslijed order by id"))
+               End Sub)
+    End Sub
+    ' Outgoing and other document types are loaded and kept by a save when there are no incoming ones.
+    <Fact>
+    Public Sub DocumentTypesWithoutIncomingOnesAreKept()
+        Ui.Run(Sub()
+                   TestData.NewData()
+                   Execute(PUTANJA_SEME_KNIZENJA, "delete from korisnik where tipulazizlaz = 0")
+                   Dim main As frmMain = Forms.frmMain
+                   main.ProvjeraKontnogPlanaToolStripMenuItem.PerformClick()
+                   Dim f As frmDokumenti = Forms.frmDokumenti
+                   Assert.Equal({0, 7, 5}, {f.DataGridULD.Rows.Count, f.DataGridIzlD.Rows.Count, f.DataGridOstD.Rows.Count})
+                   f.Spremi.PerformClick()
+                   Assert.Equal(12, Rows(PUTANJA_SEME_KNIZENJA, "select idbroj from korisnik").Count)
                End Sub)
     End Sub
     <Fact>

@@ -168,6 +168,30 @@ Public Class RegistriTests
                End Sub)
     End Sub
 
+    ' Dalje on a scheme that exists loads it with its short names, so it can be saved again; the
+    ' header line of the document list is not taken for a document.
+    <Fact>
+    Public Sub Sema_DaljeNaPostojecuIZaglavlje()
+        Ui.Run(Sub()
+                   NewData()
+                   Dim s As frmSema = Forms.frmSema
+                   s.Show()
+                   NovaSema(s)
+                   NovaSema(s, False)
+                   Assert.Contains(Ui.Seen, Function(x) x.Contains("Takav dokument vec postoji"))
+                   Assert.Equal({"UFR", "UFR"}, s.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(3).Value)))
+                   s.DataGridView1.Rows(1).Cells(0).Value = "4321"
+                   s.SpremiToolStripMenuItem.PerformClick()
+                   Assert.Equal({"1330|UFR", "4321|UFR"}, Rows(PUTANJA_SEME_KNIZENJA, "select konto, nazivdok from sema order by id"))
+
+                   s.NovaToolStripMenuItem.PerformClick()
+                   s.ComboVrstaDok.SelectedIndex = 0
+                   s.Button8.PerformClick()
+                   Assert.Contains(Ui.Seen, Function(x) x.Contains("Morate odrediti sve osobine"))
+                   Assert.True(s.GroupBox2.Visible)
+               End Sub)
+    End Sub
+
     ' A scheme's accounts typed into the grid's new line with real key presses and clicks, as Mono hands
     ' them on, and picked from the look-up with a click on the row's header (column -1), or on the row
     ' and Enter: each lands in its own line and is saved.
