@@ -140,6 +140,7 @@ Public Class ImportTests
         ' Podesavanje › Banke and Vrste knjizenja.
         f.PodesavanjeToolStripMenuItem.PerformClick()
         f.DataGridView2.Rows.Add("01", "Banka A", "2410", "Glavna 2", "Banja Luka", "555-1")
+        f.DataGridView2.Rows.Add("02", "Banka B", "2420", "", "", "")
         f.Button1.PerformClick()
         f.DataGridView3.Rows.Add("N01", "Naplata od kupca", "2010", "Naplata", "1")
         f.Button2.PerformClick()
@@ -153,12 +154,19 @@ Public Class ImportTests
         f.TextBox2.Text = "2" : f.TextBox3.Text = "117"
         f.SpremiToolStripMenuItem.PerformClick()
         Assert.Contains(Ui.Seen, Function(s) s.Contains("spremljen"))
+        ' Another bank's statement of the same day keeps the first one.
+        f.NoviToolStripMenuItem.PerformClick()
+        f.ComboBox1.SelectedIndex = 1
+        f.TextBox1.Text = "8"
+        f.DataGridView1.Rows.Add("", "", "Provizija", "5530", "Troskovi", "", "", "", "", "", "", "", 3, 0, 0, "", "")
+        f.TextBox2.Text = "3" : f.TextBox3.Text = "0"
+        f.SpremiToolStripMenuItem.PerformClick()
         ' Izvod › Novi, then Otvori it again from the archive.
         f.NoviToolStripMenuItem.PerformClick()
         Assert.Equal(0, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
         f.OtvoriToolStripMenuItem.PerformClick()
         Dim o As frmOtvoriIzvode = Forms.frmOtvoriIzvode
-        Assert.Equal("7", o.DataGridView1.Rows(0).Cells(1).Value)
+        Assert.Equal({"7", "8"}, o.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value)))
         ClickRowHeader(o.DataGridView1, 0)
         o.Button1.PerformClick()
         Assert.Equal("7", f.TextBox1.Text)

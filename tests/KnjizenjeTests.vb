@@ -709,6 +709,11 @@ Public Class KnjizenjeTests
                    Dim p As frmPrijavaPDV = Forms.frmPrijavaPDV
                    p.ComboBox1.SelectedIndex = 3
                    Assert.Equal("17,00", p.TextBox3.Text)
+                   ' An amount changed in the proposal is summed again: an order out of balance is not posted.
+                   p.DataGridView1.Rows(2).Cells(3).Value = "20,00"
+                   p.Button1.PerformClick()
+                   Assert.Contains(Ui.Seen, Function(s) s.Contains("ravnote"))
+                   p.DataGridView1.Rows(2).Cells(3).Value = "17,00"
                    p.Button1.PerformClick()
                    Pump()
                    Assert.Equal({"109 2700 0.00 17.00", "109 4700 34.00 0.00", "109 4790 0.00 17.00"}, Redovi(Tmp(), "select tipdok, konto, duguje, potrazuje from dnevnik order by id"))

@@ -156,6 +156,14 @@ Public Class KufKifTests
                    Assert.Equal(1, kif.RecordCount)
                    Assert.Equal(234D, CDec(kif.Fields("iznosfakture").Value))
                    Assert.Equal(34D, CDec(kif.Fields("iznosizlaznogpdvregistrovani").Value))
+                   ' VAT refunded to foreign citizens (a negative 4730 credit) reaches the eKIF only with the KIF ticked.
+                   Post(Stavka("4730", 0D, -17D, 0D, "INO-1", Mj(3), "4 - Fizicko lice INO"), Stavka("6120", 0D, 17D, 0D, "INO-1", Mj(3), "4 - Fizicko lice INO"))
+                   Dim db = New DAO.DBEngine().OpenDatabase(FIRMA_PATH & "\" & Godina & "\knjizenja.mdb")
+                   db.Execute("update dnevnik set tipdok = '997' where konto = '4730'")
+                   db.Close()
+                   k.CheckBox2.Checked = False
+                   k.Button1.PerformClick()
+                   Assert.Equal(1, Query(FIRMA_BAZA_EPDV, "select * from ekif").RecordCount)
                End Sub)
     End Sub
 

@@ -331,11 +331,16 @@ Public Class ReportTests
                    Dim d = New DAO.DBEngine().OpenDatabase(Journal())
                    d.Execute("UPDATE dnevnik SET datumprijema = datumknjizenja, pdvkojisemozeodbiti = 17 WHERE konto = '4320' AND partnernaziv = 'Bor'")
                    d.Execute("UPDATE dnevnik SET pdvkojisemozeodbiti = 34 WHERE konto = '2010'")
+                   d.Execute("UPDATE dnevnik SET partnerentitet = 'Republika Srpska', partnertip = '0 - Registrovani PDV obveznik'")
                    d.Close()
                    Global.quaviria.My.MyProject.Forms.frmMain.DokumentiToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Pregled knjiženih faktura").PerformClick()
                    Dim f As frmFakture = Global.quaviria.My.MyProject.Forms.frmFakture
                    f.DateTimePicker1.Value = New Date(g, 3, 1) : f.DateTimePicker2.Value = New Date(g, 3, 31)
                    Assert.Equal({"Bor"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(9).Value)))
+                   ' The entity chosen is the partner's entity.
+                   f.ToolStripComboBox3.SelectedIndex = 3
+                   Assert.Equal({"Bor"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(9).Value)))
+                   f.ToolStripComboBox3.SelectedIndex = 0
                    f.ToolStripButton9.PerformClick()
                    Application.DoEvents() : Threading.Thread.Sleep(200) : Application.DoEvents()
                    Dim shown = Preview()
@@ -350,6 +355,10 @@ Public Class ReportTests
                    Assert.Contains("KNJIGA IZLAZNIH FAKTURA", shown)
                    Assert.Matches(Line("Lipa") & ".*" & Line(200D, 34D, 234D), shown)
                    Assert.DoesNotContain("Bor", shown)
+                   ' A partner's invoices on the domestic market.
+                   f.ComboBox1.Text = "Lipa"
+                   f.ToolStripComboBox2.SelectedIndex = 1
+                   Assert.Equal({"Lipa"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(9).Value)))
                End Sub)
     End Sub
 
