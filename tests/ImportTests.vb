@@ -422,12 +422,14 @@ Public Class ImportTests
 
     ' The booking rules of the ERKOS import (modInoprtWelnerio): the supplier's and the customer's
     ' account by the partner's entity, a foreign partner (type 5) on its own account and kind, and how
-    ' the amounts split into VAT, stock and margin.
+    ' the amounts split into VAT, stock and margin. An entity not written as one of the three names
+    ' books to the Republika Srpska accounts.
     <Theory>
     <InlineData("Republika Srpska", "0 - Registrovani PDV obveznik", "4320 01", "2010 01 117.00")>
     <InlineData("Federacija BIH", "0 - Registrovani PDV obveznik", "4330 01", "2020 01 117.00")>
     <InlineData("Brcko Distrikt", "1 - Firma koja nije obveznik PDV", "4340 01", "2030 01 117.00")>
     <InlineData("OSTALO", "5", "4350 04", "2040 04 100.00")>
+    <InlineData("Federacija BiH", "0 - Registrovani PDV obveznik", "4320 01", "2010 01 117.00")>
     Public Sub ErkosBookingTakesThePartnersAccountAndSplitsTheVat(entitet As String, tip As String, dobavljac As String, kupac As String)
         Ui.Run(Sub()
                    Dim app = NewData()
@@ -529,6 +531,16 @@ Public Class ImportTests
                    GoodsImport(False, False, {"10", "K1", "10.03." & Godina, entitet, "0 - Registrovani PDV obveznik", "vrrobepoulaznojfakturisapdv", 117,
                                               "vrrobepoulfakturibezpdv", 100, "iznosulaznogpdv", 17, "prodajnavrijednostrobesapdv", 175.5, "prodajnavrijednostrobebezpdv", 150})
                    Assert.Equal({konto & " 0.00 117.00", "2700 17.00 0.00", "1320 150.00 0.00", "1329 0.00 50.00"}, VoucherLines())
+               End Sub)
+    End Sub
+
+    ' A wholesale unit takes the goods of a type 14 purchase into stock at their selling value without VAT.
+    <Fact>
+    Public Sub GoodsPurchaseOfType14IsStockedAtTheWholesaleValue()
+        Ui.Run(Sub()
+                   GoodsImport(False, False, {"14", "K1", "10.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "vrrobepoulaznojfakturisapdv", 117,
+                                              "vrrobepoulfakturibezpdv", 100, "iznosulaznogpdv", 17, "prodajnavrijednostrobesapdv", 175.5, "prodajnavrijednostrobebezpdv", 150})
+                   Assert.Contains("1320 150.00 0.00", VoucherLines())
                End Sub)
     End Sub
 End Class

@@ -550,7 +550,7 @@ Public Class RegistriTests
     Public Sub Azuriranja_KontaKupacaBezAnalitikePoJedinicama()
         Ui.Run(Sub()
                    NewData()
-                   Proknjizi(Knjizenja, Godina, {"1", "20102", "7", 100D, 0D}, {"1", "432", "7", 0D, 100D})
+                   Proknjizi(Knjizenja, Godina, {"1", "20102", "7", 100D, 0D}, {"1", "432", "7", 0D, 100D}, {"1", "133", "", 0D, 0D})
                    Dim db = New DAO.DBEngine().OpenDatabase(KONTA_A)
                    db.Execute("insert into kontniplan (konto, nazivkonta, partner) values ('20102', 'Kupci - Prodavnica 2', 1)")
                    db.Close()
@@ -561,6 +561,8 @@ Public Class RegistriTests
                        Assert.Contains(z.Entries, Function(x) x.FullName = "knjizenja.mdb")
                    End Using
                    Assert.Equal(2, Query(Knjizenja, "select * from dnevnik where konto = '2010' or konto = '4320'").RecordCount)
+                   ' Only customer and supplier accounts are padded: the stock account 133 stays.
+                   Assert.Equal(1, Query(Knjizenja, "select * from dnevnik where konto = '133'").RecordCount)
                    Assert.Equal(0, Query(KONTA_A, "select * from kontniplan where konto = '20102'").RecordCount)
                    Assert.Equal(1, Query(KONTA_A, "select * from kontniplan where konto = '2010'").RecordCount)
                End Sub)
@@ -641,6 +643,14 @@ Public Class RegistriTests
                                        Assert.Equal("Vrati", b.Button1.Text)
                                        b.TextBox5.Text = zip
                                        b.Button1.PerformClick()
+                                       Assert.Equal(1, Query(KONTA_A, "select * from kontniplan where konto = '2010'").RecordCount)
+                                       ' A damaged backup restores nothing and leaves the data as it was.
+                                       IO.File.WriteAllText(zip, "nije zip")
+                                       main.VraćanjePodatakaIzRezervneKopijeToolStripMenuItem.PerformClick()
+                                       b = Forms.frmBackup
+                                       b.TextBox5.Text = zip
+                                       b.Button1.PerformClick()
+                                       Assert.Contains(Ui.Seen, Function(s) s.Contains("nije uspjelo"))
                                        Assert.Equal(1, Query(KONTA_A, "select * from kontniplan where konto = '2010'").RecordCount)
                                    End Sub)
     End Sub
