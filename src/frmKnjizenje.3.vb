@@ -225,10 +225,9 @@ Partial Public Class frmKnjizenje
 
         If DataGridPart.Rows.Count > 0 Then
 
-            ' From here on, errors in this method are skipped. Rows(1) is the second row of the
-            ' result.
+            ' From here on, errors in this method are skipped.
             On Error Resume Next
-            If DataGridPart.Rows(1).Cells(1).Value.ToString <> "" Then
+            If Convert.ToString(DataGridPart.Rows(0).Cells(1).Value) <> "" Then
                 DataGridPart.BringToFront()
                 DataGridPart.Visible = True
             Else
