@@ -426,6 +426,8 @@ Public Class KnjizenjeTests
                    p.Button17.PerformClick()
                    Pump()
                    Assert.Equal({"1330 100.00 0.00", "2700 20.00 0.00", "4320 0.00 117.00", "5400 0.00 0.00"}, Redovi(Tmp(), "select konto, duguje, potrazuje from dnevnik order by id"))
+                   ' The edited line stays the current one.
+                   Assert.Equal(1, k.DataGridView2.CurrentRow.Index)
                    ' A double-click on a line's header opens that line.
                    Dim g = k.DataGridView2, r = g.GetCellDisplayRectangle(-1, 2, False)
                    ClickRowHeader(g, 2)
