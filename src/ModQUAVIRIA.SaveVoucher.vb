@@ -423,5 +423,11 @@ Partial Module ModQUAVIRIA
         Return CStr(Vrijednost).Replace("'", "''")
     End Function
 
+    ''' <summary>A Sum over no rows, or over Null values only, is Null: it is read as 0.</summary>
+    Public Function ZbirIliNula(ByVal vrijednost As Object) As Decimal
+        If IsDBNull(vrijednost) Then Return 0
+        Return CDec(vrijednost)
+    End Function
+
 
 End Module

@@ -1405,9 +1405,4 @@ Partial Public Class frmDnevnikBlagajne
 
     End Sub
 
-    Private Function ZbirIliNula(vrijednost As Object) As Decimal
-        If IsDBNull(vrijednost) Then Return 0
-        Return CDec(vrijednost)
-    End Function
-
 End Class

@@ -81,8 +81,8 @@ Partial Public Class frmDnevnikBlagajne
             ZagUk = 0
             ZagUkP = 0
         Else
-            If Not IsDBNull(rstZU.Fields(0).Value) Then ZagUk = rstZU.Fields(0).Value
-            If Not IsDBNull(rstZU.Fields(1).Value) Then ZagUkP = rstZU.Fields(1).Value
+            ZagUk = ZbirIliNula(rstZU.Fields(0).Value)
+            ZagUkP = ZbirIliNula(rstZU.Fields(1).Value)
         End If
 
         ' Example: opening debit 1000 and credit 400 give balance 600. Current debit 200 and

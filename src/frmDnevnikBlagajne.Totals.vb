@@ -162,8 +162,8 @@ Partial Public Class frmDnevnikBlagajne
             Label19.Text = Format(0, "0.00")
             NEMAZBIR = 1
         Else
-            Dim dug As Decimal = If(IsDBNull(rsVP.Fields(0).Value), 0D, CDec(rsVP.Fields(0).Value))
-            Dim pot As Decimal = If(IsDBNull(rsVP.Fields(1).Value), 0D, CDec(rsVP.Fields(1).Value))
+            Dim dug As Decimal = ZbirIliNula(rsVP.Fields(0).Value)
+            Dim pot As Decimal = ZbirIliNula(rsVP.Fields(1).Value)
             ' The result is 0 when the debit and credit sums differ. Saving (ToolStripButton13) is
             ' hidden until they match.
             If dug <> pot Then

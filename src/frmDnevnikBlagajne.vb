@@ -385,8 +385,8 @@ Partial Public Class frmDnevnikBlagajne
             DugujePP = 0
             PotrazujePP = 0
         Else
-            DugujePP = If(IsDBNull(rsLocalSum.Fields(0).Value), 0D, CDec(rsLocalSum.Fields(0).Value))
-            PotrazujePP = If(IsDBNull(rsLocalSum.Fields(1).Value), 0D, CDec(rsLocalSum.Fields(1).Value))
+            DugujePP = ZbirIliNula(rsLocalSum.Fields(0).Value)
+            PotrazujePP = ZbirIliNula(rsLocalSum.Fields(1).Value)
         End If
 
         ' Fields 5 to 7 hold the prior debit, credit and balance, 8 to 10 the current ones, and 11

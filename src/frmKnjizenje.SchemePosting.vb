@@ -39,8 +39,8 @@ Partial Public Class frmKnjizenje
             RAZLIKA = 1
 
         Else
-            Dim SumaDuguje As Object = If(IsDBNull(myRecordset5.Fields(0).Value), 0D, myRecordset5.Fields(0).Value)
-            Dim SumaPotrazuje As Object = If(IsDBNull(myRecordset5.Fields(1).Value), 0D, myRecordset5.Fields(1).Value)
+            Dim SumaDuguje As Decimal = ZbirIliNula(myRecordset5.Fields(0).Value)
+            Dim SumaPotrazuje As Decimal = ZbirIliNula(myRecordset5.Fields(1).Value)
 
             If SumaDuguje <> SumaPotrazuje Then
                 Label18.Text = Format(SumaDuguje, "0.00")

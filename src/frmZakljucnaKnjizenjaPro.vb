@@ -166,7 +166,7 @@ Public Class frmZakljucnaKnjizenjaPro
         recNovi.Update()
 
         ' Kept for the 5990 credit and for the 7110 rows below.
-        SumRashDec = If(IsDBNull(recPregled.Fields(0).Value), 0D, CDec(recPregled.Fields(0).Value))
+        SumRashDec = ZbirIliNula(recPregled.Fields(0).Value)
 
         ' The current-step bar restarts for the revenue phase.
         ProgressBar1.Value = 0
