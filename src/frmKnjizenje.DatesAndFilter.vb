@@ -314,10 +314,14 @@ Partial Public Class frmKnjizenje
     End Sub
 
     Private Sub DateDok_LostFocus(sender As Object, e As EventArgs) Handles DateDok.LostFocus
-        Dim DatumDok As Date
-        If Date.TryParseExact(DateDok.Text, "dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, DatumDok) Then
-            DateTimePicker3.Value = DatumDok
-        End If
+        PostaviDatum(DateTimePicker3, DateDok.Text)
+    End Sub
+
+    ' A date typed as dd.MM.yyyy goes into the picker; an incomplete or invalid one leaves the
+    ' picker as it was.
+    Private Sub PostaviDatum(Picker As DateTimePicker, Tekst As String)
+        Dim Datum As Date
+        If Date.TryParseExact(Tekst, "dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Datum) Then Picker.Value = Datum
     End Sub
 
     Private Sub DateDok_MaskInputRejected(sender As Object, e As MaskInputRejectedEventArgs) Handles DateDok.MaskInputRejected
@@ -539,26 +543,21 @@ Partial Public Class frmKnjizenje
     End Sub
 
     Private Sub DateDokR_LostFocus(sender As Object, e As EventArgs) Handles DateDokR.LostFocus
-        ' An incomplete or invalid date leaves the picker as it was.
-        Dim Datum As Date
-        If Date.TryParseExact(DateDokR.Text, "dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Datum) Then DateTimePicker5.Value = Datum
+        PostaviDatum(DateTimePicker5, DateDokR.Text)
         Poreski = Format(DateTimePicker5.Value, "MM-yy")
     End Sub
 
     Private Sub DatePrijemR_LostFocus(sender As Object, e As EventArgs) Handles DatePrijemR.LostFocus
-        Dim Datum As Date
-        If Date.TryParseExact(DatePrijemR.Text, "dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Datum) Then DateTimePicker6.Value = Datum
+        PostaviDatum(DateTimePicker6, DatePrijemR.Text)
         Poreski = Format(DateTimePicker6.Value, "MM-yy")
     End Sub
 
     Private Sub DatePrijem_LostFocus(sender As Object, e As EventArgs) Handles DatePrijem.LostFocus
-        Dim Datum As Date
-        If Date.TryParseExact(DatePrijem.Text, "dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Datum) Then DateTimePicker4.Value = Datum
+        PostaviDatum(DateTimePicker4, DatePrijem.Text)
     End Sub
 
     Private Sub DateZak_LostFocus(sender As Object, e As EventArgs) Handles DateZak.LostFocus
-        Dim Datum As Date
-        If Date.TryParseExact(DateZak.Text, "dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Datum) Then DateTimePicker2.Value = Datum
+        PostaviDatum(DateTimePicker2, DateZak.Text)
 
         ' When this setting is 1, the header is saved every time focus leaves this field.
         If SPREMANJE_NALOGA_PRIJE_POCETKA_KNJIZENJA = 1 Then
