@@ -16,7 +16,7 @@ Namespace Global.DAO
     End Enum
 
     Public Class DBEngine
-        Private ReadOnly Opened As New List(Of String)
+        Private ReadOnly Opened As New HashSet(Of String)
 
         Public Function OpenDatabase(ByVal Name As String) As Database
             Dim p As String = JetSql.FixPath(Name)
