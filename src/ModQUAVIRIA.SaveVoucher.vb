@@ -64,9 +64,9 @@ Partial Module ModQUAVIRIA
         End If
 
         Dim DNEVNIK_BBL As String
-        ' Field 34 of the first working row is read before the loop. It later selects the cash
-        ' journal rows to stamp with this order number.
-        If IsDBNull(wss.Fields(34).Value) Then
+        ' Field 34 of the first working row, if there is one, is read before the loop. It later
+        ' selects the cash journal rows to stamp with this order number.
+        If wss.EOF OrElse IsDBNull(wss.Fields(34).Value) Then
             DNEVNIK_BBL = ""
         Else
             DNEVNIK_BBL = wss.Fields(34).Value
