@@ -204,10 +204,12 @@ DataGridPart.RowHeaderMouseClick
         If IsDBNull(rsTemp.Fields(0).Value) = False Then
 
             ukupno = rsTemp.Fields(0).Value
-            ' The supplier and customer balance is used as a positive amount. For a supplier
-            ' invoice with 117 on the credit side and 17 input VAT on the debit side, ukupno is
-            ' 117, ipdv 17 and the base shown is 100.
+            ' The supplier and customer balance and the VAT are used as positive amounts. For a
+            ' supplier invoice with 117 on the credit side and 17 input VAT on the debit side, as
+            ' for a customer invoice with them the other way round, ukupno is 117, ipdv 17 and the
+            ' base shown is 100.
             If ukupno < 0 Then ukupno = 0 - rsTemp.Fields(0).Value
+            If ipdv < 0 Then ipdv = 0 - ipdv
             iznospdv = ukupno - ipdv
             Label62.Text = Format(iznospdv, "0.00")
             Label55.Text = Format(ipdv, "0.00")
