@@ -65,9 +65,8 @@ Partial Public Class frmKnjizenje
         If Me.DataGridView2.Rows.Count > 0 Then
             For j = 0 To Me.DataGridView2.Rows.Count - 1
                 For K = 1 To 31
-                    ' A DBNull cell, or a row whose column 1 is empty, ends the check at once with
-                    ' 1, so such a grid counts as saved.
-                    If Not IsDBNull(Me.DataGridView2.Rows(j).Cells(K).Value) And Me.DataGridView2.Rows(j).Cells(1).Value.ToString <> "" Then TrenutniKodSnimanje = TrenutniKodSnimanje & Me.DataGridView2.Rows(j).Cells(K).Value.ToString Else NalogSpremljenPrivremeno = 1 : Exit Function
+                    ' An empty cell is left out, as an empty field is above.
+                    If Not IsDBNull(Me.DataGridView2.Rows(j).Cells(K).Value) AndAlso Me.DataGridView2.Rows(j).Cells(K).Value IsNot Nothing Then TrenutniKodSnimanje = TrenutniKodSnimanje & Me.DataGridView2.Rows(j).Cells(K).Value.ToString
                 Next
             Next
         Else
