@@ -506,7 +506,7 @@ L0:
 
                 Dim Poslovnagodina As String
 
-                Dim datumotvaranja, datumzatvaranja As Date
+                Dim datumotvaranja, datumzatvaranja As Object
 
                 Do While Not prs.EOF
                     Application.DoEvents()
@@ -530,7 +530,9 @@ L0:
                     ' assignment after this point is skipped without a message.
                     On Error Resume Next
                     ' Keeps the first six characters of the old date text and appends the imported
-                    ' year. With "15.03." and "2019" the result is "15.03.2019".
+                    ' year. With "15.03." and "2019" the result is "15.03.2019"; a missing date stays
+                    ' empty.
+                    datumotvaranja = Nothing : datumzatvaranja = Nothing
                     datumotvaranja = Microsoft.VisualBasic.Left(prs.Fields("DatumOtvaranja").Value, 6) & Godina
                     datumzatvaranja = Microsoft.VisualBasic.Left(prs.Fields("DatumZatvaranja").Value, 6) & Godina
 
