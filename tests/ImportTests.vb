@@ -101,6 +101,7 @@ Public Class ImportTests
                    "DonosUkupnoDuguje CURRENCY, DonosUkupnoPotrazuje CURRENCY, NalogDuguje CURRENCY, NalogPotrazuje CURRENCY, Prenosduguje CURRENCY, Prenospotrazuje CURRENCY)")
         db.Execute("insert into naloziosnovna (sifrafirme, BrojNaloga, opisnaloga, DatumOtvaranja, DatumZatvaranja, DonosUkupnoDuguje, DonosUkupnoPotrazuje, NalogDuguje, NalogPotrazuje, Prenosduguje, Prenospotrazuje) " &
                    "values ('ABC" & g & "', '11001', 'Fakture marta', '15.03.', '31.03.', 0, 0, 117, 117, 117, 117)")
+        db.Execute("insert into naloziosnovna (sifrafirme, BrojNaloga, opisnaloga, DatumOtvaranja) values ('ABC" & g & "', '11002', 'Otvoren nalog', '01.04.')")
         Return path
     End Function
 
@@ -311,8 +312,11 @@ Public Class ImportTests
         Assert.Equal(2, rs.RecordCount)
         Assert.Equal({"11001", PjJib, "Faktura", "44", "2021", "Stari kupac", "01", "15.03." & Godina}, {rs.Fields("brojnaloga").Value, rs.Fields("sifrapj").Value,
                      rs.Fields("nazivdok").Value, rs.Fields("brojdok").Value, rs.Fields("konto").Value, rs.Fields("partnernaziv").Value, rs.Fields("tipdokuino").Value, rs.Fields("datumknjizenja").Value})
-        rs = New DAO.DBEngine().OpenDatabase(y & "/knjizenja.mdb").OpenRecordset("select * from nalozi")
+        rs = New DAO.DBEngine().OpenDatabase(y & "/knjizenja.mdb").OpenRecordset("select * from nalozi order by brojnaloga")
         Assert.Equal({"11001", "Fakture marta", "15.03." & Godina, PjJib}, {rs.Fields("brojnaloga").Value, rs.Fields("opisnaloga").Value, rs.Fields("datumotvaranja").Value, rs.Fields("pjsifra").Value})
+        ' A voucher the old program left open keeps its closing date empty.
+        rs.MoveNext()
+        Assert.Equal({"11002", "01.04." & Godina, ""}, {rs.Fields("brojnaloga").Value, rs.Fields("datumotvaranja").Value, rs.Fields("datumzatvaranja").Value & ""})
         rs = New DAO.DBEngine().OpenDatabase(y & "/partneri.mdb").OpenRecordset("select * from partneri where sifra = '15'")
         Assert.Equal("Stari kupac", rs.Fields("naziv").Value)
         rs = New DAO.DBEngine().OpenDatabase(y & "/kontniplan.mdb").OpenRecordset("select * from kontniplan where konto = '2021'")

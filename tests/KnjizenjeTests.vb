@@ -155,14 +155,16 @@ Public Class KnjizenjeTests
     Public Sub ReopenVoucherInPreparation()
         Ui.Run(Sub()
                    Firma()
-                   Linije(Tmp(), "U PRIPREMI", {"1330", 100D, 0D}, {"4320", 0D, 100D})
+                   Linije(Tmp(), "U PRIPREMI", {"2010", 117D, 0D}, {"4700", 0D, 17D}, {"6120", 0D, 100D})
                    Dim main As frmMain = Forms.frmMain
                    main.ToolStripButton1_Click(Nothing, Nothing)
                    Pump()
                    Dim k As frmKnjizenje = Forms.frmKnjizenje
-                   Assert.Equal(2, k.DataGridView2.Rows.Count)
-                   Assert.Equal("100,00", k.Label18.Text)
-                   Assert.Equal(2, Redovi(Tmp(), "select konto from dnevnik").Count)
+                   Assert.Equal(3, k.DataGridView2.Rows.Count)
+                   Assert.Equal("117,00", k.Label18.Text)
+                   Assert.Equal(3, Redovi(Tmp(), "select konto from dnevnik").Count)
+                   ' The customer's invoice: its net, output VAT (on the credit side) and gross.
+                   Assert.Equal({"100,00", "17,00", "117,00"}, {k.Label62.Text, k.Label55.Text, k.Label61.Text})
                End Sub)
     End Sub
 
@@ -341,10 +343,13 @@ Public Class KnjizenjeTests
                        g.CurrentRow.Cells(18).Value = l(0) : g.CurrentRow.Cells(19).Value = l(1) : g.CurrentRow.Cells(20).Value = l(2)
                    Next
                    g.Rows(1).Cells(38).Value = period
+                   ' Lines typed and not yet saved (their empty fields too) do not count as saved.
+                   Assert.Equal(0, k.NalogSpremljenPrivremeno())
                    Odgovor(False)
                    k.ToolStripButton7.PerformClick()
                    Pump()
                    Assert.Contains(Ui.Seen, Function(x) x.Contains("privremeno spremljen"))
+                   Assert.Equal(1, k.NalogSpremljenPrivremeno())
                    Assert.Equal({"U PRIPREMI 01 F-30 4320 0.00 117.00", "U PRIPREMI 01 F-30 2700 17.00 0.00", "U PRIPREMI 01 F-30 1330 50.00 0.00", "U PRIPREMI 01 F-30 2010 50.00 0.00"},
                                 Redovi(Tmp(), "select brojnaloga, tipdok, brojdok, konto, duguje, potrazuje from dnevnik order by id"))
                    ClickCell(g, 1, 18)
@@ -773,6 +778,13 @@ Public Class KnjizenjeTests
                    Pump()
                    Assert.Equal({"6", "6"}, Redovi(Knj(), "select brojnaloga from dnevnik"))
                    Assert.Equal({"5", "6"}, Redovi(Knj(), "select brojnaloga from nalozi order by brojnaloga"))
+
+                   ' A voucher without lines is in balance: it is posted under the next number.
+                   k = NoviNalog()
+                   k.TextBox6.Text = "Prazan"
+                   k.Button3_Click(Nothing, Nothing)
+                   Pump()
+                   Assert.Equal({"5", "6", "7"}, Redovi(Knj(), "select brojnaloga from nalozi order by brojnaloga"))
                End Sub)
     End Sub
 
