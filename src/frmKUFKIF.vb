@@ -286,11 +286,11 @@ Partial Public Class frmKUFKIF
 
         ElseIf Me.RadioButton2.Checked = True Then
 
-            rsNalozi = OtvoriParametarskiUpit("select * from dnevnik where  left(konto,4) = p0 and epdvporeski = p1 and duguje <> 0 and tipdokuino <> '0' and tipdokuino <> '' order by val(brojnaloga), val(brojdok)", KONTO_BLAGAJNA, Me.ComboBox1.Text)
+            rsNalozi = OtvoriParametarskiUpit("select *, duguje - pdvkojisemozeodbiti as [sum of osnovicapdv], pdvkojisemozeodbiti as [sum of potrazuje] from dnevnik where  left(konto,4) = p0 and epdvporeski = p1 and duguje <> 0 and tipdokuino <> '0' and tipdokuino <> '' order by val(brojnaloga), val(brojdok)", KONTO_BLAGAJNA, Me.ComboBox1.Text)
 
         ElseIf Me.RadioButton3.Checked = True Then
 
-            rsNalozi = OtvoriParametarskiUpit("select * from dnevnik where  (left(konto,4)  = p0 or left(konto,4)   = p1 or left(konto,4)  = p2 or left(konto,4)  = p3) and epdvporeski = p4 and duguje <> 0 and tipdokuino <> '0' and tipdokuino <> '' order by val(brojnaloga), val(brojdok)", KONTO_KUPCI, KONTO_KUPCI_BD, KONTO_KUPCI_FBIH, KONTO_KUPCI_IZVOZ, Me.ComboBox1.Text)
+            rsNalozi = OtvoriParametarskiUpit("select *, duguje - pdvkojisemozeodbiti as [sum of osnovicapdv], pdvkojisemozeodbiti as [sum of potrazuje] from dnevnik where  (left(konto,4)  = p0 or left(konto,4)   = p1 or left(konto,4)  = p2 or left(konto,4)  = p3) and epdvporeski = p4 and duguje <> 0 and tipdokuino <> '0' and tipdokuino <> '' order by val(brojnaloga), val(brojdok)", KONTO_KUPCI, KONTO_KUPCI_BD, KONTO_KUPCI_FBIH, KONTO_KUPCI_IZVOZ, Me.ComboBox1.Text)
 
         End If
 
@@ -301,8 +301,9 @@ Partial Public Class frmKUFKIF
                                     "GROUP BY dnevnik.id, dnevnik.brojnaloga, dnevnik.SIFRAFIRME, dnevnik.SIFRAPJ, dnevnik.POSLOVNAGODINA, dnevnik.tipdok, dnevnik.Brojdok, dnevnik.tipdokuino, dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnerentitet, dnevnik.partnermjesto, dnevnik.partenrjib, dnevnik.partnerpdv, dnevnik.partnertip, dnevnik.datumdokumenta,dnevnik.datumknjizenja, dnevnik.uslugeizvoz, dnevnik.epdvporeski" & vbCrLf &
                                     " order by datumdokumenta, brojdok"
         ' The "Sum Of" aliases are read back below in lower case, since field names are
-        ' matched regardless of case.
-        rsNalozi = OtvoriParametarskiUpit(stringQuery, Me.ComboBox1.Text)
+        ' matched regardless of case. The cash and customer queries above give the same names:
+        ' the VAT in pdvkojisemozeodbiti and the debit less it as the base.
+        If Me.RadioButton1.Checked = True Then rsNalozi = OtvoriParametarskiUpit(stringQuery, Me.ComboBox1.Text)
 
         Dim fBradni As DAO.Database
 
@@ -315,8 +316,8 @@ Partial Public Class frmKUFKIF
             fBradni = DbeFIK.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\" & "knjizenja.mdb")
 
             IznosFaktureSaPdv = IznosFaktureSaPdv + FakturaUnetaIZnos
-            ' Every '47' credit of the period is added to this running sum, whichever radio
-            ' button is chosen. SUMKIF turns this sum into the displayed base, VAT and total.
+            ' The VAT of every line listed for the chosen radio button is added to this running
+            ' sum. SUMKIF turns this sum into the displayed base, VAT and total.
             IznosPDV = IznosPDV + rsNalozi.Fields("sum of potrazuje").Value
             ' Cell 0 holds the dnevnik id that the KIF edits write back to; cell 1 takes the counter.
             Me.DataGridView2.Rows.Add(rsNalozi.Fields("id").Value, i, rsNalozi.Fields("datumdokumenta").Value, rsNalozi.Fields("datumknjizenja").Value, rsNalozi.Fields("partnernaziv").Value, rsNalozi.Fields("brojdok").Value, rsNalozi.Fields("sum of osnovicapdv").Value, rsNalozi.Fields("sum of potrazuje").Value, rsNalozi.Fields("sum of osnovicapdv").Value + rsNalozi.Fields("sum of potrazuje").Value, rsNalozi.Fields("uslugeizvoz").Value, rsNalozi.Fields("epdvporeski").Value, rsNalozi.Fields("tipdokuino").Value, rsNalozi.Fields("brojnaloga").Value)

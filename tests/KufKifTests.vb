@@ -108,6 +108,24 @@ Public Class KufKifTests
     End Sub
 
     <Fact>
+    Public Sub KifFromTheCustomerAccountListsTheCustomerInvoices()
+        Ui.Run(Sub()
+                   NewData()
+                   PostMarch()
+                   ' A sale without VAT has no '47' line, only the customer's.
+                   Post(Stavka("2010", 50D, 0D, 0D, "I-2", Mj(3)), Stavka("6120", 0D, 50D, 0D, "I-2", Mj(3)))
+                   Dim k = OpenBooks(Mj(3))
+                   k.TabControl2.SelectedIndex = 1
+                   Settle(k)
+                   k.RadioButton3.Checked = True
+                   k.Button3.PerformClick()
+                   Settle(k)
+                   Assert.Equal({"I-1", "I-2"}, k.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(5).Value)))
+                   Assert.Equal({234D, 50D}, k.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDec(r.Cells(8).Value)))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OtvoriNalogOpensTheVoucherBehindALine()
         Ui.Run(Sub()
                    NewData()
