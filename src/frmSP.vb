@@ -1035,12 +1035,16 @@ Public Class frmSP
         ' name, 3 place, 4 PDV number, 5 debit sum, 6 credit sum, 7 debit minus credit.
         BAZA = DBE.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb")
 
+        ' The chosen dates filter the cards as PripremiPrivremenu filters one card: yyMMdd numbers
+        ' rebuilt from the date column the radio buttons pick, compared with the dates OtvoriZaPeriod gives.
+        Dim KoloneDatuma As String = If(RadioButton2.Checked, "datumdokumenta", If(RadioButton3.Checked, "datumprijema", "datumknjizenja"))
+        Dim UvjetDatuma As String = "val(mid(" & KoloneDatuma & ",9,2) & mid(" & KoloneDatuma & ",4,2) & left(" & KoloneDatuma & ",2)) >= pOd and val(mid(" & KoloneDatuma & ",9,2) & mid(" & KoloneDatuma & ",4,2) & left(" & KoloneDatuma & ",2)) <= pDo"
         '29.01.2013 Dodao konta za potrošače u BD i FBiH
-        REC = BAZA.OpenRecordset("SELECT DISTINCTROW dnevnik.konto, dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.partnerpdv, Sum(dnevnik.duguje) AS SumOfduguje, Sum(dnevnik.potrazuje) AS SumOfpotrazuje, [SumOfduguje]-[SumOfpotrazuje] AS Expr1" & vbCrLf &
+        REC = OtvoriZaPeriod(BAZA, "SELECT DISTINCTROW dnevnik.konto, dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.partnerpdv, Sum(dnevnik.duguje) AS SumOfduguje, Sum(dnevnik.potrazuje) AS SumOfpotrazuje, [SumOfduguje]-[SumOfpotrazuje] AS Expr1" & vbCrLf &
             "FROM dnevnik" & vbCrLf &
-            "WHERE left(dnevnik.konto,4) = '" & KONTO_KUPCI & "' or left(dnevnik.konto,4) = '" & KONTO_KUPCI_BD & "' or left(dnevnik.konto,4) = '" & KONTO_KUPCI_FBIH & "' or left(dnevnik.konto,4) = '" & KONTO_KUPCI_IZVOZ & "' " &
+            "WHERE (left(dnevnik.konto,4) = '" & KONTO_KUPCI & "' or left(dnevnik.konto,4) = '" & KONTO_KUPCI_BD & "' or left(dnevnik.konto,4) = '" & KONTO_KUPCI_FBIH & "' or left(dnevnik.konto,4) = '" & KONTO_KUPCI_IZVOZ & "' " &
             " or left(dnevnik.konto,4) = '" & KONTO_DOBAVLJACI & "' or left(dnevnik.konto,4) = '" & KONTO_DOBAVLJACI_FBIH & "' " &
-            " or left(dnevnik.konto,4) = '" & KONTO_DOBAVLJACI_BD & "' or left(dnevnik.konto,4) = '" & KONTO_DOBAVLJACI_UVOZ & "'" & vbCrLf &
+            " or left(dnevnik.konto,4) = '" & KONTO_DOBAVLJACI_BD & "' or left(dnevnik.konto,4) = '" & KONTO_DOBAVLJACI_UVOZ & "') and " & UvjetDatuma & vbCrLf &
             "GROUP BY  dnevnik.konto, dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.partnerpdv" & vbCrLf &
             "HAVING (((dnevnik.partnersifra)<>'') AND ((dnevnik.partnernaziv)<>'') AND ((dnevnik.partnermjesto)<>'') AND ((dnevnik.partnerpdv)<>''))" & vbCrLf & "")
 
@@ -1142,9 +1146,9 @@ Public Class frmSP
             BAZA.Execute("update dnevnik set nazivdok = ' ' where isnull(nazivdok)")
             ' Items for the current account and partner, ordered by order number as a number, then
             ' document date.
-            RecStavke = BAZA.OpenRecordset("SELECT dnevnik.brojnaloga, dnevnik.NazivDok, dnevnik.Brojdok, dnevnik.datumdokumenta, dnevnik.konto, dnevnik.duguje, dnevnik.potrazuje, dnevnik.saldo" & vbCrLf &
+            RecStavke = OtvoriZaPeriod(BAZA, "SELECT dnevnik.brojnaloga, dnevnik.NazivDok, dnevnik.Brojdok, dnevnik.datumdokumenta, dnevnik.konto, dnevnik.duguje, dnevnik.potrazuje, dnevnik.saldo" & vbCrLf &
                 "FROM dnevnik" & vbCrLf &
-                "WHERE (((dnevnik.konto)='" & TekuciKonto & "')) and partnersifra = '" & TekuciPartner & "'" & vbCrLf &
+                "WHERE (((dnevnik.konto)='" & TekuciKonto & "')) and partnersifra = '" & TekuciPartner & "' and " & UvjetDatuma & vbCrLf &
                 "ORDER BY Val(dnevnik.brojnaloga), dnevnik.datumdokumenta, dnevnik.konto" & vbCrLf &
                 "")
 
@@ -1221,11 +1225,15 @@ Public Class frmSP
 
         BAZA = DBE.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb")
 
-        ' Groups every journal row by account; no date, unit or partner filter applies, and the
-        ' picker dates appear only in the heading line. Fields: 0 konto, 1 debit sum, 2 credit
-        ' sum, 3 debit minus credit.
-        REC = BAZA.OpenRecordset("SELECT DISTINCTROW dnevnik.konto, Sum(dnevnik.duguje) AS [Sum Of duguje], Sum(dnevnik.potrazuje) AS [Sum Of potrazuje], [Sum Of duguje]-[Sum Of potrazuje] AS Expr1" & vbCrLf &
+        ' The chosen dates filter the cards as PripremiPrivremenu filters one card: yyMMdd numbers
+        ' rebuilt from the date column the radio buttons pick, compared with the dates OtvoriZaPeriod gives.
+        Dim KoloneDatuma As String = If(RadioButton2.Checked, "datumdokumenta", If(RadioButton3.Checked, "datumprijema", "datumknjizenja"))
+        Dim UvjetDatuma As String = "val(mid(" & KoloneDatuma & ",9,2) & mid(" & KoloneDatuma & ",4,2) & left(" & KoloneDatuma & ",2)) >= pOd and val(mid(" & KoloneDatuma & ",9,2) & mid(" & KoloneDatuma & ",4,2) & left(" & KoloneDatuma & ",2)) <= pDo"
+        ' Groups the journal rows of the chosen dates by account; no unit or partner filter
+        ' applies. Fields: 0 konto, 1 debit sum, 2 credit sum, 3 debit minus credit.
+        REC = OtvoriZaPeriod(BAZA, "SELECT DISTINCTROW dnevnik.konto, Sum(dnevnik.duguje) AS [Sum Of duguje], Sum(dnevnik.potrazuje) AS [Sum Of potrazuje], [Sum Of duguje]-[Sum Of potrazuje] AS Expr1" & vbCrLf &
             "FROM dnevnik" & vbCrLf &
+            "WHERE " & UvjetDatuma & vbCrLf &
             "GROUP BY dnevnik.konto" & vbCrLf & "")
         Dim Razmak As String = ""
         Dim Iskljucivo As String = ""
@@ -1311,15 +1319,15 @@ Public Class frmSP
             ' Accounts starting with "47" leave out rows whose debit equals credit, the same rule
             ' PripremiPrivremenu applies.
             If Strings.Left(TekuciKonto, 2) = "47" Then
-                RecStavke = BAZA.OpenRecordset("SELECT dnevnik.brojnaloga, dnevnik.NazivDok, dnevnik.Brojdok, dnevnik.datumdokumenta, dnevnik.konto, dnevnik.duguje, dnevnik.potrazuje, dnevnik.saldo" & vbCrLf &
+                RecStavke = OtvoriZaPeriod(BAZA, "SELECT dnevnik.brojnaloga, dnevnik.NazivDok, dnevnik.Brojdok, dnevnik.datumdokumenta, dnevnik.konto, dnevnik.duguje, dnevnik.potrazuje, dnevnik.saldo" & vbCrLf &
                                       "FROM dnevnik" & vbCrLf &
-                                      "WHERE (((dnevnik.konto)='" & TekuciKonto & "') and ((dnevnik.duguje ) <> (dnevnik.potrazuje ))   )" & vbCrLf &
+                                      "WHERE (((dnevnik.konto)='" & TekuciKonto & "') and ((dnevnik.duguje ) <> (dnevnik.potrazuje ))   ) and " & UvjetDatuma & vbCrLf &
                                       "ORDER BY dnevnik.datumdokumenta, Val(dnevnik.brojnaloga),  dnevnik.konto" & vbCrLf &
                                       "")
             Else
-                RecStavke = BAZA.OpenRecordset("SELECT dnevnik.brojnaloga, dnevnik.NazivDok, dnevnik.Brojdok, dnevnik.datumdokumenta, dnevnik.konto, dnevnik.duguje, dnevnik.potrazuje, dnevnik.saldo" & vbCrLf &
+                RecStavke = OtvoriZaPeriod(BAZA, "SELECT dnevnik.brojnaloga, dnevnik.NazivDok, dnevnik.Brojdok, dnevnik.datumdokumenta, dnevnik.konto, dnevnik.duguje, dnevnik.potrazuje, dnevnik.saldo" & vbCrLf &
                                       "FROM dnevnik" & vbCrLf &
-                                      "WHERE (((dnevnik.konto)='" & TekuciKonto & "'))" & vbCrLf &
+                                      "WHERE (((dnevnik.konto)='" & TekuciKonto & "')) and " & UvjetDatuma & vbCrLf &
                                       "ORDER BY dnevnik.datumdokumenta, Val(dnevnik.brojnaloga),  dnevnik.konto" & vbCrLf &
                                       "")
             End If
@@ -1634,4 +1642,14 @@ Public Class frmSP
         Me.CheckBox3.Checked = True
 
     End Sub
+    ''' <summary>
+    ''' Opens a query of the cards printed together, with the chosen dates as its parameters pOd and
+    ''' pDo: yyMMdd numbers, as PripremiPrivremenu compares them.
+    ''' </summary>
+    Private Function OtvoriZaPeriod(baza As DAO.Database, upit As String) As DAO.Recordset
+        Dim qd As DAO.QueryDef = baza.CreateQueryDef("", "PARAMETERS pOd Long, pDo Long; " & upit)
+        qd.Parameters("pOd").Value = Val(Format(DateTimePicker1.Value, "yyMMdd"))
+        qd.Parameters("pDo").Value = Val(Format(DateTimePicker2.Value, "yyMMdd"))
+        Return qd.OpenRecordset()
+    End Function
 End Class

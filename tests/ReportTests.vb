@@ -210,6 +210,30 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub AllCardsOfAPeriodTakeOnlyTheLinesOfThatPeriod()
+        Ui.Run(Sub()
+                   Company()
+                   Dim g = TestData.Godina
+                   Post(Journal(), {"1", "10.01." & g, "2020", "Bor", 300D, 0D}, {"2", "15.03." & g, "2020", "Bor", 0D, 120D})
+                   Dim d = New DAO.DBEngine().OpenDatabase(Journal())
+                   d.Execute("update dnevnik set partnermjesto = 'Doboj', partnerpdv = '400000000007'")
+                   d.Close()
+                   For Each menu In {Global.quaviria.My.MyProject.Forms.frmMain.AnalitickeKarticeToolStripMenuItem, Global.quaviria.My.MyProject.Forms.frmMain.SintetickeKarticeToolStripMenuItem}
+                       menu.PerformClick()
+                       Dim f As frmSP = Global.quaviria.My.MyProject.Forms.frmSP
+                       f.CheckBox2.Checked = True
+                       f.DateTimePicker1.Value = New Date(CInt(g), 2, 1) : f.DateTimePicker2.Value = New Date(CInt(g), 12, 31)
+                       f.Button1.PerformClick()
+                       Dim shown = Preview()
+                       Assert.DoesNotMatch(Line("1", "UF", "12", "10.01." & Right(g, 2)), shown)
+                       Assert.Matches(Line("2", "UF", "12", "15.03." & Right(g, 2), 0D, 120D), shown)
+                       Assert.Matches(Line("UKUPNO", 0D, 120D), shown)
+                       Assert.Matches(Line("SALDO", -120D), shown)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ReceivablesAreExportedPerPartner()
         Ui.Run(Sub()
                    Company()
