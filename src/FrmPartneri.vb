@@ -229,7 +229,8 @@ Public Class frmPartneri
 
     Protected Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         TextBox3.Enabled = False
-        ' A current row must exist, because CurrentRow is Nothing when the grid is empty.
+        ' CurrentRow is Nothing when the grid is empty (a filter with no matches): nothing to edit.
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         TextBox3.Text = DataGridView1.CurrentRow.Cells(1).Value.ToString
         TextBox4.Text = DataGridView1.CurrentRow.Cells(2).Value.ToString
         TextBox5.Text = DataGridView1.CurrentRow.Cells(3).Value.ToString
