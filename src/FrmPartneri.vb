@@ -259,6 +259,8 @@ Public Class frmPartneri
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
 
+        ' CurrentRow is Nothing when the grid is empty (a filter with no matches): nothing to delete.
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim sifra As String = DataGridView1.CurrentRow.Cells(1).Value.ToString
         Dim naziv As String = DataGridView1.CurrentRow.Cells(2).Value.ToString
 

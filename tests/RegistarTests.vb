@@ -211,11 +211,13 @@ Public Class RegistarTests
 
                             p.TextBox2.Text = "bet"
                             Assert.Equal({"Beta d.o.o."}, p.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(2).Value)))
-                            ' A filter with no matches leaves the grid empty: edit has no partner to work on.
+                            ' A filter with no matches leaves the grid empty: edit and delete have no partner to work on.
                             p.TextBox2.Text = "Gama"
                             Assert.Equal(0, p.DataGridView1.Rows.Count)
                             p.Button4.PerformClick()
                             Assert.False(p.GroupBox1.Visible)
+                            p.Button5.PerformClick()
+                            Assert.Equal(2, Rows(PARTNERI_A, "select sifra from partneri").Count)
                             p.Button2.PerformClick()
                             WaitFor(Function() p.DataGridView1.Rows.Count = 2)
 
