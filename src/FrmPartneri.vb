@@ -562,7 +562,9 @@ Public Class frmPartneri
         Try
             liked = LCase(Replace(ComboBox4.Text, "$", ""))
             ' Fill and DataMember use the same literal table name, so the two strings must stay
-            ' identical.
+            ' identical. Each import fills a new data set, so the rows of an earlier import are not
+            ' imported again.
+            ds1 = New DataSet
             da.Fill(ds1, "& rijeckombo &")
             DataGridView1.DataSource = ds1
             DataGridView1.DataMember = "& rijeckombo &"

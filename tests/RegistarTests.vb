@@ -280,7 +280,11 @@ Public Class RegistarTests
                             p.ComboBox4.SelectedIndex = 0
                             p.Button9.PerformClick()
                             Assert.Equal(primjer, String.Join(vbLf, Rows(PARTNERI_A, fields)))
-                            Assert.Equal(2, Ui.Seen.Where(Function(s) s.Contains("Uvoz je gotov")).Count())
+                            ' Imported once more in the same window, the sheet's partner is there once.
+                            p.Button8.PerformClick()
+                            p.Button9.PerformClick()
+                            Assert.Equal(primjer, String.Join(vbLf, Rows(PARTNERI_A, fields)))
+                            Assert.Equal(3, Ui.Seen.Where(Function(s) s.Contains("Uvoz je gotov")).Count())
                         End Sub)
     End Sub
     <Fact>
