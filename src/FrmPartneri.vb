@@ -500,7 +500,8 @@ Public Class frmPartneri
         Dim TabelaKP As String
         TabelaKP = ComboBox4.Text ' tabela koja ce se procitati
         Dim QueryKP As String
-        QueryKP = "select * from " & TabelaKP & " order by sifra"
+        ' The name is bracketed, so a table name with a space, such as "stari partneri", is read.
+        QueryKP = "select * from [" & TabelaKP & "] order by sifra"
         rs2 = db2.OpenRecordset(QueryKP)
 
         Do Until rs2.EOF

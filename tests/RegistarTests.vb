@@ -284,7 +284,17 @@ Public Class RegistarTests
                             p.Button8.PerformClick()
                             p.Button9.PerformClick()
                             Assert.Equal(primjer, String.Join(vbLf, Rows(PARTNERI_A, fields)))
-                            Assert.Equal(3, Ui.Seen.Where(Function(s) s.Contains("Uvoz je gotov")).Count())
+                            ' A table whose name holds a space is read as well.
+                            IO.File.Copy(folder & "\DATA\Template\partneriprimer.mdb", folder & "\stari.mdb")
+                            Execute(folder & "\stari.mdb", "alter table partneri rename to [stari partneri]")
+                            p.Button8.PerformClick()
+                            p.RadioButton1.Checked = True
+                            p.TextBox12.Text = folder & "\stari.mdb"
+                            p.Button11.PerformClick()
+                            p.ComboBox4.SelectedItem = "stari partneri"
+                            p.Button9.PerformClick()
+                            Assert.Equal(primjer, String.Join(vbLf, Rows(PARTNERI_A, fields)))
+                            Assert.Equal(4, Ui.Seen.Where(Function(s) s.Contains("Uvoz je gotov")).Count())
                         End Sub)
     End Sub
     <Fact>
