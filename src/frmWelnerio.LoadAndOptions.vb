@@ -314,7 +314,7 @@ Partial Public Class frmWelnerio
                 Dim newFilename As String
                 ' Replace is case-sensitive here, so a path that does not contain exactly
                 ' "\ks2015.mdb" is left unchanged.
-                newFilename = Replace(TextBox1.Text, "\ks2015.mdb", "arhiva" & VB.Right(POSLOVNA_GODINA, 2) & "\ks2015.mdb")
+                newFilename = Replace(TextBox1.Text, "\ks2015.mdb", "\arhiva" & VB.Right(POSLOVNA_GODINA, 2) & "\ks2015.mdb")
                 TextBox1.Text = newFilename
 
             End If

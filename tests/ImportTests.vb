@@ -272,6 +272,21 @@ Public Class ImportTests
                End Sub)
     End Sub
 
+    ' A past business year reads the goods database from the archive folder beside it: "arhiva" and the
+    ' year's last two digits, for a company without units.
+    <Fact>
+    Public Sub GoodsImportOfAPastYearReadsTheArchiveOfACompanyWithoutUnits()
+        Ui.Run(Sub()
+                   Dim app = Company()
+                   FIRMA_IMA_PJ = 0
+                   FIRMA_BAZA_WELNERIO = app & "\rmk\ks2015.mdb"
+                   Dim k = NewVoucher()
+                   POSLOVNA_GODINA_TEKUCA = CStr(CInt(Godina) + 1)
+                   k.ToolStripButton23.PerformClick()
+                   Assert.Equal(app & "\rmk\arhiva" & Strings.Right(Godina, 2) & "\ks2015.mdb", BAZA_IZVOR)
+               End Sub)
+    End Sub
+
     ' frmWelnerio's sales: a retail day (30) or an invoice paid in cash (payment 0-2) goes to the cash
     ' account, other invoices to the customer's; the VAT is the document's, and a retail day's is first
     ' worked out again in the goods database from its price with VAT.
