@@ -357,8 +357,8 @@ Partial Public Class frmWelnerio
                 Else
                     TextBox1.Text = rst.Fields("erkospath").Value
                     If Not POSLOVNA_GODINA = POSLOVNA_GODINA_TEKUCA Then
-                        Dim nn As String = Len(TextBox1.Text) - 9
-                        If Mid(nn, 6) <> "arhiva" Then
+                        Dim nn As String = VB.Right(TextBox1.Text, 19)
+                        If VB.Left(nn, 6) <> "arhiva" Then
                             Dim newFilename As String
                             ' This drops the last 10 characters ("ks2015.mdb") and inserts the
                             ' archive folder. "D:\pj\ks2015.mdb" for year 2021 becomes

@@ -287,6 +287,19 @@ Public Class ImportTests
                End Sub)
     End Sub
 
+    ' A unit whose goods database path already points into the archive folder keeps it in a past year.
+    <Fact>
+    Public Sub GoodsImportOfAPastYearKeepsAUnitsPathIntoTheArchive()
+        Ui.Run(Sub()
+                   Dim arhiva = Company() & "\rmk\arhiva" & Strings.Right(Godina, 2) & "\ks2015.mdb"
+                   UnitGoodsDb(arhiva)
+                   Dim k = NewVoucher()
+                   POSLOVNA_GODINA_TEKUCA = CStr(CInt(Godina) + 1)
+                   k.ToolStripButton23.PerformClick()
+                   Assert.Equal(arhiva, BAZA_IZVOR)
+               End Sub)
+    End Sub
+
     ' frmWelnerio's sales: a retail day (30) or an invoice paid in cash (payment 0-2) goes to the cash
     ' account, other invoices to the customer's; the VAT is the document's, and a retail day's is first
     ' worked out again in the goods database from its price with VAT.
