@@ -166,8 +166,8 @@ Partial Public Class frmWelnerio
             ' Parsing is attempted only when a period appears after the first character. Otherwise
             ' the dates copied from frmKnjizenje stay.
             If x > 0 Then
-                ' From here on, a label that is too short or a date that will not convert skips
-                ' only the failing statement, and the rest of the block still runs.
+                ' Within this block, a label that is too short or a date that will not convert
+                ' skips only the failing statement, and the rest of the block still runs.
                 On Error Resume Next
 
                 Dim datod As String
@@ -265,6 +265,7 @@ Partial Public Class frmWelnerio
                     Button1.Enabled = True
                 End If
 
+                On Error GoTo 0
             End If
         End If
 

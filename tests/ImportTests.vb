@@ -300,6 +300,29 @@ Public Class ImportTests
                End Sub)
     End Sub
 
+    ' The posting form's label of the last import (with periods in its dates) presets the period only: a
+    ' remote unit whose download folder is missing is still reported, as it is without a label.
+    <Fact>
+    Public Sub GoodsImportAfterALabelledVoucherStillReportsAMissingDownloadFolder()
+        Ui.Run(Sub()
+                   Dim app = Company()
+                   Call New DAO.DBEngine().OpenDatabase(PATH_GLAVNA_BAZA).Execute("update poslovnejedinice set udaljena = 1")
+                   FTPLocalPath = app & "/preuzeto"
+                   Dim k = NewVoucher()
+                   k.TextBox6.Text = "Izlazi od 01.03 do 31.03 dok:R1 - R1"
+                   ' An error in opening the window reaches Mono's error dialog, here noted instead.
+                   Dim errors As New List(Of Exception)
+                   Dim noted As Threading.ThreadExceptionEventHandler = Sub(o, e) errors.Add(e.Exception)
+                   AddHandler Application.ThreadException, noted
+                   Try
+                       k.ToolStripButton23.PerformClick()
+                   Finally
+                       RemoveHandler Application.ThreadException, noted
+                   End Try
+                   Assert.IsType(Of IO.DirectoryNotFoundException)(Assert.Single(errors))
+               End Sub)
+    End Sub
+
     ' frmWelnerio's sales: a retail day (30) or an invoice paid in cash (payment 0-2) goes to the cash
     ' account, other invoices to the customer's; the VAT is the document's, and a retail day's is first
     ' worked out again in the goods database from its price with VAT.
