@@ -92,24 +92,23 @@ Partial Public Class frmWelnerio
             MjesecWelnerio = Format(DateTimePicker1.Value, "MM") & "/" & Format(DateTimePicker1.Value, "yy")
 
 
-            ' The account set is chosen once, from the first row's brojdokprijem, and is used for
-            ' every document. The per-row '-' tests below switch only amounts, types and numbers,
-            ' not these accounts.
-            If Mid(rs2.Fields("brojdokprijem").Value, 3, 1) = "-" Then
-                Konto10 = INPORT_KONTO_SKLR_MP & PJ_SUFIX
-                KontoPorezi = INPORT_KONTO_UKPDV_MP & PJ_SUFIX
-                KontoURob = INPORT_KONTO_RUC_MP & PJ_SUFIX
-                Konto11 = "13203"
-                Kontoobrt = "13293"
-            Else
-                Konto10 = INPORT_KONTO_SKLR_VP & PJ_SUFIX
-                Konto11 = INPORT_KONTO_SKLR_MP & PJ_SUFIX
-                KontoPorezi = INPORT_KONTO_UKPDV_MP & PJ_SUFIX
-                KontoURob = INPORT_KONTO_RUC_VP & PJ_SUFIX
-                Kontoobrt = INPORT_KONTO_RUC_MP & PJ_SUFIX
-            End If
-
             While rs2.EOF = False
+
+                ' The account set is chosen for each row from its own brojdokprijem. The per-row '-'
+                ' tests below switch amounts, types and numbers.
+                If Mid(rs2.Fields("brojdokprijem").Value, 3, 1) = "-" Then
+                    Konto10 = INPORT_KONTO_SKLR_MP & PJ_SUFIX
+                    KontoPorezi = INPORT_KONTO_UKPDV_MP & PJ_SUFIX
+                    KontoURob = INPORT_KONTO_RUC_MP & PJ_SUFIX
+                    Konto11 = "13203"
+                    Kontoobrt = "13293"
+                Else
+                    Konto10 = INPORT_KONTO_SKLR_VP & PJ_SUFIX
+                    Konto11 = INPORT_KONTO_SKLR_MP & PJ_SUFIX
+                    KontoPorezi = INPORT_KONTO_UKPDV_MP & PJ_SUFIX
+                    KontoURob = INPORT_KONTO_RUC_VP & PJ_SUFIX
+                    Kontoobrt = INPORT_KONTO_RUC_MP & PJ_SUFIX
+                End If
 
                 ' This lets the form repaint the progress bar during long runs.
                 System.Windows.Forms.Application.DoEvents()

@@ -323,6 +323,32 @@ Public Class ImportTests
                End Sub)
     End Sub
 
+    ' frmWelnerio's transfers (Donosi, type 35): each document takes the accounts of its own receipt,
+    ' retail (a dash third in the receipt's number) or wholesale, whatever the period's first one was.
+    <Fact>
+    Public Sub GoodsTransfersTakeTheAccountsOfTheirOwnReceipt()
+        Dim u = INTF_UVOZPOSEBNO
+        Try
+            Ui.Run(Sub()
+                       UnitGoodsDb(GoodsDb(Company() & "/rmk",
+                           {"35", "1MP", "10.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "prodajnavrijednostrobesapdv", 117, "vrrobepoulfakturibezpdv", 70, "troskovinabavkebezpdv", 10},
+                           {"35", "2MP", "11.03." & Godina, "Republika Srpska", "0 - Registrovani PDV obveznik", "brojdokprijem", "10-2", "prodajnavrijednostrobesapdv", 117, "vrrobepoulfakturibezpdv", 70, "troskovinabavkebezpdv", 10}))
+                       IO.File.WriteAllText(FIRMA_PATH & "/inport_konta.ini", "[UVOZ_KONTA]" & vbCrLf & "INPORT_KONTO_SKLR_VP=1320" & vbCrLf & "INPORT_KONTO_RUC_VP=1329" & vbCrLf &
+                                            "INPORT_KONTO_SKLR_MP=1330" & vbCrLf & "INPORT_KONTO_UKPDV_MP=1335" & vbCrLf & "INPORT_KONTO_RUC_MP=1339" & vbCrLf)
+                       INTF_UVOZPOSEBNO = 1 ' Podesavanje knjizenja: transfers imported apart (Button7)
+                       NewVoucher().ToolStripButton23.PerformClick()
+                       Dim w As frmWelnerio = Forms.frmWelnerio
+                       w.DateTimePicker1.Value = New Date(CInt(Godina), 3, 1)
+                       w.DateTimePicker2.Value = New Date(CInt(Godina), 3, 31)
+                       w.Button7.PerformClick()
+                       Assert.Equal({"1320 100.00 0.00", "1329 0.00 20.00", "1335 0.00 -17.00", "1330 -117.00 0.00", "1339 0.00 -20.00",
+                                     "1330 117.00 0.00", "1339 0.00 20.00", "1335 0.00 17.00", "13203 -100.00 0.00", "13293 0.00 -20.00"}, VoucherLines())
+                   End Sub)
+        Finally
+            INTF_UVOZPOSEBNO = u
+        End Try
+    End Sub
+
     ' frmWelnerio's sales: a retail day (30) or an invoice paid in cash (payment 0-2) goes to the cash
     ' account, other invoices to the customer's; the VAT is the document's, and a retail day's is first
     ' worked out again in the goods database from its price with VAT.
