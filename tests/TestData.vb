@@ -80,7 +80,7 @@ Public Module TestData
         FIRMA_PDV = "400000000001" : FIRMA_PDV_OBVEZNIK = 1 : FIRMA_IMA_PJ = 1
         FIRMA_ADRESA = "Glavna 1" : FIRMA_MJESTO = "Banja Luka" : FIRMA_DRZAVA = "Bosna i Hercegovina" : FIRMA_ENTITET = "Republika Srpska"
         FIRMA_TIP = "Privredna organizacija" : PJ_TIP = "Veleprodaja" : FIRMA_POCETAK = Godina : FIRMA_EMAIL = "test@example.com"
-        FIRMA_PATH = firma : PUTANJA_SEME_KNIZENJA = IO.Path.Combine(firma, "seme.mdb") : FIRMA_BAZA_WELNERIO = ""
+        FIRMA_PATH = firma : PUTANJA_SEME_KNIZENJA = IO.Path.Combine(firma, "seme.mdb") : FIRMA_BAZA_WELNERIO = "" : BAZA_IZVOR = ""
         POSLOVNA_GODINA = Godina : GODINA_ZAKLJUCANA = 0 : ZABRANA = 0
         PARTNERI_A = firma & "\" & Godina & "\partneri.mdb" : KONTA_A = firma & "\" & Godina & "\kontniplan.mdb"
         PJ_SIFRA = PjJib : PJ_NAZIV = PjNaziv : PJ_JIB = PjJib : PJ_MJESTO = "Banja Luka" : PJ_ENTITET = "Republika Srpska"
