@@ -1035,10 +1035,7 @@ Public Class frmSP
         ' name, 3 place, 4 PDV number, 5 debit sum, 6 credit sum, 7 debit minus credit.
         BAZA = DBE.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb")
 
-        ' The chosen dates filter the cards as PripremiPrivremenu filters one card: yyMMdd numbers
-        ' rebuilt from the date column the radio buttons pick, compared with the dates OtvoriZaPeriod gives.
-        Dim KoloneDatuma As String = If(RadioButton2.Checked, "datumdokumenta", If(RadioButton3.Checked, "datumprijema", "datumknjizenja"))
-        Dim UvjetDatuma As String = "val(mid(" & KoloneDatuma & ",9,2) & mid(" & KoloneDatuma & ",4,2) & left(" & KoloneDatuma & ",2)) >= pOd and val(mid(" & KoloneDatuma & ",9,2) & mid(" & KoloneDatuma & ",4,2) & left(" & KoloneDatuma & ",2)) <= pDo"
+        Dim UvjetDatuma As String = UvjetZaPeriod()
         '29.01.2013 Dodao konta za potrošače u BD i FBiH
         REC = OtvoriZaPeriod(BAZA, "SELECT DISTINCTROW dnevnik.konto, dnevnik.partnersifra, dnevnik.partnernaziv, dnevnik.partnermjesto, dnevnik.partnerpdv, Sum(dnevnik.duguje) AS SumOfduguje, Sum(dnevnik.potrazuje) AS SumOfpotrazuje, [SumOfduguje]-[SumOfpotrazuje] AS Expr1" & vbCrLf &
             "FROM dnevnik" & vbCrLf &
@@ -1225,10 +1222,7 @@ Public Class frmSP
 
         BAZA = DBE.OpenDatabase(FIRMA_PATH & "\" & POSLOVNA_GODINA & "\knjizenja.mdb")
 
-        ' The chosen dates filter the cards as PripremiPrivremenu filters one card: yyMMdd numbers
-        ' rebuilt from the date column the radio buttons pick, compared with the dates OtvoriZaPeriod gives.
-        Dim KoloneDatuma As String = If(RadioButton2.Checked, "datumdokumenta", If(RadioButton3.Checked, "datumprijema", "datumknjizenja"))
-        Dim UvjetDatuma As String = "val(mid(" & KoloneDatuma & ",9,2) & mid(" & KoloneDatuma & ",4,2) & left(" & KoloneDatuma & ",2)) >= pOd and val(mid(" & KoloneDatuma & ",9,2) & mid(" & KoloneDatuma & ",4,2) & left(" & KoloneDatuma & ",2)) <= pDo"
+        Dim UvjetDatuma As String = UvjetZaPeriod()
         ' Groups the journal rows of the chosen dates by account; no unit or partner filter
         ' applies. Fields: 0 konto, 1 debit sum, 2 credit sum, 3 debit minus credit.
         REC = OtvoriZaPeriod(BAZA, "SELECT DISTINCTROW dnevnik.konto, Sum(dnevnik.duguje) AS [Sum Of duguje], Sum(dnevnik.potrazuje) AS [Sum Of potrazuje], [Sum Of duguje]-[Sum Of potrazuje] AS Expr1" & vbCrLf &
@@ -1642,6 +1636,15 @@ Public Class frmSP
         Me.CheckBox3.Checked = True
 
     End Sub
+    ''' <summary>
+    ''' The chosen dates filter the cards printed together as PripremiPrivremenu filters one card:
+    ''' yyMMdd numbers rebuilt from the date column the radio buttons pick, compared with the dates
+    ''' OtvoriZaPeriod gives.
+    ''' </summary>
+    Private Function UvjetZaPeriod() As String
+        Dim KoloneDatuma As String = If(RadioButton2.Checked, "datumdokumenta", If(RadioButton3.Checked, "datumprijema", "datumknjizenja"))
+        Return "val(mid(" & KoloneDatuma & ",9,2) & mid(" & KoloneDatuma & ",4,2) & left(" & KoloneDatuma & ",2)) >= pOd and val(mid(" & KoloneDatuma & ",9,2) & mid(" & KoloneDatuma & ",4,2) & left(" & KoloneDatuma & ",2)) <= pDo"
+    End Function
     ''' <summary>
     ''' Opens a query of the cards printed together, with the chosen dates as its parameters pOd and
     ''' pDo: yyMMdd numbers, as PripremiPrivremenu compares them.
